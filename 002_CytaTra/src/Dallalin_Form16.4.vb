@@ -1,0 +1,277 @@
+Imports System.Collections.ObjectModel
+Imports System.ComponentModel
+Imports CrystalDecisions.CrystalReports.Engine
+Imports CrystalDecisions.Shared
+Imports System.IO
+Imports Microsoft.VisualBasic.FileIO
+Imports ObraLia.Dallalin_Class_EncryptDecrypt
+Imports ObraLia
+
+Partial Public Class Dallalin_Form16
+    Inherits System.Windows.Forms.UserControl
+
+    ''' <summary>
+    ''' Rebuilds the report from the encrypted template after a failed run. Returns False if the
+    ''' reload or the database binding fails, so the caller can stop.
+    ''' </summary>
+    Public Function Try_Again() As Boolean
+        ' The old report is closed and disposed first so its engine resources are released before
+        ' a new document is loaded.
+        report.Close()
+        report.Dispose()
+        Try
+            ' The temp file name is fixed, so each retry overwrites the previous decrypted copy.
+            Dim Tempe As String = System.IO.Path.GetTempPath & "TempeForm16.rpt"
+            Try
+                ' A failed delete is ignored; Decrypt then writes to the same path.
+                If System.IO.File.Exists(Tempe) Then System.IO.File.Delete(Tempe)
+            Catch ex As Exception
+
+            End Try
+            report = New ReportDocument
+            ' The template must be decrypted to disk before Load, because the report engine only
+            ' opens a plain .rpt file.
+            Decrypt(gSEFFile, Tempe, gDallalinProductID, False)
+            System.Windows.Forms.Application.DoEvents()
+            report.Load(Tempe)
+            ' Appends to the log file and then opens it, so the user sees that recovery worked.
+            My.Computer.FileSystem.WriteAllText(gTempFile, "Error recovery successful at " & Now & ". Generating Form16..." & vbNewLine & vbNewLine, True)
+            Process.Start(gTempFile)
+            System.Windows.Forms.Application.DoEvents()
+
+        Catch ex As Exception
+            Return False
+        End Try
+
+        Try
+            ' Points every connection at gFileDataPath with gDBPwd, since the template's stored
+            ' locations are not used.
+            For Each connection In report.DataSourceConnections
+                report.DataSourceConnections.Item(connection.ServerName, connection.DatabaseName).SetConnection("", gFileDataPath, "", gDBPwd)
+            Next
+            ' Subreports keep their own connections, so each one has to be rebound separately or
+            ' it would still use the template's stored source.
+            For Each subreportDoc As CrystalDecisions.CrystalReports.Engine.ReportDocument In report.Subreports
+                For Each connection In subreportDoc.DataSourceConnections
+                    subreportDoc.DataSourceConnections.Item(connection.ServerName, connection.DatabaseName).SetConnection("", gFileDataPath, "", gDBPwd)
+                Next
+            Next
+            ' The Options table is fed from the in-memory gOptionsDt rather than from the
+            ' database.
+            report.Database.Tables("Options").SetDataSource(gOptionsDt)
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+    ''' <summary>
+    ''' Rows are cleared on every call, but the four columns are added only the first time. The
+    ''' early exit stops duplicate columns on later calls.
+    ''' </summary>
+    Public Sub CreateUpdateTable()
+        Try
+            gUpdateTable.TableName = "Status"
+            If Not gUpdateTable Is Nothing Then gUpdateTable.Rows.Clear()
+            If gUpdateTable.Columns.Count > 0 Then Exit Sub
+            gUpdateTable.Columns.Add("EmpNo")
+            gUpdateTable.Columns.Add("PDFFilePath")
+            gUpdateTable.Columns.Add("Password")
+            gUpdateTable.Columns.Add("Status")
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+        Try
+            ' The whole application restarts once the worker finishes.
+            System.Windows.Forms.Application.Restart()
+        Catch exx As Exception
+            MsgBox("Error while closing. Error: " & exx.Message, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+    <DescriptionAttribute("Sets Deductor Details")> Public Property Dallalin_Deductor() As System.Data.DataTable
+        Get
+            Return gSchemaTableDeductor
+        End Get
+        Set(ByVal value As System.Data.DataTable)
+            gSchemaTableDeductor = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets Database Connectivity")> Public Property Dallalin_DatabasePath() As String
+        Get
+            Return gFileDataPath
+        End Get
+        Set(ByVal value As String)
+            gFileDataPath = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets Database Connectivity")> Public Property Dallalin_DatabasePassword() As String
+        Get
+            Return gDBPwd
+        End Get
+        Set(ByVal value As String)
+            gDBPwd = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets Employee Details")> Public Property Dallalin_EmpData() As System.Data.DataTable
+        Get
+            Return gSelectedRecs
+        End Get
+        Set(ByVal value As System.Data.DataTable)
+            gSelectedRecs = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets SEF Password")> Public Property Dallalin_SEFPassword() As String
+        Get
+            Return gSEFPassword
+        End Get
+        Set(ByVal value As String)
+            gSEFPassword = value
+        End Set
+    End Property
+    ''' <summary>
+    ''' This backs AYear, which is a separate field from the gAYFY value behind
+    ''' Dallalin_AssessmentYear.
+    ''' </summary>
+    <DescriptionAttribute("Sets Assessment Year. Should be in format of 2010-11")> Public Property Dallalin_AYear() As String
+        Get
+            Return AYear
+        End Get
+        Set(ByVal value As String)
+            AYear = value
+        End Set
+    End Property
+    <DescriptionAttribute("Gets Output Table")> Public Property Dallalin_Output() As System.Data.DataTable
+        Get
+            Return gUpdateTable
+        End Get
+        Set(ByVal value As System.Data.DataTable)
+
+        End Set
+    End Property
+    <DescriptionAttribute("Gets and sets Assessment Year")> Public Property Dallalin_AssessmentYear() As String
+        Get
+            Return gAYFY
+        End Get
+        Set(ByVal value As String)
+            gAYFY = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets Registration")> Public Property Dallalin_IsRegistered() As Boolean
+        Get
+            Return gIsRegister
+        End Get
+        Set(ByVal value As Boolean)
+            gIsRegister = value
+        End Set
+    End Property
+    <DescriptionAttribute("Sets Data")> Public Property Dallalin_F16_SelectedData() As System.Data.DataSet
+        Get
+            Return gDS_Data
+        End Get
+        Set(ByVal value As System.Data.DataSet)
+            gDS_Data = value
+        End Set
+    End Property
+    Public Sub FlushMemory()
+        Try
+            ' Forcing application release the unreferenced memory
+            GC.Collect()
+            ' Wait until all finalized objects have been removed from the freachable queue
+            ' This step is necessary because some managed objects also implement a Finalize method
+            GC.WaitForPendingFinalizers()
+            ' Ask Windows to trim the working set when running on an NT platform
+            Dim os As System.OperatingSystem = System.Environment.OSVersion
+            If os.Platform = PlatformID.Win32NT Then
+                SetProcessWorkingSetSize(System.Diagnostics.Process.GetCurrentProcess.Handle, -1, -1)
+                ' Also trims the working set of any running process with this name, not only the
+                ' current one.
+                For Each p As Process In Process.GetProcessesByName("SolviVio.vshost")
+                    SetProcessWorkingSetSize(p.Handle, -1, -1)
+                Next
+            End If
+        Catch ex As Exception
+            MsgBox(ex.Message)
+        End Try
+    End Sub
+
+    Private Sub llbWhatisTurbo_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        MsgBox("'Turbo Generation' is a faster way of generating Form16 but may require higher RAM(Minimum 2GB).", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub btnFolderBrowse_Click(sender As System.Object, e As System.EventArgs)
+        ' Cancelling the dialog clears the path instead of keeping the previous one.
+        If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
+            txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath.ToString
+        Else
+            txtDynaFilePath.Text = ""
+        End If
+
+    End Sub
+
+    Private Sub btnNSDL_Click(sender As System.Object, e As System.EventArgs)
+        ' The dialog opens at the current folder. Cancelling leaves the text unchanged.
+        FolderBrowserDialog.SelectedPath = tbNSDLFolder.Text
+        If FolderBrowserDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
+            tbNSDLFolder.Text = FolderBrowserDialog.SelectedPath
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>
+    ''' Both CheckedChanged and Click reload the list, so one toggle can load it twice.
+    ''' </summary>
+    Private Sub CheckNSDLFOrm16_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        Load_SEF()
+    End Sub
+
+    Private Sub CheckNSDLFOrm16_Click(sender As System.Object, e As System.EventArgs)
+        Load_SEF()
+    End Sub
+    ''' <summary>
+    ''' Fills the template combo with the .sef files from the NSDL or the other folder, depending on
+    ''' the checkbox.
+    ''' </summary>
+    Public Sub Load_SEF()
+        ComboBoxForm16SEF.Items.Clear()
+        ' The folders are created first so GetFiles does not fail on a fresh install;
+        ' CreateDirectory does nothing if a folder already exists.
+        My.Computer.FileSystem.CreateDirectory(sTemplatePath)
+        My.Computer.FileSystem.CreateDirectory(sTemplateSEF_NSDLPath)
+        My.Computer.FileSystem.CreateDirectory(sTemplateSEF_OtherPath)
+        Dim fileList As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
+        If CheckNSDLFOrm16.Checked Then
+            fileList = My.Computer.FileSystem.GetFiles(sTemplateSEF_NSDLPath, FileIO.SearchOption.SearchTopLevelOnly, "*.sef")
+        Else
+            fileList = My.Computer.FileSystem.GetFiles(sTemplateSEF_OtherPath, FileIO.SearchOption.SearchTopLevelOnly, "*.sef")
+        End If
+        ' With no files the message is shown and the combo stays empty.
+        If fileList.Count = 0 Then
+            MsgBox("No Template Files found. Please check setup version and try again or contact helpdesk.", MsgBoxStyle.Critical)
+        End If
+        ' The loop runs from 1, so i - 1 gives the zero-based index.
+        For i As Integer = 1 To fileList.Count
+            ComboBoxForm16SEF.Items.Add(System.IO.Path.GetFileNameWithoutExtension(fileList(i - 1).ToString))
+        Next
+        ' The first file found is preselected.
+        If fileList.Count > 0 Then ComboBoxForm16SEF.Text = System.IO.Path.GetFileNameWithoutExtension(fileList(0).ToString)
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+        MsgBox("if you require a customised Form16 you are requested to please call helpdesk on +91 9000000000 or email helpdesk@vendor.example", MsgBoxStyle.Information)
+    End Sub
+
+    Private Sub Check12BA_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        ' S10 is cleared only when both 12BA and NSDL are unchecked.
+        If Check12BA.Checked = False And CheckNSDLFOrm16.Checked = False Then
+            CheckS10.Checked = False
+        End If
+    End Sub
+
+    Private Sub RadioButtonSignLater_CheckedChanged(sender As System.Object, e As System.EventArgs)
+        ' The certificate grid and the PFX group are never visible together.
+        DGCertList.Visible = rbUseSystemCert.Checked
+        GroupBoxPFX.Visible = Not rbUseSystemCert.Checked
+    End Sub
+End Class

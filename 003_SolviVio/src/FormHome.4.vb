@@ -142,7 +142,7 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
             ' The product ID uses seven characters of ddAY.Text from position 16, not sAY, so it
             ' follows the combo box text.
             gDallalinProductID = "SkoryProd1[" & Mid(ddAY.Text, 16, 7) & "]"
-            gIsRegister = ObraLia.Dallalin_Class_Register.Sko_Check_is_Registered(My.Application.Info.DirectoryPath & "\DallalinFileSecure.cer", My.Application.Info.ProductName, gDallalinProductID, Nothing)
+            gIsRegister = ObraLia.Dallalin_Class_Register.Lorrovex_Check_is_Registered(My.Application.Info.DirectoryPath & "\DallalinFileSecure.cer", My.Application.Info.ProductName, gDallalinProductID, Nothing)
             If gIsRegister = False Then
                 MDIMain.RegisterToolStripMenuItem.Visible = True
                 GroupBoxRegistration.Visible = True

@@ -524,7 +524,7 @@ Partial Module ModuleMain
 #End Region
 
 #Region "Datatable colection"
-    Public ComputerID = Sko_GetComputerID()
+    Public ComputerID = Lorrovex_GetComputerID()
     Public gProgressCounter As Int32 = 0
     Public DT_F16 As New DataTable
     Public DT_Annexure As New DataTable

@@ -22,12 +22,8 @@ Imports SecureBlackbox.Licensing
 Partial Public Class FormHome
     Inherits System.Windows.Forms.Form
 
-    'Required by the Windows Form Designer
-    Private components As System.ComponentModel.IContainer
 
-    Private IsAYChanged As Boolean = False
 
-    Private IsLogoRemoved As Boolean = False
 
     ''' <summary>
     ''' Typed Object, so any value can be stored; code reading these paths must convert them to

@@ -20,57 +20,6 @@ Imports SolviVio.ModuleMain
 Partial Public Class FormHome
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents btnDeleteLogo As System.Windows.Forms.Button
-    Friend WithEvents btnBrowseLogo As System.Windows.Forms.Button
-    Friend WithEvents pbLogo As System.Windows.Forms.PictureBox
-    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
-    Friend WithEvents gbSummary As System.Windows.Forms.GroupBox
-    Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
-    Friend WithEvents lblToBeGenerate As System.Windows.Forms.Label
-    Friend WithEvents lblTotGenerated As System.Windows.Forms.Label
-    Friend WithEvents lblTotImported As System.Windows.Forms.Label
-    Friend WithEvents PanelSlice2 As System.Windows.Forms.Panel
-    Friend WithEvents PanelSlice1 As System.Windows.Forms.Panel
-    Friend WithEvents Label32 As System.Windows.Forms.Label
-    Friend WithEvents Label31 As System.Windows.Forms.Label
-    Friend WithEvents Label30 As System.Windows.Forms.Label
-    Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents Label29 As System.Windows.Forms.Label
-    Friend WithEvents Label28 As System.Windows.Forms.Label
-    Friend WithEvents gvOrgDetails As System.Windows.Forms.DataGridView
-    Friend WithEvents Table As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Form16 As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Challan As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Form12BA As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Annexure As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents Panel2 As System.Windows.Forms.Panel
-    Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents PictureBoxPie As System.Windows.Forms.PictureBox
-    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
-    Friend WithEvents txtImgPath As System.Windows.Forms.TextBox
-    Friend WithEvents btnUpload As System.Windows.Forms.Button
-    Friend WithEvents Label42 As System.Windows.Forms.Label
-    Friend WithEvents cmbImageType As System.Windows.Forms.ComboBox
-    Friend WithEvents tabregistration As System.Windows.Forms.TabPage
-    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
-    Friend WithEvents GroupBoxRegistration As System.Windows.Forms.GroupBox
-    Friend WithEvents ButtonRegNow As System.Windows.Forms.Button
-    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
-    Friend WithEvents llCopy As System.Windows.Forms.LinkLabel
-    Friend WithEvents lblRegMsg As System.Windows.Forms.Label
-    Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents txtRegPin As System.Windows.Forms.TextBox
-    Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents ButtonWinPrizes As System.Windows.Forms.Button
-    Friend WithEvents ButtonReadCircular As System.Windows.Forms.Button
-    Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents GroupBox10 As System.Windows.Forms.GroupBox
-    Friend WithEvents Label39 As System.Windows.Forms.Label
-    Friend WithEvents Label43 As System.Windows.Forms.Label
-    Friend WithEvents PBMITR As System.Windows.Forms.PictureBox
-    Friend WithEvents Label44 As System.Windows.Forms.Label
 
 
     Private Sub FormHome_Activated(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Activated

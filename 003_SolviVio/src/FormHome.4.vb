@@ -1,34 +1,7 @@
 Partial Public Class FormHome
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents ddAY As System.Windows.Forms.ComboBox
-    Friend WithEvents pb_Home_Logo As System.Windows.Forms.PictureBox
-    Friend WithEvents lbOrg As System.Windows.Forms.ComboBox
-    Friend WithEvents OpenFileDialog As System.Windows.Forms.OpenFileDialog
-    Friend WithEvents TabControlHome As System.Windows.Forms.TabControl
-    Friend WithEvents TxtPin As System.Windows.Forms.TextBox
-    Friend WithEvents cmbState As System.Windows.Forms.ComboBox
-    Public WithEvents TxtAdd1 As System.Windows.Forms.TextBox
-    Public WithEvents TxtTDSRange As System.Windows.Forms.TextBox
-    Public WithEvents TxtCity As System.Windows.Forms.TextBox
-    Public WithEvents TxtPan As System.Windows.Forms.TextBox
-    Public WithEvents TxtTan As System.Windows.Forms.TextBox
-    Public WithEvents TxtEmail As System.Windows.Forms.TextBox
-    Public WithEvents TxtAdd4 As System.Windows.Forms.TextBox
-    Public WithEvents TxtAdd3 As System.Windows.Forms.TextBox
-    Public WithEvents TxtAdd2 As System.Windows.Forms.TextBox
-    Public WithEvents TxtDeductor As System.Windows.Forms.TextBox
-    Friend WithEvents TextAck1 As System.Windows.Forms.TextBox
-    Friend WithEvents TextAck2 As System.Windows.Forms.TextBox
-    Friend WithEvents TextAck3 As System.Windows.Forms.TextBox
-    Friend WithEvents TextAck4 As System.Windows.Forms.TextBox
-    Public WithEvents TxtPerson As System.Windows.Forms.TextBox
-    Public WithEvents TxtFather As System.Windows.Forms.TextBox
-    Public WithEvents TxtPersonDesig As System.Windows.Forms.TextBox
-    Friend WithEvents pbStampImg As System.Windows.Forms.PictureBox
-    Friend WithEvents pbScanImge As System.Windows.Forms.PictureBox
 
-    Public Declare Function ShellExecuteForExplore Lib "shell32.dll" Alias "ShellExecuteA" (ByVal hWnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByRef lpParameters As Long, ByRef lpDirectory As Long, ByVal nShowCmd As Integer) As Integer
 
     ''' <summary>
     ''' Draws one pie slice per entry, each at percent * 360 / 100 degrees, so 25 gives a 90 degree

@@ -7,7 +7,6 @@ Imports System.Management
 Partial Public Class FormHome
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
 
     Private Sub OK_Button_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 

@@ -173,11 +173,6 @@ Partial Class FormHome
     ''' Starts as False when the form is created, like the flag above.
     ''' </summary>
     Dim IsLogoRemoved As Boolean
-    ''' <summary>
-    ''' As Object makes every use of these paths late-bound. They hold Nothing until assigned, so
-    ''' string operations on them can fail at run time rather than at compile time.
-    ''' </summary>
-    Dim sScanImgPath, sLogoPath, sStampImgPath As Object
 
     ''' <summary>
     ''' Declare makes this an implicitly Shared member, callable without a form instance. The

@@ -1462,7 +1462,7 @@ InstallErrMsg:      Dim sMsg As String = "You have not installed the software fr
                 Return False
             Else
                 Dim sVar As String = My.Computer.FileSystem.ReadAllText(gAdminPwdfile & FormHome.lbOrg.SelectedItem.ToString() & ".Sef")
-                If sPwd = sVar Then
+                If sPwd = DecPassword(sVar) Then
                     Return True
                 Else
                     Return False

@@ -14,7 +14,7 @@ Public Class StartTests
         Assert.True(home.ddAY.Items.Count > 0)
         Assert.Equal(ModuleMain.gSelectedAY, home.ddAY.Text)
         Assert.True(home.GroupBoxRegistration.Visible)
-        Assert.False(main.RemoveRegistrationToolStripMenuItem.Visible)
+        Assert.False(main.RemoveRegistrationToolStripMenuItem.Available)
         main.Close()
     End Sub
 End Class

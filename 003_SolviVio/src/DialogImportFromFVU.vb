@@ -338,10 +338,10 @@ Public Class DialogImportFromFVU
                 Dim msgRes As MsgBoxResult = MsgBox("Deductor '" & UCase(DedName) & "' already exists." & vbCrLf & _
                       "Click 'Yes' to Replace. 'No' to create another. 'Cancel' to Append", MsgBoxStyle.Question + MsgBoxStyle.Critical + MsgBoxStyle.YesNoCancel)
                 If msgRes = MsgBoxResult.Yes Then
-                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Data\Format\F16C.mdb", DBPath & UCase(DedName) & ".mdb", True)
+                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & UCase(DedName) & ".mdb", True)
                     st = UCase(DedName)
                 ElseIf msgRes = MsgBoxResult.No Then
-                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Data\Format\F16C.mdb", DBPath & UCase(DedName) & "[FVU].mdb", True)
+                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & UCase(DedName) & "[FVU].mdb", True)
                     st = UCase(DedName) & "[FVU]"
                 Else
                     FileDataPath = DBPath & Trim(DedName) & ".mdb"
@@ -356,7 +356,7 @@ Public Class DialogImportFromFVU
                 End If
             Else
                 ' No overwrite flag: the file was just found not to exist.
-                My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Data\Format\F16C.mdb", DBPath & UCase(DedName) & ".mdb")
+                My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & UCase(DedName) & ".mdb")
                 st = UCase(DedName)
             End If
             FileDataPath = DBPath & Trim(DedName) & ".mdb"

@@ -153,7 +153,7 @@ Public Class DialogImportFromText
 		ProgressBar1.Visible = False
 		Application.DoEvents()
 	End Sub
-	Sub ImportTextData(ByVal DT_Import As DataTable, ByVal DA_Import As OleDbDataAdapter, ByVal TableName As String)
+	Friend Sub ImportTextData(ByVal DT_Import As DataTable, ByVal DA_Import As OleDbDataAdapter, ByVal TableName As String)
 		Try
 			Dim rowsProcessed As Integer = 0
 			ProgressBar1.Visible = True

@@ -60,7 +60,7 @@ Partial Public Class FormHome
 
     End Sub
 
-    Private Sub gvOrgDetails_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub gvOrgDetails_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvOrgDetails.CellContentClick
         ' Only rows 3 and 4 of column 1 hold document references. Clicks on any other cell are
         ' ignored.
         If (e.RowIndex = 3 Or e.RowIndex = 4) And e.ColumnIndex = 1 Then
@@ -188,7 +188,7 @@ Partial Public Class FormHome
     End Sub
 
 
-    Private Sub PBMITR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub PBMITR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PBMITR.Click
         Process.Start("http://returns-portal.example")
     End Sub
 

@@ -373,7 +373,7 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
     ''' <summary>
     ''' Every key that is not a digit is discarded, including control keys such as Backspace.
     ''' </summary>
-    Private Sub TxtPin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub TxtPin_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TxtPin.KeyPress
         Dim sNumb As String = "0123456789"
         If sNumb.IndexOf(e.KeyChar) = -1 Then
             e.Handled = True

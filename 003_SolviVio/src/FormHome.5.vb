@@ -32,7 +32,7 @@ Partial Public Class FormHome
                                 SaveFileDialog1.Filter = "Microsoft Access Database (*.mdb) |*.mdb;"
 
                                 If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Data\Format\F16C.mdb", DBPath & Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & ".mdb")
+                                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & ".mdb")
                                 End If
 
                             Else
@@ -42,7 +42,7 @@ Partial Public Class FormHome
                             ' This copies the empty template database into place.
                             ' My.Computer.FileSystem.CopyFile throws if the target already exists,
                             ' which is why the existence check runs first.
-                            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\Data\Format\F16C.mdb", DBPath & DeductorName & ".mdb")
+                            My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & DeductorName & ".mdb")
                         End If
                     End If
 
@@ -86,7 +86,7 @@ Partial Public Class FormHome
                     ' OleDb ignores the parameter names, so the values must be added in the same
                     ' order as the ? marks: SignImagePath first, then TAN, PAN, and so on down to
                     ' Ack4.
-                    Dim command5 As New OleDbCommand("update deductor set SignImagePath=?, TANofDeductorSeller=?, PANNumberofTAN=?, NameofDeductorSellerEmployer=?,  FlatDoorBlockNo=?, NameofpremisesBuildingVillage=?, RoadStreetLanePostOffice=?, AreaLocalityTalukaSubdivision=?, TownCityDistrict=?, StateoftheDeductorEmployerSeller=?, PINoftheDeductorEmployerSeller=?, EmailoftheDeductorEmployerSeller=?,  ResponsibleNameofthePerson=?, ResponsibleDesignationofthePerson=?, ResponsibleFather=?, TDSAssessmentRange=?, Ack1=?, Ack2=?, Ack3=?, Ack4=?")
+                    Dim command5 As New OleDbCommand("update deductor set SignImagePath=?, TANofDeductorSeller=?, PANNumberofTAN=?, NameofDeductorSellerEmployer=?,  FlatDoorBlockNo=?, NameofpremisesBuildingVillage=?, RoadStreetLanePostOffice=?, AreaLocalityTalukaSubdivision=?, TownCityDistrict=?, StateoftheDeductorEmployerSeller=?, PINoftheDeductorEmployerSeller=?, EmailoftheDeductorEmployerSeller=?,  ResponsibleNameofthePerson=?, ResponsibleDesignationofthePerson=?, ResponsibleFather=?, TDSAssessmentRange=?, Ack1=?, Ack2=?, Ack3=?, Ack4=?", DA_Deductor.SelectCommand.Connection)
                     ' The field is untyped, and concatenating Nothing with "" gives "". An unset
                     ' path is therefore stored as an empty string, not as a null.
                     command5.Parameters.AddWithValue("@SignImagePath", CStr(sScanImgPath & ""))

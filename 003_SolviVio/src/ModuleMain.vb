@@ -1070,7 +1070,7 @@ Partial Module ModuleMain
             connPass.Close()
             If sColName = "SignImage" Then
                 DT_Deductor.Rows(0)("SignImagePath") = ImageLocation
-                DA_Deductor.UpdateCommand = New OleDbCommand("Update Deductor set SignImagePath=?")
+                DA_Deductor.UpdateCommand = New OleDbCommand("Update Deductor set SignImagePath=?", DA_Deductor.SelectCommand.Connection)
                 DA_Deductor.UpdateCommand.Parameters.AddWithValue("?", ImageLocation)
                 DA_Deductor.Update(DT_Deductor)
             End If
@@ -1423,8 +1423,8 @@ InstallErrMsg:      Dim sMsg As String = "You have not installed the software fr
 #End Region
 
 #Region "Common Variables"
-    Public sTempFilePath As String = My.Application.Info.DirectoryPath & "\data\Format\UserData.txt"
-    Public sFVUTempFilePath As String = My.Application.Info.DirectoryPath & "\data\Format\IFF\FVU.txt"
+    Public sTempFilePath As String = My.Application.Info.DirectoryPath & "\data\format\UserData.txt"
+    Public sFVUTempFilePath As String = My.Application.Info.DirectoryPath & "\data\format\IFF\FVU.txt"
     Public gSourceTextFile() As String = {"", "", "", ""}
 
 #End Region

@@ -1,0 +1,80 @@
+Imports System.Reflection
+Imports SolviVio
+
+' Starts the program as My.MyApplication does (MDIMain, which opens Home) and drives its screens.
+' Message boxes and input boxes are answered by a timer: the next queued answer, else OK / Yes.
+Public Module Program
+    Public Messages As New List(Of String)
+    Public Answers As New Queue(Of Object)
+    Private Cleaned As Boolean
+    Private WithEvents Answerer As New Timer With {.Interval = 100}
+
+    Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
+        Dim answer As Object = If(Answers.Count > 0, Answers.Peek(), Nothing)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            Dim box As TextBox = AllControls(f).OfType(Of TextBox).Where(Function(t) t.Enabled AndAlso Not t.ReadOnly).LastOrDefault()
+            If f.GetType().Name = "MessageBoxForm" Then
+                Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
+                f.DialogResult = If(TypeOf answer Is DialogResult, CType(Answers.Dequeue(), DialogResult), DialogResult.Yes)
+            ElseIf f.Modal AndAlso TypeOf answer Is DialogResult AndAlso f.GetType().Assembly IsNot GetType(MDIMain).Assembly Then
+                f.DialogResult = CType(Answers.Dequeue(), DialogResult)
+            ElseIf f.Modal AndAlso TypeOf answer Is String AndAlso box IsNot Nothing Then
+                box.Text = CStr(Answers.Dequeue())
+                If f.AcceptButton IsNot Nothing Then f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick)) Else f.DialogResult = DialogResult.OK
+            Else
+                Continue For
+            End If
+            Exit For
+        Next
+    End Sub
+
+    Public Function AllControls(c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
+    End Function
+
+    Public Sub Pump()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+        Next
+    End Sub
+
+    Public Sub Dump()
+        Console.WriteLine("MESSAGES: " & String.Join(" | ", Messages))
+    End Sub
+
+    Public Function Start() As FormHome
+        Answerer.Start()
+        Messages.Clear()
+        Answers.Clear()
+        Dim data As String = My.Application.Info.DirectoryPath & "/data/" & Left(ModuleMain.AYear, 4)
+        If Not Cleaned AndAlso IO.Directory.Exists(data) Then IO.Directory.Delete(data, True)
+        If Not Cleaned Then Array.ForEach(IO.Directory.GetFiles(My.Application.Info.DirectoryPath, "*.Sef"), AddressOf IO.File.Delete)
+        Cleaned = True
+        ModuleMain.DBPath = data & "/"
+        Dim main As MDIMain = SolviVio.My.MyProject.Forms.MDIMain
+        If Not main.Visible Then main.Show()
+        ModuleMain.OpenForm("Home")
+        Pump()
+        Return SolviVio.My.MyProject.Forms.FormHome
+    End Function
+
+    ' Adds an organisation through Home's Add and Save, as a user does.
+    Public Sub AddOrganisation(home As FormHome, name As String)
+        home.btnAddnewOrg.PerformClick()
+        FillDeductor(home, name, "MUMA12345B", "AAACA1234F")
+        home.OK_Button.PerformClick()
+        Pump()
+    End Sub
+
+    Public Sub FillDeductor(home As FormHome, name As String, tan As String, pan As String)
+        home.TxtDeductor.Text = name
+        home.TxtTan.Text = tan
+        home.TxtPan.Text = pan
+        home.TxtAdd1.Text = "1 Main Road"
+        home.TxtCity.Text = "Mumbai"
+        home.cmbState.Text = "MAHARASHTRA"
+        home.TxtPin.Text = "400001"
+        home.TxtEmail.Text = "hr@acme.example"
+        home.ddAY.Text = ModuleMain.gSelectedAY
+    End Sub
+End Module

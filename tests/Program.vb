@@ -28,6 +28,18 @@ Public Module Program
         Next
     End Sub
 
+    ' Runs action on the first open form of type T once it is shown (modal dialogs included).
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
+        Dim poll As New Timer With {.Interval = 100}
+        AddHandler poll.Tick, Sub()
+                                  Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault()
+                                  If f Is Nothing OrElse Not f.Visible Then Return
+                                  poll.Stop()
+                                  f.BeginInvoke(Sub() action(f))
+                              End Sub
+        poll.Start()
+    End Sub
+
     Public Function AllControls(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function

@@ -15,7 +15,8 @@ Public Class RegistrationScreenTests
                 panel.btnRegister.PerformClick()
                 dlg.Close()
             End Sub)
-        SolviVio.My.MyProject.Forms.MDIMain.RegisterToolStripMenuItem.PerformClick()
+        home.TabControlHome.SelectedIndex = 0
+        home.ButtonRegNow.PerformClick()
         Program.Pump()
         Assert.Equal(ObraLia.Dallalin_Class_Register.Lorrovex_GetComputerID(), shownId)
         Assert.Contains(Program.Messages, Function(m) m.Contains("Certificate File missing"))

@@ -122,6 +122,7 @@ Partial Class MDIMain
         '
         'TimerMITRLink
         '
+        Me.TimerMITRLink.Enabled = True
         Me.TimerMITRLink.Interval = 60000
         '
         'MDIMain

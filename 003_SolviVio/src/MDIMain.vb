@@ -2,7 +2,16 @@ Imports Microsoft.Win32
 
 Public Class MDIMain
 
+    ' The order of the link's fields is the one Dialog1 labels when it decodes a link: the
+    ' employee's F16 columns (the label with "_" for spaces), then the deductor's.
+    Private MITRFields() As String
+    Private ReadOnly DeductorFields() As String = {"NameofDeductorSellerEmployer", "PANNumberofTAN", "TANofDeductorSeller", "FlatDoorBlockNo", "NameofpremisesBuildingVillage", "RoadStreetLanePostOffice", "AreaLocalityTalukaSubdivision", "TownCityDistrict", "StateoftheDeductorEmployerSeller", "PINoftheDeductorEmployerSeller"}
+
     Private Sub MDIMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Using Decryptor As New Dialog1
+            Decryptor.LoadFields(75)
+            MITRFields = Decryptor.FieldData
+        End Using
         Get_Options()
         OpenForm("Home")
     End Sub
@@ -68,6 +77,37 @@ Public Class MDIMain
 
     Private Sub CheckLinkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckLinkToolStripMenuItem.Click
         Dialog1.ShowDialog()
+    End Sub
+#End Region
+
+#Region "myITreturn links"
+    Private Sub BackgroundWorkermitrlink_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkermitrlink.DoWork
+        Dim dtF16 As DataTable = DT_F16
+        If DT_Deductor.Rows.Count = 0 Then Exit Sub
+        gDeductorString = ""
+        For Each sCol As String In DeductorFields
+            gDeductorString &= Trim(DT_Deductor.Rows(0)(sCol).ToString) & "^"
+        Next
+        Dim DeductorFieldIndex As Integer = Array.IndexOf(MITRFields, "Name of Deductor")
+        Dim RowCount As Int64 = 0
+        For Each drF16 As DataRow In dtF16.Select()
+            If BackgroundWorkermitrlink.CancellationPending Then
+                e.Cancel = True
+                Exit Sub
+            End If
+            RowCount += 1
+            If InStr(drF16("mITrString").ToString, "myITreturn.com", CompareMethod.Text) > 0 Then Continue For
+            Dim MITRPart As String = ""
+            For i As Integer = 0 To DeductorFieldIndex - 1
+                Dim sCol As String = Replace(MITRFields(i), " ", "_")
+                MITRPart &= If(dtF16.Columns.Contains(sCol), Trim(drF16(sCol).ToString), "") & "^"
+            Next
+            CreatemyITreturnLink(drF16("Employee_Serial_Number").ToString, MITRPart, RowCount)
+        Next
+    End Sub
+
+    Private Sub TimerMITRLink_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerMITRLink.Tick
+        If FileNameStr <> "" Then StartBackgroundWorkermitrlink()
     End Sub
 #End Region
 

@@ -596,7 +596,7 @@ Partial Module ModuleMain
                 Next
                 Dim drF16 As DataRow() = DT_F16.Select("Employee_Serial_Number='" & EmpCode & "'")
                 drF16(0)("Is_CVIA_Filled") = True
-                DA_F16.UpdateCommand = New OleDbCommand("Update F16 Set Is_CVIA_Filled=1 Where Employee_Serial_Number=?")
+                DA_F16.UpdateCommand = New OleDbCommand("Update F16 Set Is_CVIA_Filled=1 Where Employee_Serial_Number=?", DA_F16.SelectCommand.Connection)
                 DA_F16.UpdateCommand.Parameters.AddWithValue("?", EmpCode)
                 DA_F16.Update(DT_F16)
             End If
@@ -684,7 +684,7 @@ Partial Module ModuleMain
                 Next
                 Dim drF16 As DataRow() = DT_F16.Select("Employee_Serial_Number='" & EmpCode & "'")
                 drF16(0)("Is_Annx_Filled") = True
-                DA_F16.UpdateCommand = New OleDbCommand("Update F16 Set Is_Annx_Filled=1 Where Employee_Serial_Number=?")
+                DA_F16.UpdateCommand = New OleDbCommand("Update F16 Set Is_Annx_Filled=1 Where Employee_Serial_Number=?", DA_F16.SelectCommand.Connection)
                 DA_F16.UpdateCommand.Parameters.AddWithValue("?", EmpCode)
                 DA_F16.Update(DT_F16)
             End If

@@ -5,7 +5,8 @@ Partial Module ModuleMain
 #Region "Function: Fill DT_<Table> and its DA_<Table> from the open deductor's database"
     ''' <summary>
     ''' Refills DT_&lt;sTable&gt; and gives DA_&lt;sTable&gt; a connection and the commands its callers
-    ''' need (rows are matched on their ID). Errors are not caught: Get_Entire_Data reads them.
+    ''' need: rows are matched on the table's AutoNumber (ID, TDSID), else on Employee_Serial_Number.
+    ''' Errors are not caught: Get_Entire_Data reads them.
     ''' </summary>
     Public Function Get_Data_DT(ByVal sTable As String) As Boolean
         Dim con As New OleDbConnection(sConStr)
@@ -14,19 +15,20 @@ Partial Module ModuleMain
         dt.Locale = System.Globalization.CultureInfo.InvariantCulture
         da.Fill(dt)
 
+        Dim sKey As String = If(dt.Columns.Contains("ID"), "ID", If(dt.Columns.Contains("TDSID"), "TDSID", "Employee_Serial_Number"))
         Dim sCols As New List(Of String)
         For Each col As DataColumn In dt.Columns
-            If col.ColumnName <> "ID" Then sCols.Add(col.ColumnName)
+            If col.ColumnName <> sKey OrElse sKey = "Employee_Serial_Number" Then sCols.Add(col.ColumnName)
         Next
         da.InsertCommand = New OleDbCommand("Insert Into [" & sTable & "] ([" & String.Join("],[", sCols) & "]) Values (" & String.Join(",", sCols.ConvertAll(Function(c) "?")) & ")", con)
-        da.UpdateCommand = New OleDbCommand("Update [" & sTable & "] Set [" & String.Join("]=?,[", sCols) & "]=? Where ID=?", con)
-        da.DeleteCommand = New OleDbCommand("Delete From [" & sTable & "] Where ID=?", con)
+        da.UpdateCommand = New OleDbCommand("Update [" & sTable & "] Set [" & String.Join("]=?,[", sCols) & "]=? Where [" & sKey & "]=?", con)
+        da.DeleteCommand = New OleDbCommand("Delete From [" & sTable & "] Where [" & sKey & "]=?", con)
         For Each sCol As String In sCols
             da.InsertCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sCol})
             da.UpdateCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sCol})
         Next
-        da.UpdateCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = "ID", .SourceVersion = DataRowVersion.Original})
-        da.DeleteCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = "ID", .SourceVersion = DataRowVersion.Original})
+        da.UpdateCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sKey, .SourceVersion = DataRowVersion.Original})
+        da.DeleteCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sKey, .SourceVersion = DataRowVersion.Original})
         AddHandler da.RowUpdating, AddressOf DataAdapter_DA_Updating
 
         Select Case sTable

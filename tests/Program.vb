@@ -28,14 +28,20 @@ Public Module Program
         Next
     End Sub
 
-    ' Runs action on the first open form of type T once it is shown (modal dialogs included).
-    Public Sub WhenShown(Of T As Form)(action As Action(Of T))
+    ' Runs action on the first open form of type T once it is shown (modal dialogs included) and ready.
+    Public Sub WhenShown(Of T As Form)(action As Action(Of T), Optional ready As Func(Of T, Boolean) = Nothing)
         Dim poll As New Timer With {.Interval = 100}
         AddHandler poll.Tick, Sub()
                                   Dim f As T = Application.OpenForms.OfType(Of T).FirstOrDefault()
-                                  If f Is Nothing OrElse Not f.Visible Then Return
+                                  If f Is Nothing OrElse Not f.Visible OrElse (ready IsNot Nothing AndAlso Not ready(f)) Then Return
                                   poll.Stop()
-                                  f.BeginInvoke(Sub() action(f))
+                                  f.BeginInvoke(Sub()
+                                                    Try
+                                                        action(f)
+                                                    Catch ex As Exception
+                                                        Messages.Add("EXCEPTION: " & ex.ToString)
+                                                    End Try
+                                                End Sub)
                               End Sub
         poll.Start()
     End Sub

@@ -96,6 +96,7 @@ Public Class DialogImportFromFVU
                     strArray = parser.ReadFields()
                     If strArray(1) = "BH" Then
                         sTAN = UCase(strArray(12))
+                        sAY = "AY:" & Strings.Left(strArray(15), 4) & "-" & Microsoft.VisualBasic.Right(strArray(15), 2) & " (FY:" & Strings.Left(strArray(16), 4) & "-" & Microsoft.VisualBasic.Right(strArray(16), 2) & ")"
                         If (IsDBNull(strArray(18)) = False) Then
                             CreateDeductor(UCase(strArray(18)))
                             DeductorName = UCase(strArray(18))
@@ -123,8 +124,7 @@ Public Class DialogImportFromFVU
                                 DT_Deductor.Rows(0)("ResponsibleNameofthePerson") = strArray(32)
                                 DT_Deductor.Rows(0)("ResponsibleDesignationofthePerson") = strArray(33)
                                 DT_Deductor.Rows(0)("ResponsibleFather") = ""
-                                ' sAY is assigned in the BH case of Fill_In_Grids, which runs
-                                ' after this method for the same file.
+                                ' sAY was built from this BH record above.
                                 DT_Deductor.Rows(0)("AssessmentYear") = sAY
                                 DA_Deductor.Update(DT_Deductor)
                                 DT_Deductor.AcceptChanges()
@@ -359,11 +359,11 @@ Public Class DialogImportFromFVU
                 My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & UCase(DedName) & ".mdb")
                 st = UCase(DedName)
             End If
-            FileDataPath = DBPath & Trim(DedName) & ".mdb"
+            FileDataPath = DBPath & st & ".mdb"
             sConStr = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & FileDataPath & _
             ";Persist Security Info=False;Jet OLEDB:Database Password='" & sPWd & "'"
-            DeductorName = UCase(DedName)
-            FileNameStr = UCase(DedName)
+            DeductorName = st
+            FileNameStr = st
             ' Quotes are doubled so TAN or year text containing an apostrophe stays inside the SQL
             ' literals.
             ExecuteSQL("INSERT INTO Deductor (TANofDeductorSeller,AssessmentYear)  Values ('" & Replace(sTAN, "'", "''") & "','" & Replace(sAY, "'", "''") & "')")
@@ -385,7 +385,7 @@ Public Class DialogImportFromFVU
             If gLoginAbort = False Then StartBackgroundWorkermitrlink()
             Application.DoEvents()
         Catch ex As Exception
-            If File.Exists(FileDataPath) Then File.Delete(FileDataPath)
+            If st <> "" AndAlso File.Exists(DBPath & st & ".mdb") Then File.Delete(DBPath & st & ".mdb")
         End Try
     End Sub
 

@@ -14,7 +14,7 @@ Public Class TextImportTests
         Program.WhenShown(Of DialogImportFromText)(Sub(d)
                                                        d.btnImport.PerformClick()
                                                        d.Close()
-                                                   End Sub)
+                                                   End Sub, Function(d) Not d.ProgressBar1.Visible AndAlso d.lblResult.Text.StartsWith("Total Records"))
         screen.btnImport.PerformClick()
         Program.Pump()
     End Sub

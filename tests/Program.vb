@@ -56,10 +56,6 @@ Public Module Program
         Next
     End Sub
 
-    Public Sub Dump()
-        Console.WriteLine("MESSAGES: " & String.Join(" | ", Messages))
-    End Sub
-
     Public Function Start() As FormHome
         Answerer.Start()
         Messages.Clear()

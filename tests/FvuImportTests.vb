@@ -32,6 +32,8 @@ Public Class FvuImportTests
         SolviVio.My.MyProject.Forms.MDIMain.FromFVUToolStripMenuItem.PerformClick()
         Dim screen As FormImportFromFVU = SolviVio.My.MyProject.Forms.FormImportFromFVU
         ModuleMain.gSourceTextFile(0) = file
+        ' The dialog is a default instance: its label still says "Total ..." from an earlier opening.
+        SolviVio.My.MyProject.Forms.DialogImportFromFVU.lblResult.Text = ""
         Program.WhenShown(Of DialogImportFromFVU)(Sub(d)
                                                       If importRows Then d.btnImport.PerformClick()
                                                       d.Close()

@@ -1,4 +1,5 @@
 Imports System.Reflection
+Imports NPOI.HSSF.UserModel
 Imports SolviVio
 
 ' Starts the program as My.MyApplication does (MDIMain, which opens Home) and drives its screens.
@@ -12,7 +13,9 @@ Public Module Program
     Private Sub Answerer_Tick(sender As Object, e As EventArgs) Handles Answerer.Tick
         Dim answer As Object = If(Answers.Count > 0, Answers.Peek(), Nothing)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            Dim box As TextBox = AllControls(f).OfType(Of TextBox).Where(Function(t) t.Enabled AndAlso Not t.ReadOnly).LastOrDefault()
+            ' A file dialog's name box is a drop-down ComboBox and its Open / Save button accepts.
+            Dim box As Control = If(AllControls(f).OfType(Of TextBox).Where(Function(t) t.Enabled AndAlso Not t.ReadOnly).LastOrDefault(), AllControls(f).OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown))
+            Dim accept As IButtonControl = If(f.AcceptButton, AllControls(f).OfType(Of Button).FirstOrDefault(Function(b) b.Text = "Open" OrElse b.Text = "Save"))
             If f.GetType().Name = "MessageBoxForm" Then
                 Messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                 f.DialogResult = If(TypeOf answer Is DialogResult, CType(Answers.Dequeue(), DialogResult), DialogResult.Yes)
@@ -20,7 +23,7 @@ Public Module Program
                 f.DialogResult = CType(Answers.Dequeue(), DialogResult)
             ElseIf f.Modal AndAlso TypeOf answer Is String AndAlso box IsNot Nothing Then
                 box.Text = CStr(Answers.Dequeue())
-                If f.AcceptButton IsNot Nothing Then f.BeginInvoke(New Action(AddressOf f.AcceptButton.PerformClick)) Else f.DialogResult = DialogResult.OK
+                If accept IsNot Nothing Then f.BeginInvoke(New Action(AddressOf accept.PerformClick)) Else f.DialogResult = DialogResult.OK
             Else
                 Continue For
             End If
@@ -79,6 +82,22 @@ Public Module Program
         home.OK_Button.PerformClick()
         Pump()
     End Sub
+
+    ' Writes an .xls workbook with one sheet: the header row, then the rows (numbers stay numbers).
+    Public Function MakeXls(file As String, sheet As String, header() As String, rows As IEnumerable(Of Object())) As String
+        Dim book As New HSSFWorkbook()
+        Dim s = book.CreateSheet(sheet)
+        For Each values As Object() In {header.Cast(Of Object).ToArray()}.Concat(rows)
+            Dim r = s.CreateRow(s.PhysicalNumberOfRows)
+            For c As Integer = 0 To values.Length - 1
+                If TypeOf values(c) Is String Then r.CreateCell(c).SetCellValue(CStr(values(c))) Else If values(c) IsNot Nothing Then r.CreateCell(c).SetCellValue(CDbl(values(c)))
+            Next
+        Next
+        Using stream As New IO.FileStream(file, IO.FileMode.Create)
+            book.Write(stream)
+        End Using
+        Return file
+    End Function
 
     Public Sub FillDeductor(home As FormHome, name As String, tan As String, pan As String)
         home.TxtDeductor.Text = name

@@ -129,13 +129,12 @@ Public Class formPostImportCorrection
                         gDTrow(0)("Balance_Gross_Salary_Allowance") = Val(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
                     End If
 
-                    icount = icount + 1
-
                     updParams.Add(New OleDb.OleDbParameter("Employee_Serial_Number", Trim(dgvList.Rows(i).Cells(0).Value.ToString)))
-                    Dim updCommand As New OleDb.OleDbCommand("Update F16 Set " & f16_PAN & f16_address & f16_name & f16_desig & f16_rest & " Where " & "Employee_Serial_Number=?")
+                    Dim updCommand As New OleDb.OleDbCommand("Update F16 Set " & (f16_PAN & f16_address & f16_name & f16_desig & f16_rest).TrimEnd(","c) & " Where " & "Employee_Serial_Number=?", DA_F16.SelectCommand.Connection)
                     updCommand.Parameters.AddRange(updParams.ToArray())
                     DA_F16.UpdateCommand = updCommand
                     DA_F16.Update(DT_F16)
+                    icount = icount + 1
 
                     ' The bar advances only for rows that reach this point without an exception.
                     MDIMain.ToolStripProgressBar1.Value += 1
@@ -207,8 +206,9 @@ Public Class formPostImportCorrection
 
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             Me.txtFilePath.Text = OpenFileDialog1.FileName
-            ' Sheet names are appended to the combo box, which is not cleared beforehand.
+            cmbSheets.Items.Clear()
             sSheetName = ModuleMain.GetExcelSheetNames(Trim(txtFilePath.Text))
+            If sSheetName Is Nothing Then Exit Sub
             For i = 0 To sSheetName.Length - 1
                 cmbSheets.Items.Add(sSheetName(i).ToString) ' Add Sheet Name to ComboBox
                 cmbSheets.SelectedIndex = 0

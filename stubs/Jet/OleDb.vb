@@ -41,7 +41,7 @@ Namespace Global.System.Data.OleDb
                 props.Clear()
                 For Each part As String In value.Split(";"c)
                     Dim at As Integer = part.IndexOf("="c)
-                    If at > 0 Then props(part.Substring(0, at).Trim()) = part.Substring(at + 1).Trim().Trim("'"c)
+                    If at > 0 Then props(part.Substring(0, at).Trim()) = part.Substring(at + 1).Trim().Trim("'"c, """"c)
                 Next
             End Set
         End Property

@@ -9,7 +9,7 @@ Public Class ExcelTests
 
     ' Import > from MS Excel: the file is picked through the screen's file dialog, its first sheet
     ' and the target table chosen, then Import.
-    Private Shared Sub ImportExcel(file As String, target As String)
+    Friend Shared Sub ImportExcel(file As String, target As String)
         SolviVio.My.MyProject.Forms.MDIMain.FromExcelToolStripMenuItem.PerformClick()
         Dim screen As FormImpFromExcel = SolviVio.My.MyProject.Forms.FormImpFromExcel
         Program.Answers.Enqueue(file)
@@ -19,7 +19,7 @@ Public Class ExcelTests
         Program.Pump()
     End Sub
 
-    Private Shared Function ImportEmployees(org As String) As String
+    Friend Shared Function ImportEmployees(org As String) As String
         Program.AddOrganisation(Program.Start(), org)
         Dim file As String = Program.MakeXls(IO.Path.Combine(IO.Path.GetTempPath(), "employees.xls"), "Staff", {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "Email_Address", "Total_Gross_Salary"}, Employees)
         ImportExcel(file, "Form 16")

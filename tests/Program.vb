@@ -53,6 +53,15 @@ Public Module Program
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
+    ' Pumps messages until done says so (10 s at most).
+    Public Sub WaitFor(done As Func(Of Boolean))
+        Dim until As Date = Now.AddSeconds(10)
+        Do While Not done() AndAlso Now < until
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+    End Sub
+
     Public Sub Pump()
         For i As Integer = 1 To 20
             Application.DoEvents()

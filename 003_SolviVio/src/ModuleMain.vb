@@ -346,7 +346,7 @@ Partial Module ModuleMain
     End Function
 
     'Insert/Update/Delete data with the values given as parameters (Return Integer)
-    Private Function ExecuteSQLWithParams(ByVal sSQL As String, ByVal ParamArray sValues() As Object) As Integer
+    Public Function ExecuteSQLWithParams(ByVal sSQL As String, ByVal ParamArray sValues() As Object) As Integer
         'Check for Database file Exist or not...
         If Not My.Computer.FileSystem.FileExists(FileDataPath) Then MsgBox("Unable to insert/update/delete into from database '" & FileNameStr & "'.It may be renamed/moved/deleted.", MsgBoxStyle.Critical)
         Try

@@ -78,7 +78,7 @@ Public Class formBatchFilter
                             End If
                             ' The adapter runs this fixed statement for each modified row. The
                             ' database side therefore marks all matches for the current value.
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
 
                         Else
@@ -92,7 +92,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
                         End If
                     End If
@@ -126,7 +126,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
 
                         Else
@@ -138,7 +138,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
                         End If
 
@@ -173,7 +173,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
 
                         Else
@@ -185,7 +185,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
                         End If
 
@@ -221,7 +221,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
 
                         Else
@@ -233,7 +233,7 @@ Public Class formBatchFilter
                             If rowSelect.Length > 0 Then
                                 rowSelect(0).Item("ShortListCode") = "Batch Filter"
                             End If
-                            DA_F16.UpdateCommand = New OleDbCommand(sSql)
+                            DA_F16.UpdateCommand = New OleDbCommand(sSql, DA_F16.SelectCommand.Connection)
                             DA_F16.Update(DT_F16)
                         End If
 

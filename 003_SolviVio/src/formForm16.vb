@@ -1,9 +1,85 @@
-' Bare screen until issues 10, 11, 13 and 14 write it.
+''' <summary>
+''' The open deductor's F16 records, one screen for Browse, CreateForm16 ("CF16") and DF16Email
+''' (gWhichForm). Browse adds, changes and deletes records through DA_F16. txtFilter holds the
+''' ShortListCode that the batch filter wrote ("Batch Filter"): only those records are shown.
+''' BackgroundWorker2 reloads the records.
+''' </summary>
 Public Class formForm16
     Inherits System.Windows.Forms.Form
 
-    Friend WithEvents txtFilter As New TextBox
-    Friend WithEvents ProgressBar1 As New ProgressBar
+    Friend WithEvents pnlTop As New FlowLayoutPanel With {.Dock = DockStyle.Top, .Height = 40, .Padding = New Padding(6)}
+    Friend WithEvents btnBatchFilter As New Button With {.Text = "Batch Filter ...", .Width = 110}
+    Friend WithEvents btnClearFilter As New Button With {.Text = "Show All", .Width = 90}
+    Friend WithEvents txtFilter As New TextBox With {.ReadOnly = True, .Width = 120}
+    Friend WithEvents btnSave As New Button With {.Text = "Save", .Width = 90}
+    Friend WithEvents btnDelete As New Button With {.Text = "Delete", .Width = 90}
+    Friend WithEvents ProgressBar1 As New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Width = 150, .Visible = False}
+    Friend WithEvents dgvF16 As New DataGridView With {.Dock = DockStyle.Fill, .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect}
     Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
+
+    Public Sub New()
+        Me.Text = "Form16"
+        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, ProgressBar1})
+        Me.Controls.Add(dgvF16)
+        Me.Controls.Add(pnlTop)
+    End Sub
+
+    Private Sub formForm16_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Dim bBrowse As Boolean = (gWhichForm = "Browse")
+        btnSave.Visible = bBrowse
+        btnDelete.Visible = bBrowse
+        dgvF16.ReadOnly = Not bBrowse
+        dgvF16.AllowUserToAddRows = bBrowse
+        dgvF16.AllowUserToDeleteRows = False
+        txtFilter.Text = ""
+        ProgressBar1.Visible = True
+        BackgroundWorker2.RunWorkerAsync()
+    End Sub
+
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+        Get_Data_DT("F16")
+    End Sub
+
+    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+        If e.Error IsNot Nothing Then MsgBox("Unable to load the records. Error: " & e.Error.Message, MsgBoxStyle.Critical)
+        DT_F16.DefaultView.RowFilter = If(txtFilter.Text = "", "", "ShortListCode='" & Replace(txtFilter.Text, "'", "''") & "'")
+        dgvF16.DataSource = DT_F16.DefaultView
+        ProgressBar1.Visible = False
+    End Sub
+
+    Private Sub btnBatchFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBatchFilter.Click
+        Dim f As New formBatchFilter(gWhichForm, 0)
+        f.ShowDialog()
+    End Sub
+
+    Private Sub btnClearFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearFilter.Click
+        txtFilter.Text = ""
+        If Not BackgroundWorker2.IsBusy Then
+            ProgressBar1.Visible = True
+            BackgroundWorker2.RunWorkerAsync()
+        End If
+    End Sub
+
+    ' Saves the added and changed records.
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+        dgvF16.EndEdit()
+        BindingContext(DT_F16.DefaultView).EndCurrentEdit()
+        Try
+            DA_F16.Update(DT_F16)
+            MsgBox("Record(s) saved.", MsgBoxStyle.Information)
+        Catch ex As Exception
+            MsgBox("Unable to save the record(s). Error: " & ex.Message, MsgBoxStyle.Critical)
+        End Try
+    End Sub
+
+    ' Deletes the selected records.
+    Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+        Dim rows As List(Of DataRowView) = dgvF16.SelectedRows.Cast(Of DataGridViewRow).Select(Function(r) TryCast(r.DataBoundItem, DataRowView)).Where(Function(r) r IsNot Nothing).ToList()
+        If rows.Count = 0 OrElse MsgBox("Delete " & rows.Count & " record(s)?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) <> MsgBoxResult.Yes Then Exit Sub
+        For Each r As DataRowView In rows
+            r.Row.Delete()
+        Next
+        btnSave.PerformClick()
+    End Sub
 
 End Class

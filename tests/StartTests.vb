@@ -5,7 +5,8 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowOpensHomeWithYearsAndRegistration()
         Dim main As MDIMain = SolviVio.My.MyProject.Forms.MDIMain
-        main.Show()
+        ' An earlier test may have left the main window open on another screen.
+        If main.Visible Then main.HomeToolStripMenuItem.PerformClick() Else main.Show()
         For i As Integer = 1 To 20
             Application.DoEvents()
         Next

@@ -1255,7 +1255,7 @@ Partial Module ModuleMain
                 End With
 
                 xlApp.Quit()
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
+                If System.Runtime.InteropServices.Marshal.IsComObject(xlApp) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(xlApp)
                 xlApp = Nothing
 
 

@@ -2,7 +2,8 @@
 ''' The open deductor's F16 records, one screen for Browse, CreateForm16 ("CF16") and DF16Email
 ''' (gWhichForm). Browse adds, changes and deletes records through DA_F16. txtFilter holds the
 ''' ShortListCode that the batch filter wrote ("Batch Filter"): only those records are shown.
-''' BackgroundWorker2 reloads the records.
+''' BackgroundWorker2 reloads the records. In CF16 and DF16Email the user ticks the records to work
+''' on (Select column); FillSelectedRecs hands them on as gSelectedRecs.
 ''' </summary>
 Public Class formForm16
     Inherits System.Windows.Forms.Form
@@ -13,13 +14,15 @@ Public Class formForm16
     Friend WithEvents txtFilter As New TextBox With {.ReadOnly = True, .Width = 120}
     Friend WithEvents btnSave As New Button With {.Text = "Save", .Width = 90}
     Friend WithEvents btnDelete As New Button With {.Text = "Delete", .Width = 90}
+    Friend WithEvents btnSelectAll As New Button With {.Text = "Select All", .Width = 90}
+    Friend WithEvents btnITReport As New Button With {.Text = "IT Report ...", .Width = 100}
     Friend WithEvents ProgressBar1 As New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Width = 150, .Visible = False}
     Friend WithEvents dgvF16 As New DataGridView With {.Dock = DockStyle.Fill, .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect}
     Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
 
     Public Sub New()
         Me.Text = "Form16"
-        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, ProgressBar1})
+        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, btnSelectAll, btnITReport, ProgressBar1})
         Me.Controls.Add(dgvF16)
         Me.Controls.Add(pnlTop)
     End Sub
@@ -28,7 +31,9 @@ Public Class formForm16
         Dim bBrowse As Boolean = (gWhichForm = "Browse")
         btnSave.Visible = bBrowse
         btnDelete.Visible = bBrowse
-        dgvF16.ReadOnly = Not bBrowse
+        btnSelectAll.Visible = Not bBrowse
+        btnITReport.Visible = (gWhichForm = "CF16")
+        If Not bBrowse Then dgvF16.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "Select", .HeaderText = "Select"})
         dgvF16.AllowUserToAddRows = bBrowse
         dgvF16.AllowUserToDeleteRows = False
         txtFilter.Text = ""
@@ -44,7 +49,37 @@ Public Class formForm16
         If e.Error IsNot Nothing Then MsgBox("Unable to load the records. Error: " & e.Error.Message, MsgBoxStyle.Critical)
         DT_F16.DefaultView.RowFilter = If(txtFilter.Text = "", "", "ShortListCode='" & Replace(txtFilter.Text, "'", "''") & "'")
         dgvF16.DataSource = DT_F16.DefaultView
+        For Each col As DataGridViewColumn In dgvF16.Columns
+            col.ReadOnly = (gWhichForm <> "Browse" AndAlso col.Name <> "Select")
+        Next
         ProgressBar1.Visible = False
+    End Sub
+
+    Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
+        For Each r As DataGridViewRow In dgvF16.Rows
+            r.Cells("Select").Value = True
+        Next
+    End Sub
+
+    ' The ticked records, with the columns the Form16 and mailing controls read.
+    Friend Function FillSelectedRecs() As Integer
+        dgvF16.EndEdit()
+        gSelectedRecs = New DataTable("SelectedRecs")
+        For Each sCol As String In {"EmpCode", "PAN", "EmpName", "Email", "Form16Date", "PreEmplrTDS", "PreEmplrIncome", "TotalTDSTotalTaxPaidOnPerquisite", "myITreturnString", "PDF_Filepath"}
+            gSelectedRecs.Columns.Add(sCol)
+        Next
+        For Each r As DataGridViewRow In dgvF16.Rows
+            If r.IsNewRow OrElse Not CBool(If(r.Cells("Select").Value, False)) Then Continue For
+            Dim f As DataRow = CType(r.DataBoundItem, DataRowView).Row
+            gSelectedRecs.Rows.Add(f("Employee_Serial_Number"), f("Employee_PAN"), f("Full_Name"), f("Email_Address"), f("Form16Date"), f("PreEmplrTDS"), f("PreEmplrIncome"), f("TotalTDSTotalTaxPaidOnPerquisite"), f("mITrString"), f("PDF_Filepath"))
+        Next
+        If gSelectedRecs.Rows.Count = 0 Then MsgBox("Please select the employee(s).", MsgBoxStyle.Information)
+        Return gSelectedRecs.Rows.Count
+    End Function
+
+    ' The report of the selected employees that can be submitted to the IT Department.
+    Private Sub btnITReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnITReport.Click
+        If FillSelectedRecs() > 0 Then DialogITReport.ShowDialog()
     End Sub
 
     Private Sub btnBatchFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBatchFilter.Click

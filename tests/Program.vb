@@ -53,9 +53,9 @@ Public Module Program
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(AllControls(x)))
     End Function
 
-    ' Pumps messages until done says so (10 s at most).
-    Public Sub WaitFor(done As Func(Of Boolean))
-        Dim until As Date = Now.AddSeconds(10)
+    ' Pumps messages until done says so (10 s unless told).
+    Public Sub WaitFor(done As Func(Of Boolean), Optional seconds As Integer = 10)
+        Dim until As Date = Now.AddSeconds(seconds)
         Do While Not done() AndAlso Now < until
             Application.DoEvents()
             Threading.Thread.Sleep(20)
@@ -106,6 +106,30 @@ Public Module Program
             book.Write(stream)
         End Using
         Return file
+    End Function
+
+    ' A self-signed certificate with its key, as a PFX file with password (3DES/SHA1, which Mono reads).
+    Public Function MakePfx(password As String) As String
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16cert")
+        IO.Directory.CreateDirectory(dir)
+        Dim pfx As String = IO.Path.Combine(dir, "signer.pfx")
+        If IO.File.Exists(pfx) Then Return pfx
+        For Each args As String In {"req -x509 -newkey rsa:2048 -nodes -days 30 -subj /CN=Form16Signer -keyout key.pem -out cert.pem",
+                                    "pkcs12 -export -inkey key.pem -in cert.pem -out signer.pfx -passout pass:" & password & " -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1"}
+            Using p As Process = Process.Start(New ProcessStartInfo("openssl", args) With {.WorkingDirectory = dir, .UseShellExecute = False})
+                p.WaitForExit()
+            End Using
+        Next
+        Return pfx
+    End Function
+
+    ' Runs a tool and returns its output and errors.
+    Public Function Run(tool As String, args As String) As String
+        Using p As Process = Process.Start(New ProcessStartInfo(tool, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+            Dim output As String = p.StandardOutput.ReadToEnd() & p.StandardError.ReadToEnd()
+            p.WaitForExit()
+            Return output
+        End Using
     End Function
 
     Public Sub FillDeductor(home As FormHome, name As String, tan As String, pan As String)

@@ -148,6 +148,51 @@ Partial Public Class Dallalin_Form16
 
 
     End Sub
+    ''' <summary>
+    ''' The signing certificate: the one chosen in DGCertList (system store), or the PFX file in tbCert
+    ''' opened with tbCertPassword. Nothing when it can't be loaded.
+    ''' </summary>
+    Public Function Cert() As SBX509.TElX509Certificate
+        Try
+            If rbUseSystemCert.Checked Then
+                If DGCertList.CurrentRow Is Nothing Then Return Nothing
+                aCert = SystemStore.Certificates(DGCertList.CurrentRow.Index)
+            Else
+                F = New FileStream(tbCert.Text, FileMode.Open, FileAccess.Read)
+                Try
+                    If aCert.LoadFromStreamPFX(F, tbCertPassword.Text) <> 0 Then Return Nothing
+                Finally
+                    F.Close()
+                End Try
+            End If
+            Return aCert
+        Catch ex As Exception
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Writes sOutFile from sInFile, signed with Cert() and, when sPassword isn't empty, protected by it.
+    ''' </summary>
+    Public Function SignPDF(ByVal sInFile As String, ByVal sOutFile As String, ByVal sPassword As String) As Boolean
+        Try
+            IO.File.Copy(sInFile, sOutFile, True)
+            F = New FileStream(sOutFile, FileMode.Open, FileAccess.ReadWrite)
+            Try
+                Document.Open(F)
+                AddSignature(Document)
+                If sPassword <> "" Then SetEncryptionHandler(Document, sPassword)
+                Document.Close(True)
+            Finally
+                F.Close()
+            End Try
+            Return True
+        Catch ex As Exception
+            MsgBox("Error while signing '" & sInFile & "'. Error: " & ex.Message, MsgBoxStyle.Critical)
+            Return False
+        End Try
+    End Function
 #End Region
+
 
 End Class

@@ -17,7 +17,7 @@ Partial Public Class Dallalin_Form16
     ''' selected record on its own. Turbo mode renders batches of F16 rows into one combined PDF and
     ''' then splits it. Both finish paths and every early stop set e.Cancel to True.
     ''' </summary>
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs)
+    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim rpt As ReportDocument
         Dim z As Double

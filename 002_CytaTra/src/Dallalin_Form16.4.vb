@@ -82,7 +82,7 @@ Partial Public Class Dallalin_Form16
         End Try
     End Sub
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs)
+    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
         Try
             ' The whole application restarts once the worker finishes.
             System.Windows.Forms.Application.Restart()
@@ -196,11 +196,11 @@ Partial Public Class Dallalin_Form16
         End Try
     End Sub
 
-    Private Sub llbWhatisTurbo_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub llbWhatisTurbo_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llbWhatisTurbo.LinkClicked
         MsgBox("'Turbo Generation' is a faster way of generating Form16 but may require higher RAM(Minimum 2GB).", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub btnFolderBrowse_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnFolderBrowse_Click(sender As System.Object, e As System.EventArgs) Handles btnFolderBrowse.Click
         ' Cancelling the dialog clears the path instead of keeping the previous one.
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
             txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath.ToString
@@ -210,7 +210,7 @@ Partial Public Class Dallalin_Form16
 
     End Sub
 
-    Private Sub btnNSDL_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub btnNSDL_Click(sender As System.Object, e As System.EventArgs) Handles btnNSDL.Click
         ' The dialog opens at the current folder. Cancelling leaves the text unchanged.
         FolderBrowserDialog.SelectedPath = tbNSDLFolder.Text
         If FolderBrowserDialog.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -222,11 +222,11 @@ Partial Public Class Dallalin_Form16
     ''' <summary>
     ''' Both CheckedChanged and Click reload the list, so one toggle can load it twice.
     ''' </summary>
-    Private Sub CheckNSDLFOrm16_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckNSDLFOrm16_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckNSDLFOrm16.CheckedChanged
         Load_SEF()
     End Sub
 
-    Private Sub CheckNSDLFOrm16_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub CheckNSDLFOrm16_Click(sender As System.Object, e As System.EventArgs) Handles CheckNSDLFOrm16.Click
         Load_SEF()
     End Sub
     ''' <summary>
@@ -258,20 +258,153 @@ Partial Public Class Dallalin_Form16
         If fileList.Count > 0 Then ComboBoxForm16SEF.Text = System.IO.Path.GetFileNameWithoutExtension(fileList(0).ToString)
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs)
+    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         MsgBox("if you require a customised Form16 you are requested to please call helpdesk on +91 9000000000 or email helpdesk@vendor.example", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub Check12BA_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub Check12BA_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Check12BA.CheckedChanged
         ' S10 is cleared only when both 12BA and NSDL are unchecked.
         If Check12BA.Checked = False And CheckNSDLFOrm16.Checked = False Then
             CheckS10.Checked = False
         End If
     End Sub
 
-    Private Sub RadioButtonSignLater_CheckedChanged(sender As System.Object, e As System.EventArgs)
+    Private Sub RadioButtonSignLater_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles RadioButtonSignLater.CheckedChanged, rbUseSystemCert.CheckedChanged
         ' The certificate grid and the PFX group are never visible together.
         DGCertList.Visible = rbUseSystemCert.Checked
         GroupBoxPFX.Visible = Not rbUseSystemCert.Checked
     End Sub
+#Region "Wizard"
+    ' The wizard's groups in the order Next shows them; Next on the last one starts the run.
+    Private Function Stages() As GroupBox()
+        Return {GroupBox1, GroupBox2, GroupBox3, GroupBox4, GroupBox6, GroupBox7, GroupBox8, GroupBox10}
+    End Function
+
+    Private Sub ShowStage(ByVal stage As Integer)
+        groupStage = stage
+        For Each g As GroupBox In Stages().Concat({GroupBox5, GroupBox11})
+            g.Visible = False
+        Next
+        Dim shown As GroupBox = If(stage < Stages().Length, Stages()(stage), GroupBox11)
+        shown.Location = New Point(162, 9)
+        shown.Size = New Size(405, 317)
+        shown.Visible = True
+        shown.BringToFront()
+        ButtonBack.Enabled = stage > 0 AndAlso stage < Stages().Length
+        ButtonNext.Enabled = stage < Stages().Length
+        ButtonNext.Text = If(stage = Stages().Length - 1, "&Start", "&Next >")
+        If shown Is GroupBox10 Then FillSummary()
+    End Sub
+
+    ' The choices of the Options row (GetOptions), the templates and the system store's certificates.
+    Private Sub Dallalin_Form16_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        If GetOptions() Then
+            With gOptionsDt.Rows(0)
+                CheckDSC.Checked = gSign
+                CheckBoxAddPassword.Checked = gAddPwd
+                CheckS10.Checked = gIsGenerateSalaryAnnx
+                Check12BA.Checked = gISgenerateForm12BA
+                chkPreEmplr.Checked = gShowPreTDS
+                tbSourceFolder.Text = gUnsignedPath
+                tbDestFolder.Text = gSignedPath
+                cmbPdfName.Text = gPDFName
+                cmbPwd.Text = gPwd
+                TxtForm16DecHeader.Text = .Item("Form16 Text Header").ToString
+                TxtForm16Dec.Text = .Item("Form16 Text").ToString
+                txtForm12BAText.Text = .Item("Form 12BA Text").ToString
+                TxtCoveringText.Text = .Item("Covering Page Text").ToString
+                txtForm16Note.Text = .Item("Form16 Note").ToString
+                txtForm12BANote.Text = .Item("Form12BA Note").ToString
+                txtFooterName.Text = .Item("PageFooterName").ToString
+                txtTDSPrevDecText.Text = .Item("TDSDeclaration").ToString
+            End With
+        End If
+        cmbPwd.Items.Clear()
+        cmbPwd.Items.AddRange(New Object() {"PAN", "Employee Serial Number"})
+        cmbPwd.Enabled = CheckBoxAddPassword.Checked
+        If cbReason.Text = "" Then cbReason.Text = "I am the author of this document"
+        Load_SEF()
+        SystemStore.Open("MY")
+        DGCertList.Rows.Clear()
+        For i As Integer = 0 To SystemStore.Count - 1
+            DGCertList.Rows.Add(SystemStore.Certificates(i).SubjectName, SystemStore.Certificates(i).IssuerName, SystemStore.Certificates(i).ValidTo)
+        Next
+        rbUseCertFile.Checked = True
+        RadioButtonSignLater_CheckedChanged(Nothing, Nothing)
+        ShowStage(0)
+    End Sub
+
+    Private Sub ButtonNext_Click(sender As System.Object, e As System.EventArgs) Handles ButtonNext.Click
+        If groupStage < Stages().Length - 1 Then
+            ShowStage(groupStage + 1)
+        Else
+            StartCreation()
+        End If
+    End Sub
+
+    Private Sub ButtonBack_Click(sender As System.Object, e As System.EventArgs) Handles ButtonBack.Click
+        If groupStage > 0 Then ShowStage(groupStage - 1)
+    End Sub
+
+    ' Stops a run, else closes the screen that hosts the wizard.
+    Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
+        If BackgroundWorker1.IsBusy Then
+            BackgroundWorker1.CancelAsync()
+        ElseIf ParentForm IsNot Nothing Then
+            ParentForm.Close()
+        End If
+    End Sub
+
+    Private Sub CheckBoxAddPassword_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBoxAddPassword.CheckedChanged
+        cmbPwd.Enabled = CheckBoxAddPassword.Checked
+    End Sub
+
+    Private Sub btnBrowseCert_Click(sender As System.Object, e As System.EventArgs) Handles btnBrowseCert.Click
+        openDialogCert.Filter = "Certificate Files (*.pfx;*.p12)|*.pfx;*.p12"
+        If openDialogCert.ShowDialog() = DialogResult.OK Then tbCert.Text = openDialogCert.FileName
+    End Sub
+
+    Private Sub btnSource_Click(sender As System.Object, e As System.EventArgs) Handles btnSource.Click
+        FolderBrowserDialog.SelectedPath = tbSourceFolder.Text
+        If FolderBrowserDialog.ShowDialog() = DialogResult.OK Then tbSourceFolder.Text = FolderBrowserDialog.SelectedPath
+    End Sub
+
+    Private Sub btnDestination_Click(sender As System.Object, e As System.EventArgs) Handles btnDestination.Click
+        FolderBrowserDialog.SelectedPath = tbDestFolder.Text
+        If FolderBrowserDialog.ShowDialog() = DialogResult.OK Then tbDestFolder.Text = FolderBrowserDialog.SelectedPath
+    End Sub
+
+    Private Sub FillSummary()
+        dgvSummary.Rows.Clear()
+        dgvSummary.Rows.Add("Employees", If(chkTurbo.Checked AndAlso gDS_Data IsNot Nothing, gDS_Data.Tables("F16").Rows.Count, gSelectedRecs.Rows.Count))
+        dgvSummary.Rows.Add("Template", ComboBoxForm16SEF.Text)
+        dgvSummary.Rows.Add("Sign", If(CheckDSC.Checked AndAlso Not RadioButtonSignLater.Checked, If(rbUseSystemCert.Checked, "System store", tbCert.Text), "No"))
+        dgvSummary.Rows.Add("Password", If(CheckBoxAddPassword.Checked, cmbPwd.Text, "No"))
+        dgvSummary.Rows.Add("Unsigned Form16", tbSourceFolder.Text)
+        dgvSummary.Rows.Add("Signed Form16", tbDestFolder.Text)
+        dgvSummary.Rows.Add("Turbo Generation", If(chkTurbo.Checked, "Yes", "No"))
+    End Sub
+
+    ' Saves the choices where the run reads them (the Options row, the template, the attach
+    ' nomenclature), then starts the run.
+    Public Sub StartCreation()
+        gSEFFile = If(CheckNSDLFOrm16.Checked, sTemplateSEF_NSDLPath, sTemplateSEF_OtherPath) & ComboBoxForm16SEF.Text & ".sef"
+        PDFAttach = If(chkFile1.Checked AndAlso txtDynaFilePath.Text <> "", txtDynaFilePath.Text & "\" & txtAFileF1.Text & "<EmpNo>" & txtAFileS1.Text, "")
+        NSDLMissingCount = False
+        SaveOptions(New Dictionary(Of String, Object) From {
+            {"IsSign", CheckDSC.Checked AndAlso Not RadioButtonSignLater.Checked}, {"IsAddPwd", CheckBoxAddPassword.Checked},
+            {"Pwd", cmbPwd.Text}, {"IsSalaryAnnx", CheckS10.Checked}, {"IsForm12BA", Check12BA.Checked},
+            {"Form16 Text Header", TxtForm16DecHeader.Text}, {"Form16 Text", TxtForm16Dec.Text}, {"Form 12BA Text", txtForm12BAText.Text},
+            {"Covering Page Text", TxtCoveringText.Text}, {"Form16 Note", txtForm16Note.Text}, {"Form12BA Note", txtForm12BANote.Text},
+            {"PageFooterName", txtFooterName.Text}, {"PdfName", cmbPdfName.Text}, {"IsShowTDSDeclaration", chkPreEmplr.Checked},
+            {"TDSDeclaration", txtTDSPrevDecText.Text}, {"SignedPDFPath", tbDestFolder.Text}, {"UnsignedPDFPath", tbSourceFolder.Text}})
+        dgvProcess.Rows.Clear()
+        For Each caption As String In {"Form16 created", "Total", "Start time", "Time remaining", "Expected finish", "Time elapsed"}
+            dgvProcess.Rows.Add(caption, "")
+        Next
+        ShowStage(Stages().Length)
+        ProgressBar1.Visible = True
+        BackgroundWorker1.RunWorkerAsync()
+    End Sub
+#End Region
 End Class

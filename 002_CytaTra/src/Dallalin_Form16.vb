@@ -116,7 +116,7 @@ Partial Public Class Dallalin_Form16
     Friend WithEvents txt80GBody As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
     Friend WithEvents Label10 As System.Windows.Forms.Label
-    Friend WithEvents CheckBoxAllowSYDETROBranding As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxAllowMITRBranding As System.Windows.Forms.CheckBox
     Friend WithEvents CheckBoxSharedata As System.Windows.Forms.CheckBox
     Friend WithEvents chkTurbo As System.Windows.Forms.CheckBox
     Friend WithEvents llbWhatisTurbo As System.Windows.Forms.LinkLabel

@@ -939,25 +939,6 @@ Partial Module ModuleMain
     End Function
 #End Region
 
-#Region "Function:Replace Special Charactors in Filename"
-    Public Function ReplaceCharsinFilename(ByVal lPdfFileName As String) As String
-        Try
-            lPdfFileName = Replace(lPdfFileName, "/", "")
-            lPdfFileName = Replace(lPdfFileName, "\", "")
-            lPdfFileName = Replace(lPdfFileName, ":", "")
-            lPdfFileName = Replace(lPdfFileName, "*", "")
-            lPdfFileName = Replace(lPdfFileName, "?", "")
-            lPdfFileName = Replace(lPdfFileName, """", "")
-            lPdfFileName = Replace(lPdfFileName, "<", "")
-            lPdfFileName = Replace(lPdfFileName, ">", "")
-            lPdfFileName = Replace(lPdfFileName, "|", "")
-
-        Catch ex As Exception
-            LogEntry("Error While replacing special characters of pdf file name (" & lPdfFileName & ") at ReplaceCharsinFilename(). Error:" & ex.Message & vbNewLine)
-        End Try
-        Return lPdfFileName
-    End Function
-#End Region
 
 #Region "Sub: Stop,Start & Seconds To Text(Variable Used in New Features)"
     Public Sub StopBackgroundWorkermitrlink()
@@ -979,53 +960,6 @@ Partial Module ModuleMain
         End If
     End Sub
 
-    Public Function SecondsToText(ByVal Seconds) As String
-        Dim strText As String = ""
-        Try
-            If Seconds <= 0 Or Not IsNumeric(Seconds) Then Return "0 seconds"
-
-            'Avoid showing "0.1562 seconds"
-            Seconds = Fix(Seconds)
-            Dim blnAddComma As Boolean
-
-            Dim Days As Integer = If(Seconds >= 86400, Fix(Seconds / 86400), 0)
-            Dim Hours As Integer = If(Seconds - (Days * 86400) >= 3600, Fix((Seconds - (Days * 86400)) / 3600), 0)
-            Dim Minutes As Integer = If(Seconds - (Hours * 3600) - (Days * 86400) >= 60, Fix((Seconds - (Hours * 3600) - (Days * 86400)) / 60), 0)
-            Seconds = Seconds - (Minutes * 60) - (Hours * 3600) - (Days * 86400)
-
-            If Seconds > 0 Then strText = Seconds & " second" & AutoS(Seconds)
-
-            Dim TempString As String
-
-            If Minutes > 0 Then
-                blnAddComma = strText <> ""
-                TempString = Minutes & " minute" & AutoS(Minutes)
-                If blnAddComma Then TempString = TempString & ", "
-                strText = TempString & strText
-            End If
-
-            If Hours > 0 Then
-                blnAddComma = strText <> ""
-                TempString = Hours & " hour" & AutoS(Hours)
-                If blnAddComma Then TempString = TempString & ", "
-                strText = TempString & strText
-            End If
-
-            If Days > 0 Then
-                blnAddComma = strText <> ""
-                TempString = Days & " day" & AutoS(Days)
-                If blnAddComma Then TempString = TempString & ", "
-                strText = TempString & strText
-            End If
-        Catch ex As Exception
-            LogEntry("Error while changing seconds to text at SecondsToText(" & Seconds & ").Error:" & ex.Message & vbNewLine)
-            Return strText
-        End Try
-        Return strText
-    End Function
-    Public Function AutoS(ByVal Number)
-        If Number = 1 Then Return "" Else Return "s"
-    End Function
 #End Region
 
 #Region "Function: Reading and Saving Image Binary into Database."
@@ -1623,22 +1557,5 @@ InstallErrMsg:      Dim sMsg As String = "You have not installed the software fr
     End Function
 #End Region
 
-#Region "Function: Read XML to Datatable"
-    ''---------------Read XML to Datatable 
-    Public Function ReadXMLToDT(ByVal sPath As String) As DataSet
-        Dim dtSet As New DataSet
-        If IO.File.Exists(sPath) Then
-            Try
-                dtSet.ReadXml(sPath)
-                Return dtSet
-            Catch ex As Exception
-                Dim ds As New DataSet
-                Return ds
-            End Try
-        Else
-            Return dtSet
-        End If
-    End Function
-#End Region
 
 End Module

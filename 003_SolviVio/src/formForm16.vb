@@ -3,7 +3,8 @@
 ''' (gWhichForm). Browse adds, changes and deletes records through DA_F16. txtFilter holds the
 ''' ShortListCode that the batch filter wrote ("Batch Filter"): only those records are shown.
 ''' BackgroundWorker2 reloads the records. In CF16 and DF16Email the user ticks the records to work
-''' on (Select column); FillSelectedRecs hands them on as gSelectedRecs.
+''' on (Select column); FillSelectedRecs hands them on as gSelectedRecs. CF16 hosts the Form16
+''' wizard (Dallalin_Form16) for them and writes its run's Status table back to F16 on closing.
 ''' </summary>
 Public Class formForm16
     Inherits System.Windows.Forms.Form
@@ -16,14 +17,18 @@ Public Class formForm16
     Friend WithEvents btnDelete As New Button With {.Text = "Delete", .Width = 90}
     Friend WithEvents btnSelectAll As New Button With {.Text = "Select All", .Width = 90}
     Friend WithEvents btnITReport As New Button With {.Text = "IT Report ...", .Width = 100}
+    Friend WithEvents btnCreateForm16 As New Button With {.Text = "Create Form16 ...", .Width = 120}
+    Friend WithEvents pnlWizard As New Panel With {.Dock = DockStyle.Right, .Width = 600, .Visible = False}
+    Friend WithEvents wizard As Dallalin_Form16
     Friend WithEvents ProgressBar1 As New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Width = 150, .Visible = False}
     Friend WithEvents dgvF16 As New DataGridView With {.Dock = DockStyle.Fill, .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect}
     Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
 
     Public Sub New()
         Me.Text = "Form16"
-        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, btnSelectAll, btnITReport, ProgressBar1})
+        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, btnSelectAll, btnITReport, btnCreateForm16, ProgressBar1})
         Me.Controls.Add(dgvF16)
+        Me.Controls.Add(pnlWizard)
         Me.Controls.Add(pnlTop)
     End Sub
 
@@ -33,6 +38,7 @@ Public Class formForm16
         btnDelete.Visible = bBrowse
         btnSelectAll.Visible = Not bBrowse
         btnITReport.Visible = (gWhichForm = "CF16")
+        btnCreateForm16.Visible = (gWhichForm = "CF16")
         If Not bBrowse Then dgvF16.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "Select", .HeaderText = "Select"})
         dgvF16.AllowUserToAddRows = bBrowse
         dgvF16.AllowUserToDeleteRows = False
@@ -76,6 +82,49 @@ Public Class formForm16
         If gSelectedRecs.Rows.Count = 0 Then MsgBox("Please select the employee(s).", MsgBoxStyle.Information)
         Return gSelectedRecs.Rows.Count
     End Function
+
+    ' The wizard for the selected employees, given the open deductor's database and data.
+    Private Sub btnCreateForm16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreateForm16.Click
+        If FillSelectedRecs() = 0 Then Exit Sub
+        If wizard IsNot Nothing Then
+            SaveRunStatus()
+            wizard.Dispose()
+        End If
+        Dim dsSelected As New DataSet
+        For Each dt As DataTable In {DT_F16, DT_12BA, DT_Annexure, DT_Deductor}
+            Dim copy As DataTable = dt.Clone()
+            copy.TableName = dt.TableName
+            For Each r As DataRow In dt.Rows
+                If r.RowState = DataRowState.Deleted Then Continue For
+                If dt Is DT_Deductor OrElse gSelectedRecs.Select("EmpCode='" & Replace(r("Employee_Serial_Number").ToString, "'", "''") & "'").Length > 0 Then copy.ImportRow(r)
+            Next
+            dsSelected.Tables.Add(copy)
+        Next
+        wizard = New Dallalin_Form16
+        wizard.Dallalin_DatabasePath = FileDataPath
+        wizard.Dallalin_DatabasePassword = sPWd
+        wizard.Dallalin_Deductor = DT_Deductor
+        wizard.Dallalin_EmpData = gSelectedRecs
+        wizard.Dallalin_AYear = AYear
+        wizard.Dallalin_AssessmentYear = gSelectedAY
+        wizard.Dallalin_IsRegistered = gIsRegister
+        wizard.Dallalin_F16_SelectedData = dsSelected
+        pnlWizard.Controls.Add(wizard)
+        pnlWizard.Visible = True
+    End Sub
+
+    ' Each Form16 the wizard created: its status, file and date in the employee's F16 row.
+    Friend Sub SaveRunStatus()
+        If wizard Is Nothing OrElse wizard.Dallalin_Output Is Nothing OrElse Not wizard.Dallalin_Output.Columns.Contains("EmpNo") Then Exit Sub
+        For Each r As DataRow In wizard.Dallalin_Output.Rows
+            ExecuteSQLWithParams("Update F16 Set Form16_Created=?, PDF_Filepath=?, Form16Date=? Where Employee_Serial_Number=?", r("Status"), r("PDFFilePath"), Format(Now, "dd/MM/yyyy"), r("EmpNo"))
+        Next
+        wizard.Dallalin_Output.Rows.Clear()
+    End Sub
+
+    Private Sub formForm16_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        SaveRunStatus()
+    End Sub
 
     ' The report of the selected employees that can be submitted to the IT Department.
     Private Sub btnITReport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnITReport.Click

@@ -414,7 +414,7 @@ CREATE TABLE [Sec_17_2_10] (
 );
 
 INSERT INTO Options (Pwd, IsSign, IsAddPwd, IsSalaryAnnx, IsForm12BA, [Form16 Text Header], [Form16 Text], [Form 12BA Text], [Covering Page Text], [Form16 Note], [Form12BA Note], PageFooterName, PdfName, IsShowTDSDeclaration, TDSDeclaration, Is12BAHeadsChanged, LogoHeight, Logowidth)
-VALUES ('PAN', 1, 1, 0, 0, 'FORM NO. 16', 'Certificate under section 203 of the Income-tax Act, 1961 for tax deducted at source on salary', 'FORM NO. 12BA', 'Please find enclosed your Form16.', '', '', 'Form16', 'EmpCode', 1, 'I certify that the tax deducted has been deposited to the credit of the Central Government.', 0, '60', '120');
+VALUES ('PAN', 1, 1, 0, 0, 'FORM NO. 16', 'Certificate under section 203 of the Income-tax Act, 1961 for tax deducted at source on salary', 'FORM NO. 12BA', 'Please find enclosed your Form16.', '', '', 'Form16', 'System', 1, 'I certify that the tax deducted has been deposited to the credit of the Central Government.', 0, '60', '120');
 INSERT INTO [Alter Headings] ([Which Table], [Table Column], [Custom Heading]) VALUES
  ('F16', 'TDS from Previous Employer', 'TDS from Previous Employer'), ('F16', 'House Income', 'Income from House Property'),
  ('F16', 'Other Source Income1', 'Other Source Income 1'), ('F16', 'Other Source Income2', 'Other Source Income 2'), ('F16', 'Other Source Income3', 'Other Source Income 3');

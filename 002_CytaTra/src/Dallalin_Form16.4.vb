@@ -287,7 +287,7 @@ Partial Public Class Dallalin_Form16
         Next
         Dim shown As GroupBox = If(stage < Stages().Length, Stages()(stage), GroupBox11)
         shown.Location = New Point(162, 9)
-        shown.Size = New Size(405, 317)
+        shown.Size = New Size(405, 335)
         shown.Visible = True
         shown.BringToFront()
         ButtonBack.Enabled = stage > 0 AndAlso stage < Stages().Length
@@ -298,6 +298,7 @@ Partial Public Class Dallalin_Form16
 
     ' The choices of the Options row (GetOptions), the templates and the system store's certificates.
     Private Sub Dallalin_Form16_Load(sender As Object, e As System.EventArgs) Handles Me.Load
+        cmbPwd.Items.AddRange(New Object() {"PAN", "Employee Serial Number"})
         If GetOptions() Then
             With gOptionsDt.Rows(0)
                 CheckDSC.Checked = gSign
@@ -319,8 +320,6 @@ Partial Public Class Dallalin_Form16
                 txtTDSPrevDecText.Text = .Item("TDSDeclaration").ToString
             End With
         End If
-        cmbPwd.Items.Clear()
-        cmbPwd.Items.AddRange(New Object() {"PAN", "Employee Serial Number"})
         cmbPwd.Enabled = CheckBoxAddPassword.Checked
         If cbReason.Text = "" Then cbReason.Text = "I am the author of this document"
         Load_SEF()

@@ -4,7 +4,7 @@ Imports Xunit
 Public Class Form16Tests
     ' Create Form16 for two of three imported employees (their links filled): the wizard is set up
     ' as a user would and started; the restart that ends a run is left out of the test.
-    Private Shared Function RunWizard(org As String, certPassword As String, folder As String) As formForm16
+    Private Shared Function RunWizard(org As String, folder As String, setup As Action(Of CytaTra.Dallalin_Form16), Optional turbo As Boolean = False) As formForm16
         ExcelTests.ImportEmployees(org)
         ModuleMain.gOtherProcess = False
         ModuleMain.StartBackgroundWorkermitrlink()
@@ -14,19 +14,15 @@ Public Class Form16Tests
         Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
         f.dgvF16.Rows(0).Cells("Select").Value = True
         f.dgvF16.Rows(2).Cells("Select").Value = True
+        If turbo Then f.btnSelectAll.PerformClick()
         f.btnCreateForm16.PerformClick()
         Dim w As CytaTra.Dallalin_Form16 = f.wizard
         RemoveHandler w.BackgroundWorker1.RunWorkerCompleted, CType([Delegate].CreateDelegate(GetType(ComponentModel.RunWorkerCompletedEventHandler), w, "BackgroundWorker1_RunWorkerCompleted"), ComponentModel.RunWorkerCompletedEventHandler)
         If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         w.CheckNSDLFOrm16.Checked = False
-        w.CheckDSC.Checked = True
-        w.rbUseCertFile.Checked = True
-        w.tbCert.Text = Program.MakePfx("certpass")
-        w.tbCertPassword.Text = certPassword
-        w.CheckBoxAddPassword.Checked = True
-        w.cmbPwd.Text = "PAN"
         w.tbSourceFolder.Text = folder & "/Unsigned"
         w.tbDestFolder.Text = folder & "/Signed"
+        setup(w)
         Program.Answers.Enqueue(DialogResult.No)
         Do While w.ButtonNext.Enabled
             w.ButtonNext.PerformClick()
@@ -36,10 +32,19 @@ Public Class Form16Tests
         Return f
     End Function
 
+    Private Shared Sub SignWith(w As CytaTra.Dallalin_Form16, certPassword As String)
+        w.CheckDSC.Checked = True
+        w.rbUseCertFile.Checked = True
+        w.tbCert.Text = Program.MakePfx("certpass")
+        w.tbCertPassword.Text = certPassword
+        w.CheckBoxAddPassword.Checked = True
+        w.cmbPwd.Text = "PAN"
+    End Sub
+
     <Fact>
     Public Sub WizardCreatesSignedPasswordProtectedForm16s()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16run")
-        Dim f As formForm16 = RunWizard("FORM16 ORG", "certpass", folder)
+        Dim f As formForm16 = RunWizard("FORM16 ORG", folder, Sub(w) SignWith(w, "certpass"))
         Assert.Contains(Program.Messages, Function(m) m.StartsWith("Finished generating forms."))
         Assert.Equal({"X1[ABCPX1111A].pdf", "X3[ABCPX3333C].pdf"}, IO.Directory.GetFiles(folder & "/Unsigned").Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
         Dim signed As String = folder & "/Signed/X3[ABCPX3333C].pdf"
@@ -55,10 +60,73 @@ Public Class Form16Tests
     <Fact>
     Public Sub WrongCertificatePasswordStopsTheRun()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16wrongcert")
-        Dim f As formForm16 = RunWizard("FORM16 BADCERT ORG", "wrong", folder)
+        Dim f As formForm16 = RunWizard("FORM16 BADCERT ORG", folder, Sub(w) SignWith(w, "wrong"))
         Assert.Contains("Failed to load encryption certificate", Program.Messages)
         Assert.False(IO.Directory.Exists(folder & "/Signed") AndAlso IO.Directory.GetFiles(folder & "/Signed").Any())
         f.Close()
         Assert.Equal(0, ModuleMain.GetData("Select * From F16 Where Form16_Created Like 'Created on%'").Rows.Count)
+    End Sub
+
+    Private Shared Function Pages(file As String) As Integer
+        Return CInt(Text.RegularExpressions.Regex.Match(Program.Run("pdfinfo", """" & file & """"), "Pages:\s+(\d+)").Groups(1).Value)
+    End Function
+
+    ' Blank PDF pages (a TRACES statement, an attachment).
+    Private Shared Sub MakePdf(file As String, count As Integer)
+        Using doc As New PdfSharp.Pdf.PdfDocument
+            For i As Integer = 1 To count
+                doc.AddPage()
+            Next
+            doc.Save(file)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TurboSplitsTheBatchPerEmployeeAndAttachesPdfs()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16turbo")
+        Dim attach As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16attach")
+        IO.Directory.CreateDirectory(attach)
+        MakePdf(attach & "/Extra_X2.pdf", 2)
+        RunWizard("TURBO ORG", folder, Sub(w)
+                                            w.chkTurbo.Checked = True
+                                            w.CheckDSC.Checked = False
+                                            w.Check12BA.Checked = True
+                                            w.CheckS10.Checked = True
+                                            w.txtDynaFilePath.Text = attach
+                                            w.chkFile1.Checked = True
+                                            w.txtAFileF1.Text = "Extra_"
+                                        End Sub, True)
+        Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()
+        Assert.Equal({"X1[ABCPX1111A].pdf", "X2[ABCPX2222B].pdf", "X3[ABCPX3333C].pdf"}, files.Select(Function(p) IO.Path.GetFileName(p)).ToArray())
+        Assert.Equal({6, 8, 6}, files.Select(Function(p) Pages(p)).ToArray())
+        For Each pair In {({"X1", "ASHA"}), ({"X2", "BALU"}), ({"X3", "CHITRA"})}
+            Dim content As String = Program.Run("pdftotext", """" & files.First(Function(p) p.Contains(pair(0))) & """ -")
+            Assert.Contains("Employee: " & pair(1), content)
+            Assert.Equal(6, Text.RegularExpressions.Regex.Matches(content, "Employee: ").Count)
+            Assert.DoesNotContain({"ASHA", "BALU", "CHITRA"}.Where(Function(n) n <> pair(1)), Function(n) content.Contains(n))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TracesStatementsAreInsertedAndMissingOnesLogged()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16traces")
+        Dim statements As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16statements")
+        If IO.Directory.Exists(statements) Then IO.Directory.Delete(statements, True)
+        IO.Directory.CreateDirectory(statements)
+        MakePdf(statements & "/ABCPX1111A_2018-19.pdf", 2)
+        MakePdf(statements & "/ABCPX3333C_2018-19.pdf", 2)
+        RunWizard("TRACES ORG", folder, Sub(w)
+                                             w.chkTurbo.Checked = True
+                                             w.CheckDSC.Checked = False
+                                             w.Check12BA.Checked = False
+                                             w.CheckS10.Checked = False
+                                             w.CheckNSDLFOrm16.Checked = True
+                                             w.tbNSDLFolder.Text = statements
+                                         End Sub, True)
+        Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()
+        Assert.Equal({"X1[ABCPX1111A].pdf", "X3[ABCPX3333C].pdf"}, files.Select(Function(p) IO.Path.GetFileName(p)).ToArray())
+        Assert.Equal({5, 5}, files.Select(Function(p) Pages(p)).ToArray())
+        Assert.Contains("Verification", Program.Run("pdftotext", "-f 5 -l 5 """ & files(1) & """ -"))
+        Assert.Equal("ABCPX2222B", IO.File.ReadAllText(IO.Path.GetTempPath() & "NSDLMissing.txt").Trim())
     End Sub
 End Class

@@ -390,6 +390,7 @@ Partial Public Class Dallalin_Form16
         gSEFFile = If(CheckNSDLFOrm16.Checked, sTemplateSEF_NSDLPath, sTemplateSEF_OtherPath) & ComboBoxForm16SEF.Text & ".sef"
         PDFAttach = If(chkFile1.Checked AndAlso txtDynaFilePath.Text <> "", txtDynaFilePath.Text & "\" & txtAFileF1.Text & "<EmpNo>" & txtAFileS1.Text, "")
         NSDLMissingCount = False
+        If IO.File.Exists(NSDLMissing) Then IO.File.Delete(NSDLMissing)
         SaveOptions(New Dictionary(Of String, Object) From {
             {"IsSign", CheckDSC.Checked AndAlso Not RadioButtonSignLater.Checked}, {"IsAddPwd", CheckBoxAddPassword.Checked},
             {"Pwd", cmbPwd.Text}, {"IsSalaryAnnx", CheckS10.Checked}, {"IsForm12BA", Check12BA.Checked},

@@ -1,7 +1,8 @@
 ' Stand-in for Crystal Reports (CrystalDecisions.CrystalReports.Engine, CrystalDecisions.Shared), a
 ' report renderer that can't be had here. Plain: a report template is a text file, one line a
 ' line of text on the page, where {Table.Column} is replaced by the record's value. A line "#page"
-' starts a page; "#page Table.Column" starts a page that is drawn only when that value is true.
+' starts a page; "#page Table.Column|Table.Column" starts a page that is drawn only when one of
+' those values is true.
 ' Each record of the F16 table (those RecordSelectionFormula "{F16.Column} = 'value'" selects) gets
 ' all the pages; the other tables give the row with the record's Employee_Serial_Number, else
 ' their first row. A table's rows come from SetDataSource, else from the connection's database
@@ -147,11 +148,11 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
                         If line.StartsWith("#page") Then
                             Dim condition As String = line.Substring(5).Trim()
                             drawn = (condition = "")
-                            If Not drawn Then
-                                Dim parts() As String = condition.Split("."c)
+                            For Each field As String In condition.Split("|"c).Where(Function(c) c <> "")
+                                Dim parts() As String = field.Split("."c)
                                 Dim v As Object = Value(parts(0), parts(1), record)
-                                drawn = Not IsDBNull(v) AndAlso CBool(v)
-                            End If
+                                drawn = drawn OrElse (Not IsDBNull(v) AndAlso CBool(v))
+                            Next
                             If gfx IsNot Nothing Then gfx.Dispose()
                             gfx = If(drawn, XGraphics.FromPdfPage(doc.AddPage()), Nothing)
                             y = 40

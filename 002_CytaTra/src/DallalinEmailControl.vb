@@ -250,6 +250,7 @@ Public Class DallalinEmailControl
             ' actual mailing modally.
             gIsFromOutLook = rbMSOutlook.Checked
             gIsFromSmtp = rbSMTP.Checked
+            FormProcess.Mailer = Me
             FormProcess.ShowDialog()
         End If
 
@@ -640,6 +641,7 @@ Public Class DallalinEmailControl
 
 
             Dim SMTP_Server As New System.Net.Mail.SmtpClient(server)
+            If SMTPServerPort <> "" Then SMTP_Server.Port = CInt(SMTPServerPort)
             Dim SMTP_from As New System.Net.Mail.MailAddress(FromEmail, fromNameString)
             Dim SMTP_to As New System.Net.Mail.MailAddress(toEmailString, toNameString)
             Dim WebMessages As New System.Net.Mail.MailMessage(SMTP_from, SMTP_to)
@@ -655,9 +657,7 @@ Public Class DallalinEmailControl
                 Dim attach As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(file)
                 WebMessages.Attachments.Add(attach)
             Next
-            ' With this delivery method the message is written to the local IIS pickup folder
-            ' instead of being sent over the network.
-            SMTP_Server.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.PickupDirectoryFromIis
+            SMTP_Server.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
             SMTP_Server.Send(WebMessages)
             Return True
         Catch

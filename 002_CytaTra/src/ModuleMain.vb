@@ -49,6 +49,30 @@ Public Module ModuleMain
     Public gIsShareData As Boolean = False
     Public gIsShowBranding As Boolean = False
 
+    ' The mailing control's settings (DallalinEmailControl, FormProcess).
+    Public gOptionsPath As String = sTemplatePath & "Options.xml"
+    Public gOptionsFilePath As String = sTemplatePath & "EmailOptions.xml"
+    Public gdtEmail As New DataTable
+    Public gAllowMailing As Boolean = False
+    Public gDallalinRegistrationForm As Form
+    Public gBody As String = ""
+    Public gIsbodyHtml As Boolean = False
+    Public gFromEmailAddress As String = ""
+    Public gFormName As String = ""
+    Public gCCEmailID As String = ""
+    Public gStartMailing As Boolean = False
+    Public gIsMakeSysLive As Boolean = False
+    Public gIsFromOutLook As Boolean = False
+    Public gIsFromSmtp As Boolean = False
+    Public gHTMLPath As String = ""
+    Public gErrMail As String = ""
+    Public gUserName As String = ""
+    Public gAttachmentFilePath As String = ""
+    Public gFileName As String = ""
+    Public sFolderPath As String = ""
+    Public bScanSubFolder, bEmp1, bEmp2, bEmp3 As Boolean
+    Public sEmp1, sEmp2, sEmp3, sAFileF1, sAFileF2, sAFileF3, sAFileS1, sAFileS2, sAFileS3, sExtn1, sExtn2, sExtn3 As String
+
     Public Function ConnectionString() As String
         Return "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & gFileDataPath & ";Persist Security Info=False;Jet OLEDB:Database Password='" & gDBPwd & "'"
     End Function

@@ -5,6 +5,7 @@
 ''' BackgroundWorker2 reloads the records. In CF16 and DF16Email the user ticks the records to work
 ''' on (Select column); FillSelectedRecs hands them on as gSelectedRecs. CF16 hosts the Form16
 ''' wizard (Dallalin_Form16) for them and writes its run's Status table back to F16 on closing.
+''' DF16Email hosts the mailing control (DallalinEmailControl) for them, and prints them.
 ''' </summary>
 Public Class formForm16
     Inherits System.Windows.Forms.Form
@@ -20,13 +21,16 @@ Public Class formForm16
     Friend WithEvents btnCreateForm16 As New Button With {.Text = "Create Form16 ...", .Width = 120}
     Friend WithEvents pnlWizard As New Panel With {.Dock = DockStyle.Right, .Width = 600, .Visible = False}
     Friend WithEvents wizard As Dallalin_Form16
+    Friend WithEvents btnMail As New Button With {.Text = "Mail Form16 ...", .Width = 110}
+    Friend WithEvents btnPrint As New Button With {.Text = "Print", .Width = 90}
+    Friend WithEvents mailer As DallalinEmailControl
     Friend WithEvents ProgressBar1 As New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Width = 150, .Visible = False}
     Friend WithEvents dgvF16 As New DataGridView With {.Dock = DockStyle.Fill, .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect}
     Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
 
     Public Sub New()
         Me.Text = "Form16"
-        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, btnSelectAll, btnITReport, btnCreateForm16, ProgressBar1})
+        pnlTop.Controls.AddRange(New Control() {btnBatchFilter, btnClearFilter, txtFilter, btnSave, btnDelete, btnSelectAll, btnITReport, btnCreateForm16, btnMail, btnPrint, ProgressBar1})
         Me.Controls.Add(dgvF16)
         Me.Controls.Add(pnlWizard)
         Me.Controls.Add(pnlTop)
@@ -39,6 +43,8 @@ Public Class formForm16
         btnSelectAll.Visible = Not bBrowse
         btnITReport.Visible = (gWhichForm = "CF16")
         btnCreateForm16.Visible = (gWhichForm = "CF16")
+        btnMail.Visible = (gWhichForm = "DF16Email")
+        btnPrint.Visible = (gWhichForm = "DF16Email")
         If Not bBrowse Then dgvF16.Columns.Add(New DataGridViewCheckBoxColumn With {.Name = "Select", .HeaderText = "Select"})
         dgvF16.AllowUserToAddRows = bBrowse
         dgvF16.AllowUserToDeleteRows = False
@@ -113,8 +119,44 @@ Public Class formForm16
         pnlWizard.Visible = True
     End Sub
 
-    ' Each Form16 the wizard created: its status, file and date in the employee's F16 row.
+    ' The mailing control for the selected employees; mailing is allowed only when registered.
+    Private Sub btnMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMail.Click
+        If FillSelectedRecs() = 0 Then Exit Sub
+        If mailer IsNot Nothing Then
+            SaveRunStatus()
+            mailer.Dispose()
+        End If
+        mailer = New DallalinEmailControl
+        mailer.Dallalin_Details = gSelectedRecs
+        mailer.Dallalin_ProductID = gDallalinProductID
+        mailer.Dallalin_IsRegistered = gIsRegister
+        mailer.Dallalin_AllowMailing = gIsRegister
+        mailer.Dallalin_RegistrationForm = DialogRegister
+        mailer.Dallalin_OutputTable = New DataTable("Status")
+        mailer.Dallalin_FYAY = gSelectedAY
+        pnlWizard.Controls.Add(mailer)
+        pnlWizard.Width = mailer.Width + 10
+        pnlWizard.Visible = True
+    End Sub
+
+    ' Prints the selected employees' Form16s; a missing file is reported.
+    Private Sub btnPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPrint.Click
+        If FillSelectedRecs() = 0 Then Exit Sub
+        For Each r As DataRow In gSelectedRecs.Rows
+            Dim sMsg As String = PrintForm16(r("PDF_Filepath").ToString)
+            If sMsg <> "" Then MsgBox(sMsg, MsgBoxStyle.Information)
+        Next
+    End Sub
+
+    ' Each Form16 the wizard created: its status, file and date in the employee's F16 row; each
+    ' mail sent: its status in Form16_Emailed.
     Friend Sub SaveRunStatus()
+        If mailer IsNot Nothing AndAlso mailer.Dallalin_OutputTable IsNot Nothing AndAlso mailer.Dallalin_OutputTable.Columns.Contains("EmpNo") Then
+            For Each r As DataRow In mailer.Dallalin_OutputTable.Rows
+                ExecuteSQLWithParams("Update F16 Set Form16_Emailed=? Where Employee_Serial_Number=?", r("Status"), r("EmpNo"))
+            Next
+            mailer.Dallalin_OutputTable.Rows.Clear()
+        End If
         If wizard Is Nothing OrElse wizard.Dallalin_Output Is Nothing OrElse Not wizard.Dallalin_Output.Columns.Contains("EmpNo") Then Exit Sub
         For Each r As DataRow In wizard.Dallalin_Output.Rows
             ExecuteSQLWithParams("Update F16 Set Form16_Created=?, PDF_Filepath=?, Form16Date=? Where Employee_Serial_Number=?", r("Status"), r("PDFFilePath"), Format(Now, "dd/MM/yyyy"), r("EmpNo"))

@@ -98,10 +98,10 @@ Public Class DallalinEmailControl
         Dim DtOptions As DataTable
         Try
             DtOptions = ReadXMLToDT(gOptionsPath).Tables("Options")
+            gSignedPath = DtOptions.Rows(0).Item("SignedPDFPath").ToString()
             If My.Computer.FileSystem.DirectoryExists(gSignedPath) Then
             Else : My.Computer.FileSystem.CreateDirectory(gSignedPath)
             End If
-            gSignedPath = DtOptions.Rows(0).Item("SignedPDFPath").ToString()
             gSign = CType(DtOptions.Rows(0).Item("IsSign"), Boolean)
             gAddPwd = CType(DtOptions.Rows(0).Item("IsAddPwd"), Boolean)
             gPDFName = DtOptions.Rows(0).Item("PdfName").ToString()
@@ -259,6 +259,10 @@ Public Class DallalinEmailControl
     End Sub
 
     
+    Private Sub Cancel_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Cancel_Button.Click
+        Me.ParentForm.Close()
+    End Sub
+
     Private Sub btnTestSendMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestSendMail.Click
         Dim gIsMailsent As Boolean
         ' The attachment globals are refreshed first so Get_Dynamic_Files sees the values now on

@@ -19,7 +19,7 @@ Public Class formForm16
     Friend WithEvents btnSelectAll As New Button With {.Text = "Select All", .Width = 90}
     Friend WithEvents btnITReport As New Button With {.Text = "IT Report ...", .Width = 100}
     Friend WithEvents btnCreateForm16 As New Button With {.Text = "Create Form16 ...", .Width = 120}
-    Friend WithEvents pnlWizard As New Panel With {.Dock = DockStyle.Right, .Width = 600, .Visible = False}
+    Friend WithEvents pnlWizard As New Panel With {.Dock = DockStyle.Right, .Width = 600, .Visible = False, .AutoScroll = True}
     Friend WithEvents wizard As Dallalin_Form16
     Friend WithEvents btnMail As New Button With {.Text = "Mail Form16 ...", .Width = 110}
     Friend WithEvents btnPrint As New Button With {.Text = "Print", .Width = 90}

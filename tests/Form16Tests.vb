@@ -67,6 +67,15 @@ Public Class Form16Tests
         Assert.Equal(0, ModuleMain.GetData("Select * From F16 Where Form16_Created Like 'Created on%'").Rows.Count)
     End Sub
 
+    <Fact>
+    Public Sub UnsignedRunRecordsTheUnsignedFiles()
+        Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16unsigned")
+        RunWizard("FORM16 UNSIGNED ORG", folder, Sub(w) w.CheckDSC.Checked = False).Close()
+        Dim paths() As String = ModuleMain.GetData("Select PDF_Filepath From F16 Where Form16_Created Like 'Created on%'").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString.Replace("\", "/")).ToArray()
+        Assert.Equal(2, paths.Length)
+        Assert.All(paths, Sub(p) Assert.True(IO.File.Exists(p) AndAlso p.Contains("/Unsigned/"), p))
+    End Sub
+
     Private Shared Function Pages(file As String) As Integer
         Return CInt(Text.RegularExpressions.Regex.Match(Program.Run("pdfinfo", """" & file & """"), "Pages:\s+(\d+)").Groups(1).Value)
     End Function

@@ -391,7 +391,7 @@ Partial Public Class Dallalin_Form16
                     ' indexes the row just added.
                     gUpdateTable.Rows.Add()  'Increase the Rows
                     gUpdateTable.Rows(Instance1)("EmpNo") = sEmpCode
-                    gUpdateTable.Rows(Instance1)("PDFFilePath") = Ofile
+                    gUpdateTable.Rows(Instance1)("PDFFilePath") = IIf(ModuleMain.gSign = True, Ofile, Ifile)
                     gUpdateTable.Rows(Instance1)("Password") = PassStr
                     gUpdateTable.Rows(Instance1)("Status") = "Created on " & Format(Now, "dd/MM/yyyy hh:mm tt")
                     Instance1 += 1

@@ -6,7 +6,7 @@ Public Class MailTests
     ' mailing control open beside them.
     Private Shared Function OpenMailing(org As String) As CytaTra.DallalinEmailControl
         ExcelTests.ImportEmployees(org)
-        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16mail")
+        Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16mail", org)
         IO.Directory.CreateDirectory(dir)
         For Each emp As String In {"X1", "X3"}
             Using doc As New PdfSharp.Pdf.PdfDocument

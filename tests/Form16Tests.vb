@@ -80,22 +80,12 @@ Public Class Form16Tests
         Return CInt(Text.RegularExpressions.Regex.Match(Program.Run("pdfinfo", """" & file & """"), "Pages:\s+(\d+)").Groups(1).Value)
     End Function
 
-    ' Blank PDF pages (a TRACES statement, an attachment).
-    Private Shared Sub MakePdf(file As String, count As Integer)
-        Using doc As New PdfSharp.Pdf.PdfDocument
-            For i As Integer = 1 To count
-                doc.AddPage()
-            Next
-            doc.Save(file)
-        End Using
-    End Sub
-
     <Fact>
     Public Sub TurboSplitsTheBatchPerEmployeeAndAttachesPdfs()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16turbo")
         Dim attach As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16attach")
         IO.Directory.CreateDirectory(attach)
-        MakePdf(attach & "/Extra_X2.pdf", 2)
+        Program.MakePdf(attach & "/Extra_X2.pdf", 2)
         RunWizard("TURBO ORG", folder, Sub(w)
                                             w.chkTurbo.Checked = True
                                             w.CheckDSC.Checked = False
@@ -122,8 +112,8 @@ Public Class Form16Tests
         Dim statements As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16statements")
         If IO.Directory.Exists(statements) Then IO.Directory.Delete(statements, True)
         IO.Directory.CreateDirectory(statements)
-        MakePdf(statements & "/ABCPX1111A_2018-19.pdf", 2)
-        MakePdf(statements & "/ABCPX3333C_2018-19.pdf", 2)
+        Program.MakePdf(statements & "/ABCPX1111A_2018-19.pdf", 2)
+        Program.MakePdf(statements & "/ABCPX3333C_2018-19.pdf", 2)
         RunWizard("TRACES ORG", folder, Sub(w)
                                              w.chkTurbo.Checked = True
                                              w.CheckDSC.Checked = False

@@ -9,10 +9,7 @@ Public Class MailTests
         Dim dir As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16mail", org)
         IO.Directory.CreateDirectory(dir)
         For Each emp As String In {"X1", "X3"}
-            Using doc As New PdfSharp.Pdf.PdfDocument
-                doc.AddPage()
-                doc.Save(dir & "/" & emp & ".pdf")
-            End Using
+            Program.MakePdf(dir & "/" & emp & ".pdf", 1)
             ModuleMain.ExecuteSQLWithParams("Update F16 Set PDF_Filepath=? Where Employee_Serial_Number=?", dir & "/" & emp & ".pdf", emp)
         Next
         SolviVio.My.MyProject.Forms.MDIMain.DistributeForm16ToolStripMenuItem.PerformClick()

@@ -123,6 +123,16 @@ Public Module Program
         Return pfx
     End Function
 
+    ' A PDF of blank pages (a Form16, a TRACES statement, an attachment).
+    Public Sub MakePdf(file As String, count As Integer)
+        Using doc As New PdfSharp.Pdf.PdfDocument
+            For i As Integer = 1 To count
+                doc.AddPage()
+            Next
+            doc.Save(file)
+        End Using
+    End Sub
+
     ' Runs a tool and returns its output and errors.
     Public Function Run(tool As String, args As String) As String
         Using p As Process = Process.Start(New ProcessStartInfo(tool, args) With {.UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})

@@ -282,17 +282,18 @@ Partial Public Class Dallalin_Form16
 
     Private Sub ShowStage(ByVal stage As Integer)
         groupStage = stage
-        For Each g As GroupBox In Stages().Concat({GroupBox5, GroupBox11})
+        Dim groups() As GroupBox = Stages()
+        For Each g As GroupBox In groups.Concat({GroupBox5, GroupBox11})
             g.Visible = False
         Next
-        Dim shown As GroupBox = If(stage < Stages().Length, Stages()(stage), GroupBox11)
+        Dim shown As GroupBox = If(stage < groups.Length, groups(stage), GroupBox11)
         shown.Location = New Point(162, 9)
         shown.Size = New Size(405, 335)
         shown.Visible = True
         shown.BringToFront()
-        ButtonBack.Enabled = stage > 0 AndAlso stage < Stages().Length
-        ButtonNext.Enabled = stage < Stages().Length
-        ButtonNext.Text = If(stage = Stages().Length - 1, "&Start", "&Next >")
+        ButtonBack.Enabled = stage > 0 AndAlso stage < groups.Length
+        ButtonNext.Enabled = stage < groups.Length
+        ButtonNext.Text = If(stage = groups.Length - 1, "&Start", "&Next >")
         If shown Is GroupBox10 Then FillSummary()
     End Sub
 

@@ -118,11 +118,14 @@ Namespace Global.CrystalDecisions.CrystalReports.Engine
         End Function
 
         Private Function Value(table As String, column As String, record As DataRow) As Object
-            Dim dt As DataTable = If(table = "F16", Nothing, Rows(table))
             Dim row As DataRow = record
-            If dt IsNot Nothing Then
-                row = dt.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) dt.Columns.Contains("Employee_Serial_Number") AndAlso r("Employee_Serial_Number").ToString = record("Employee_Serial_Number").ToString)
-                If row Is Nothing AndAlso Not dt.Columns.Contains("Employee_Serial_Number") AndAlso dt.Rows.Count > 0 Then row = dt.Rows(0)
+            If table <> "F16" Then
+                Dim dt As DataTable = Rows(table)
+                If dt.Columns.Contains("Employee_Serial_Number") Then
+                    row = dt.Rows.Cast(Of DataRow).FirstOrDefault(Function(r) r("Employee_Serial_Number").ToString = record("Employee_Serial_Number").ToString)
+                Else
+                    row = If(dt.Rows.Count > 0, dt.Rows(0), Nothing)
+                End If
             End If
             If row Is Nothing OrElse Not row.Table.Columns.Contains(column) Then Return DBNull.Value
             Return row(column)

@@ -106,10 +106,13 @@ Public Class OrganisationTests
 
         home.lbOrg.SelectedItem = "OPEN ORG"
         Program.Pump()
+        Assert.Equal("Set Password", main.ProtectDeductorToolStripMenuItem.Text)
+        Assert.False(main.RemovePasswordToolStripMenuItem.Available)
         Program.Answers.Enqueue("wrong")
         Program.Answers.Enqueue("secret")
         home.lbOrg.SelectedItem = "SAFE ORG"
         Program.Pump()
+        Assert.Equal("Change Password", main.ProtectDeductorToolStripMenuItem.Text)
         Assert.Contains("Invalid user name or password.", Program.Messages)
         Assert.Equal("secret", ModuleMain.sPWd)
         Assert.Equal("SAFE ORG", ModuleMain.DT_Deductor.Rows(0)("NameofDeductorSellerEmployer"))

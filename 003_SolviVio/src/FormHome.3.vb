@@ -130,6 +130,17 @@ Partial Public Class FormHome
         End If
 
         System.Windows.Forms.Control.CheckForIllegalCrossThreadCalls = False
+        SetPasswordMenu()
+
+        FillPie()
+
+        MDIMain.ToolStripStatusLabel1.Text = "Ready"
+        MDIMain.ToolStripProgressBar1.Visible = False
+
+    End Sub
+
+    ' Tools > Set / Change / Remove Password follow the selected organisation's ".Sef" file.
+    Private Sub SetPasswordMenu()
         ' With no organisation selected, SelectedItem is Nothing. The exception is swallowed and
         ' the password menu items keep their previous state.
         Try
@@ -147,12 +158,6 @@ Partial Public Class FormHome
         Catch ex As Exception
 
         End Try
-
-        FillPie()
-
-        MDIMain.ToolStripStatusLabel1.Text = "Ready"
-        MDIMain.ToolStripProgressBar1.Visible = False
-
     End Sub
 
     Private Sub lbOrg_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbOrg.SelectedIndexChanged
@@ -182,6 +187,7 @@ Partial Public Class FormHome
         End If
 
         FillPie()
+        SetPasswordMenu()
         ' The pie is refreshed from the newly loaded data before Edit_Org runs.
         Edit_Org()
 

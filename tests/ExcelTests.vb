@@ -37,6 +37,27 @@ Public Class ExcelTests
     End Sub
 
     <Fact>
+    Public Sub SecondForm16ImportInTheSameSessionFillsItsDeductions()
+        Program.AddOrganisation(Program.Start(), "EXCEL TWICE ORG")
+        Dim header() As String = {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "CVIA1_GrossAmount", "CVIA1_DeductibleAmount"}
+        Dim folder As String = IO.Path.GetTempPath()
+        ImportExcel(Program.MakeXls(folder & "cvia1.xls", "Staff", header, {New Object() {"C1", "ABCPC1111A", "ASHA", 150000, 150000}, New Object() {"C2", "ABCPC2222B", "BALU", 150000, 150000}}), "Form 16")
+        ImportExcel(Program.MakeXls(folder & "cvia2.xls", "Staff", header, {New Object() {"C3", "ABCPC3333C", "CHITRA", 90000, 90000}}), "Form 16")
+        Assert.Equal(2, Program.Messages.Where(Function(m) m = "Data Import Completed Successfully.").Count)
+        Assert.Empty(Application.OpenForms.OfType(Of DialogFillProgress))
+        Assert.Equal(1, ModuleMain.GetData("Select * From Sec_80C Where Employee_Serial_Number='C3' And Gross_Amount=90000").Rows.Count)
+        Assert.Equal(3, ModuleMain.GetData("Select * From Sec_80C").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SheetWithoutTheKeyColumnIsRefused()
+        Program.AddOrganisation(Program.Start(), "EXCEL MISFIT ORG")
+        ImportExcel(Program.MakeXls(IO.Path.GetTempPath() & "misfit.xls", "Staff", {"EmpNo", "Name", "Salary"}, {New Object() {"E1", "ASHA", 500000}, New Object() {"E2", "BALU", 400000}}), "Form 16")
+        Assert.Contains(Program.Messages, Function(m) m.StartsWith("Please check Form Type:"))
+        Assert.Equal(0, ModuleMain.GetData("Select * From F16").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub CorrectionTemplateChangesRowsAndLogsUnknownSerial()
         ImportEmployees("EXCEL PIC ORG")
         SolviVio.My.MyProject.Forms.MDIMain.verifyToolStripMenuItem1.PerformClick()

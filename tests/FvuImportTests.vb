@@ -32,8 +32,6 @@ Public Class FvuImportTests
         SolviVio.My.MyProject.Forms.MDIMain.FromFVUToolStripMenuItem.PerformClick()
         Dim screen As FormImportFromFVU = SolviVio.My.MyProject.Forms.FormImportFromFVU
         ModuleMain.gSourceTextFile(0) = file
-        ' The dialog is a default instance: its label still says "Total ..." from an earlier opening.
-        SolviVio.My.MyProject.Forms.DialogImportFromFVU.lblResult.Text = ""
         Program.WhenShown(Of DialogImportFromFVU)(Sub(d)
                                                       If importRows Then d.btnImport.PerformClick()
                                                       d.Close()
@@ -56,6 +54,24 @@ Public Class FvuImportTests
         Assert.Equal(520000.0, CDbl(f16.Rows(0)("Total_Gross_Salary")))
         Assert.Equal("FEMALE", f16.Rows(0)("Gender"))
         Assert.Equal(150000.0, CDbl(f16.Rows(0)("Total_of_80C_80CCC_80CCD")))
+    End Sub
+
+    <Fact>
+    Public Sub SecondFvuImportInTheSameSessionHoldsOnlyItsFileRows()
+        Program.Start()
+        Dim file As String = Fvu("FVU AGAIN", "201819", "201718")
+        ImportFvu(file, True)
+        ' "No": another database, FVU AGAIN[FVU].mdb, for the same file.
+        Program.Answers.Enqueue(DialogResult.No)
+        ImportFvu(file, True)
+        Assert.EndsWith("FVU AGAIN[FVU].mdb", ModuleMain.FileDataPath)
+        Assert.Equal(2, ModuleMain.GetData("Select * From TDS_Details").Rows.Count)
+        Assert.Equal(2, ModuleMain.GetData("Select * From F16").Rows.Count)
+        ' "Cancel": the file's rows are appended to FVU AGAIN.mdb.
+        Program.Answers.Enqueue(DialogResult.Cancel)
+        ImportFvu(file, True)
+        Assert.EndsWith("FVU AGAIN.mdb", ModuleMain.FileDataPath)
+        Assert.Equal(4, ModuleMain.GetData("Select * From TDS_Details").Rows.Count)
     End Sub
 
     <Fact>

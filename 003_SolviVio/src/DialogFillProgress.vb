@@ -30,13 +30,17 @@ Public Class DialogFillProgress
             ProgressBar1.Value = i + 1
             Application.DoEvents()
         Next
-        If sTable = "F16" Then
-            DA_Sec_80C.Update(DT_Sec_80C)
-        Else
-            DA_Sec_17_1.Update(DT_Sec_17_1)
-            DA_Sec_17_2_10.Update(DT_Sec_17_2_10)
-        End If
-        Me.Close()
+        ' The dialog closes when saving fails too; the importing screen reports the error.
+        Try
+            If sTable = "F16" Then
+                DA_Sec_80C.Update(DT_Sec_80C)
+            Else
+                DA_Sec_17_1.Update(DT_Sec_17_1)
+                DA_Sec_17_2_10.Update(DT_Sec_17_2_10)
+            End If
+        Finally
+            Me.Close()
+        End Try
     End Sub
 
 End Class

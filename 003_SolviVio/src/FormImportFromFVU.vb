@@ -30,7 +30,10 @@ Public Class FormImportFromFVU
     End Sub
 
     Private Sub btnImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnImport.Click
-        DialogImportFromFVU.ShowDialog()
+        ' A new dialog each time: its grids and flags belong to one import.
+        Using dlg As New DialogImportFromFVU
+            dlg.ShowDialog()
+        End Using
     End Sub
 
 End Class

@@ -758,7 +758,7 @@ Partial Module ModuleMain
     Public Sub DeductorChanged(ByVal sSelectedDed As String)
         Try
             Dim dtTable As DataTable
-            If System.IO.File.Exists(gAdminPwdfile & FormHome.lbOrg.SelectedItem.ToString() & ".Sef") Then
+            If System.IO.File.Exists(gAdminPwdfile & sSelectedDed & ".Sef") Then
                 gIsLoggedIn = False
                 If Not gIsLoggedIn Then
                     Dim Dlg_Login As New DialogLogin

@@ -30,6 +30,8 @@ Partial Module ModuleMain
         da.UpdateCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sKey, .SourceVersion = DataRowVersion.Original})
         da.DeleteCommand.Parameters.Add(New OleDbParameter With {.ParameterName = "?", .SourceColumn = sKey, .SourceVersion = DataRowVersion.Original})
         AddHandler da.RowUpdating, AddressOf DataAdapter_DA_Updating
+        ' An inserted row takes its new AutoNumber back, so a later Update or Delete finds it.
+        If sKey <> "Employee_Serial_Number" Then AddHandler da.RowUpdated, Sub(sender As Object, e As OleDbRowUpdatedEventArgs) If e.StatementType = StatementType.Insert Then e.Row(sKey) = New OleDbCommand("SELECT @@IDENTITY", con).ExecuteScalar()
 
         Select Case sTable
             Case "TDS_Details" : DT_TDS_Details = dt : DA_TDS_Details = da

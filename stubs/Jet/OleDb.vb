@@ -321,10 +321,11 @@ Namespace Global.System.Data.OleDb
             Return New OleDbParameter()
         End Function
 
-        ' Jet SQL that SQLite lacks: DELETE * FROM, ALTER DATABASE PASSWORD.
+        ' Jet SQL that SQLite lacks: DELETE * FROM, SELECT @@IDENTITY, ALTER DATABASE PASSWORD.
         Private Function Inner() As SqliteCommand
             If Connection Is Nothing OrElse Connection.Inner Is Nothing Then Throw New InvalidOperationException("ExecuteReader: Connection property has not been initialized or is not open.")
             Dim sql As String = Regex.Replace(CommandText, "^\s*DELETE\s+\*\s+FROM", "DELETE FROM", RegexOptions.IgnoreCase)
+            sql = Regex.Replace(sql, "@@IDENTITY", "last_insert_rowid()", RegexOptions.IgnoreCase)
             Dim cmd As New SqliteCommand(sql, Connection.Inner)
             For Each p As OleDbParameter In params
                 cmd.Parameters.Add(New SqliteParameter With {.Value = If(p.Value Is Nothing, DBNull.Value, p.Value)})
@@ -372,10 +373,21 @@ Namespace Global.System.Data.OleDb
 
     Friend Delegate Sub OleDbRowUpdatingEventHandler(sender As Object, e As OleDbRowUpdatingEventArgs)
 
+    Friend Class OleDbRowUpdatedEventArgs
+        Inherits RowUpdatedEventArgs
+
+        Public Sub New(dataRow As DataRow, command As IDbCommand, statementType As StatementType, tableMapping As DataTableMapping)
+            MyBase.New(dataRow, command, statementType, tableMapping)
+        End Sub
+    End Class
+
+    Friend Delegate Sub OleDbRowUpdatedEventHandler(sender As Object, e As OleDbRowUpdatedEventArgs)
+
     Friend Class OleDbDataAdapter
         Inherits DbDataAdapter
 
         Public Event RowUpdating As OleDbRowUpdatingEventHandler
+        Public Event RowUpdated As OleDbRowUpdatedEventHandler
 
         Public Sub New()
         End Sub
@@ -426,6 +438,14 @@ Namespace Global.System.Data.OleDb
 
         Protected Overrides Sub OnRowUpdating(value As RowUpdatingEventArgs)
             RaiseEvent RowUpdating(Me, CType(value, OleDbRowUpdatingEventArgs))
+        End Sub
+
+        Protected Overrides Function CreateRowUpdatedEvent(dataRow As DataRow, command As IDbCommand, statementType As StatementType, tableMapping As DataTableMapping) As RowUpdatedEventArgs
+            Return New OleDbRowUpdatedEventArgs(dataRow, command, statementType, tableMapping)
+        End Function
+
+        Protected Overrides Sub OnRowUpdated(value As RowUpdatedEventArgs)
+            RaiseEvent RowUpdated(Me, CType(value, OleDbRowUpdatedEventArgs))
         End Sub
     End Class
 

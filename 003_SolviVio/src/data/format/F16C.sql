@@ -64,7 +64,7 @@ CREATE TABLE [Alter Headings] (
 );
 
 CREATE TABLE [F16] (
-  [Employee_Serial_Number] TEXT PRIMARY KEY,
+  [Employee_Serial_Number] TEXT NOT NULL PRIMARY KEY,
   [Employee_PAN] TEXT,
   [Full_Name] TEXT,
   [Designation] TEXT,
@@ -210,7 +210,7 @@ CREATE TABLE [Challan] (
 );
 
 CREATE TABLE [Annexure] (
-  [Employee_Serial_Number] TEXT PRIMARY KEY,
+  [Employee_Serial_Number] TEXT NOT NULL PRIMARY KEY,
   [Sec17_1_1] DOUBLE,
   [Sec17_1_2] DOUBLE,
   [Sec17_1_3] DOUBLE,
@@ -376,7 +376,7 @@ CREATE TABLE [Annexure] (
 );
 
 CREATE TABLE [12BA] (
-  [Employee_Serial_Number] TEXT PRIMARY KEY,
+  [Employee_Serial_Number] TEXT NOT NULL PRIMARY KEY,
   [Accommodation] DOUBLE,
   [Cars_Other_Automotive] DOUBLE,
   [Sweeper_Gardener_Watchman] DOUBLE,

@@ -3,9 +3,9 @@ Imports Xunit
 
 Public Class ExcelTests
     Private Shared ReadOnly Employees As Object()() = {
-        New Object() {"X1", "ABCPX1111A", "ASHA", "x1@acme.example", 600000},
-        New Object() {"X2", "ABCPX2222B", "BALU", "x2@acme.example", 480000},
-        New Object() {"X3", "ABCPX3333C", "CHITRA", "x3@acme.example", 720000}}
+        New Object() {"X1", "ABCPX1111A", "ASHA", "x1@acme.example", 600000, "01/01/1981"},
+        New Object() {"X2", "ABCPX2222B", "BALU", "x2@acme.example", 480000, "02/02/1982"},
+        New Object() {"X3", "ABCPX3333C", "CHITRA", "x3@acme.example", 720000, "03/03/1983"}}
 
     ' Import > from MS Excel: the file is picked through the screen's file dialog, its first sheet
     ' and the target table chosen, then Import.
@@ -21,7 +21,7 @@ Public Class ExcelTests
 
     Friend Shared Function ImportEmployees(org As String) As String
         Program.AddOrganisation(Program.Start(), org)
-        Dim file As String = Program.MakeXls(IO.Path.Combine(IO.Path.GetTempPath(), "employees.xls"), "Staff", {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "Email_Address", "Total_Gross_Salary"}, Employees)
+        Dim file As String = Program.MakeXls(IO.Path.Combine(IO.Path.GetTempPath(), "employees.xls"), "Staff", {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "Email_Address", "Total_Gross_Salary", "Date_of_Birth"}, Employees)
         ImportExcel(file, "Form 16")
         Return file
     End Function

@@ -38,7 +38,7 @@ Public Class Form16Tests
         w.tbCert.Text = Program.MakePfx("certpass")
         w.tbCertPassword.Text = certPassword
         w.CheckBoxAddPassword.Checked = True
-        w.cmbPwd.Text = "PAN"
+        w.cmbPwd.Text = "Date of Birth"
     End Sub
 
     <Fact>
@@ -47,10 +47,12 @@ Public Class Form16Tests
         Dim f As formForm16 = RunWizard("FORM16 ORG", folder, Sub(w) SignWith(w, "certpass"))
         Assert.Contains(Program.Messages, Function(m) m.StartsWith("Finished generating forms."))
         Assert.Equal({"X1[ABCPX1111A].pdf", "X3[ABCPX3333C].pdf"}, IO.Directory.GetFiles(folder & "/Unsigned").Select(Function(p) IO.Path.GetFileName(p)).OrderBy(Function(n) n).ToArray())
+        ' Each file opens with its own employee's date of birth, not with the PAN.
         Dim signed As String = folder & "/Signed/X3[ABCPX3333C].pdf"
-        Assert.Contains("Incorrect password", Program.Run("pdfinfo", """" & signed & """"))
-        Assert.Contains("Signature is Valid", Program.Run("pdfsig", "-upw ABCPX3333C """ & signed & """"))
-        Assert.Contains("CHITRA", Program.Run("pdftotext", "-upw ABCPX3333C """ & signed & """ -"))
+        Assert.Contains("Incorrect password", Program.Run("pdfinfo", "-upw ABCPX3333C """ & signed & """"))
+        Assert.Contains("Incorrect password", Program.Run("pdfinfo", "-upw 01/01/1981 """ & signed & """"))
+        Assert.Contains("Signature is Valid", Program.Run("pdfsig", "-upw 03/03/1983 """ & signed & """"))
+        Assert.Contains("CHITRA", Program.Run("pdftotext", "-upw 03/03/1983 """ & signed & """ -"))
         f.Close()
         Dim created As DataTable = ModuleMain.GetData("Select Employee_Serial_Number, PDF_Filepath From F16 Where Form16_Created Like 'Created on%' Order By Employee_Serial_Number")
         Assert.Equal({"X1", "X3"}, created.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())

@@ -288,7 +288,8 @@ Partial Public Class Dallalin_Form16
         Next
         Dim shown As GroupBox = If(stage < groups.Length, groups(stage), GroupBox11)
         shown.Location = New Point(162, 9)
-        shown.Size = New Size(405, 335)
+        ' Each stage is as large as its own controls need (they grow with the font's scaling).
+        shown.Size = New Size(shown.Controls.Cast(Of Control).Max(Function(c) c.Right) + 8, shown.Controls.Cast(Of Control).Max(Function(c) c.Bottom) + 8)
         shown.Visible = True
         shown.BringToFront()
         ButtonBack.Enabled = stage > 0 AndAlso stage < groups.Length
@@ -299,7 +300,6 @@ Partial Public Class Dallalin_Form16
 
     ' The choices of the Options row (GetOptions), the templates and the system store's certificates.
     Private Sub Dallalin_Form16_Load(sender As Object, e As System.EventArgs) Handles Me.Load
-        cmbPwd.Items.AddRange(New Object() {"PAN", "Employee Serial Number"})
         If GetOptions() Then
             With gOptionsDt.Rows(0)
                 CheckDSC.Checked = gSign

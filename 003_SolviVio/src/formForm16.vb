@@ -77,13 +77,13 @@ Public Class formForm16
     Friend Function FillSelectedRecs() As Integer
         dgvF16.EndEdit()
         gSelectedRecs = New DataTable("SelectedRecs")
-        For Each sCol As String In {"EmpCode", "PAN", "EmpName", "Email", "Form16Date", "PreEmplrTDS", "PreEmplrIncome", "TotalTDSTotalTaxPaidOnPerquisite", "myITreturnString", "PDF_Filepath"}
+        For Each sCol As String In {"EmpCode", "PAN", "EmpName", "Email", "Form16Date", "PreEmplrTDS", "PreEmplrIncome", "TotalTDSTotalTaxPaidOnPerquisite", "myITreturnString", "PDF_Filepath", "DOB", "SecurityFld"}
             gSelectedRecs.Columns.Add(sCol)
         Next
         For Each r As DataGridViewRow In dgvF16.Rows
             If r.IsNewRow OrElse Not CBool(If(r.Cells("Select").Value, False)) Then Continue For
             Dim f As DataRow = CType(r.DataBoundItem, DataRowView).Row
-            gSelectedRecs.Rows.Add(f("Employee_Serial_Number"), f("Employee_PAN"), f("Full_Name"), f("Email_Address"), f("Form16Date"), f("PreEmplrTDS"), f("PreEmplrIncome"), f("TotalTDSTotalTaxPaidOnPerquisite"), f("mITrString"), f("PDF_Filepath"))
+            gSelectedRecs.Rows.Add(f("Employee_Serial_Number"), f("Employee_PAN"), f("Full_Name"), f("Email_Address"), f("Form16Date"), f("PreEmplrTDS"), f("PreEmplrIncome"), f("TotalTDSTotalTaxPaidOnPerquisite"), f("mITrString"), f("PDF_Filepath"), f("Date_of_Birth"), f("SecurityField"))
         Next
         If gSelectedRecs.Rows.Count = 0 Then MsgBox("Please select the employee(s).", MsgBoxStyle.Information)
         Return gSelectedRecs.Rows.Count
@@ -116,6 +116,7 @@ Public Class formForm16
         wizard.Dallalin_IsRegistered = gIsRegister
         wizard.Dallalin_F16_SelectedData = dsSelected
         pnlWizard.Controls.Add(wizard)
+        pnlWizard.Width = wizard.Width + 10
         pnlWizard.Visible = True
     End Sub
 

@@ -70,6 +70,8 @@ CREATE TABLE [F16] (
   [Designation] TEXT,
   [Email_Address] TEXT,
   [Gender] TEXT,
+  [Date_of_Birth] TEXT,
+  [SecurityField] TEXT,
   [Period_of_Employment_From] TEXT,
   [Period_of_Employment_To] TEXT,
   [ShortListCode] TEXT,

@@ -62,21 +62,38 @@ Public Class MailTests
                 m.rbSMTP.Checked = True
                 m.TxtIP.Text = "127.0.0.1"
                 m.TxtPort.Text = port.ToString
+                m.ChkSendPassword.Checked = True
+                m.rbSendInSeparateMail.Checked = True
                 m.btnTestSendMail.PerformClick()
                 Assert.Contains(Program.Messages, Function(s) s.StartsWith("Test mail(s) was sent to hr@acme.example"))
                 m.OK_Button.PerformClick()
                 Program.Pump()
-                Program.WaitFor(Function() Text.RegularExpressions.Regex.Matches(received.ToString, "MESSAGE FOLLOWS").Count >= 3)
+                Program.WaitFor(Function() Text.RegularExpressions.Regex.Matches(received.ToString, "MESSAGE FOLLOWS").Count >= 6)
             Finally
                 server.Kill()
             End Try
         End Using
+        ' The test mail and each employee's mail, each followed by its password mail (sent with
+        ' the same attachments, as the control's test mail does).
         Dim mails As String = received.ToString
-        Assert.Equal(3, Text.RegularExpressions.Regex.Matches(mails, "MESSAGE FOLLOWS").Count)
-        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(mails, "filename=X1\.pdf").Count)
-        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(mails, "filename=X3\.pdf").Count)
+        Assert.Equal(6, Text.RegularExpressions.Regex.Matches(mails, "MESSAGE FOLLOWS").Count)
+        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(mails, "filename=X1\.pdf").Count)
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(mails, "filename=X3\.pdf").Count)
+        Dim parts() As String = mails.Split({"MESSAGE FOLLOWS"}, StringSplitOptions.None)
+        Assert.Equal(2, parts.Count(Function(x) x.Contains("Password: ABCPX1111A")))
+        Assert.Single(parts, Function(x) x.Contains("Password: ABCPX3333C") AndAlso x.Contains("Subject: Password for Digitally Signed Document"))
         Assert.Contains("Mailing finished: 2 of 2 sent.", Program.Messages)
         Assert.Equal({"X1", "X3"}, Emailed())
+        ' With the server gone, each mail is recorded as not emailed, with the reason.
+        Dim down As CytaTra.DallalinEmailControl = OpenMailing("MAIL SMTP DOWN ORG")
+        CytaTra.ModuleMain.gAllowMailing = True
+        down.rbSMTP.Checked = True
+        down.TxtIP.Text = "127.0.0.1"
+        down.TxtPort.Text = port.ToString
+        down.OK_Button.PerformClick()
+        Program.Pump()
+        Dim statuses = ModuleMain.GetData("Select Form16_Emailed From F16 Where Employee_Serial_Number In ('X1', 'X3')").Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString)
+        Assert.Equal(2, statuses.Count(Function(st) st.StartsWith("Not emailed: ") AndAlso st.Length > "Not emailed: ".Length))
     End Sub
 
     <Fact>

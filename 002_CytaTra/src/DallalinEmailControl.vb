@@ -252,6 +252,8 @@ Public Class DallalinEmailControl
             gIsFromSmtp = rbSMTP.Checked
             FormProcess.Mailer = Me
             FormProcess.ShowDialog()
+            ' Shown comes once per form: the next mailing run gets a new FormProcess.
+            FormProcess.Dispose()
         End If
 
         ' The host form closes on every path that passes validation, including No and Cancel.
@@ -628,7 +630,6 @@ Public Class DallalinEmailControl
                                  ByVal sendToName As String, ByVal Subject As String, ByVal Body As String, _
                             Optional ByVal AttachmentFile As String = "", Optional ByVal SMTPServerString As String = "", _
                             Optional ByVal SMTPServerPort As String = "", Optional ByVal CCEmailID As String = "") As Boolean
-        Dim sErr As String
         Try
             Dim server As String
             Dim toEmailString As String
@@ -665,9 +666,8 @@ Public Class DallalinEmailControl
             SMTP_Server.Send(WebMessages)
             Return True
         Catch
-            ' This sender keeps the error text in a local variable and leaves gErrMail unchanged.
-            sErr = (Err.Description)
-            If InStr(sErr, "80080005") > 0 Then
+            gErrMail = (Err.Description)
+            If InStr(gErrMail, "80080005") > 0 Then
                 FormErrRecover.ShowDialog()
             End If
             Return False

@@ -60,15 +60,20 @@ Public Class VerifyTests
         Assert.Equal("Batch Filter", f.txtFilter.Text)
         Assert.Equal({"X1", "X3"}, Shown(f))
         Assert.Equal(2, ModuleMain.GetData("Select * From F16 Where ShortListCode='Batch Filter'").Rows.Count)
+        Dim refilter As Action(Of String) = Sub(list)
+                                                Program.WhenShown(Of formBatchFilter)(Sub(d)
+                                                                                          d.txtFilter.Text = list
+                                                                                          d.btnFilter.PerformClick()
+                                                                                      End Sub)
+                                                f.btnBatchFilter.PerformClick()
+                                                Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
+                                            End Sub
         ' A serial that matches nothing shortlists nothing.
-        filter = "Z9"
-        Program.WhenShown(Of formBatchFilter)(Sub(d)
-                                                  d.txtFilter.Text = filter
-                                                  d.btnFilter.PerformClick()
-                                              End Sub)
-        f.btnBatchFilter.PerformClick()
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
+        refilter("Z9")
         Assert.Empty(Shown(f))
+        ' A list typed line by line: under Mono, Enter ends a line with LF alone.
+        refilter("X2" & vbLf & "ABCPX1111A" & vbLf & "NOSUCH99")
+        Assert.Equal({"X1", "X2"}, Shown(f))
         f.btnClearFilter.PerformClick()
         Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
         Assert.Equal(3, Shown(f).Length)

@@ -39,9 +39,9 @@ Public Class formBatchFilter
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
-                ' Lines split only on CR LF and are not trimmed. A trailing space or tab stays
+                ' Lines split on CR LF or LF and are not trimmed. A trailing space or tab stays
                 ' part of the value, which matters for exact search.
-                sArray = Split(txtFilter.Text, vbCrLf)
+                sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
                 Dim sFilterString As String
                 sFilterString = ""
@@ -104,7 +104,7 @@ Public Class formBatchFilter
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
-                sArray = Split(txtFilter.Text, vbCrLf)
+                sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
                 Dim sFilterString As String
                 sFilterString = ""
@@ -151,7 +151,7 @@ Public Class formBatchFilter
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
-                sArray = Split(txtFilter.Text, vbCrLf)
+                sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
                 Dim sFilterString As String
                 sFilterString = ""
@@ -198,7 +198,7 @@ Public Class formBatchFilter
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
-                sArray = Split(txtFilter.Text, vbCrLf)
+                sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
                 Dim sFilterString As String
                 sFilterString = ""

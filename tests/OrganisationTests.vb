@@ -108,6 +108,15 @@ Public Class OrganisationTests
         Program.Pump()
         Assert.Equal("Set Password", main.ProtectDeductorToolStripMenuItem.Text)
         Assert.False(main.RemovePasswordToolStripMenuItem.Available)
+        ' A cancelled login leaves OPEN ORG open and the menu as it was for it.
+        Program.WhenShown(Of DialogLogin)(Sub(d) d.Cancel_Button.PerformClick())
+        home.lbOrg.SelectedItem = "SAFE ORG"
+        Program.Pump()
+        Assert.Equal("Set Password", main.ProtectDeductorToolStripMenuItem.Text)
+        Assert.False(main.RemovePasswordToolStripMenuItem.Available)
+        Assert.Equal("OPEN ORG", ModuleMain.DeductorName)
+        home.lbOrg.SelectedItem = "OPEN ORG"
+        Program.Pump()
         Program.Answers.Enqueue("wrong")
         Program.Answers.Enqueue("secret")
         home.lbOrg.SelectedItem = "SAFE ORG"

@@ -162,7 +162,7 @@ Partial Public Class FormHome
 
     Private Sub lbOrg_SelectedIndexChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lbOrg.SelectedIndexChanged
         ' The background worker is stopped and gOtherProcess set before the modal loading dialog
-        ' runs. The worker restarts afterwards only if gLoginAbort is False.
+        ' runs. The worker restarts, and the password menu follows the pick, only if gLoginAbort is False.
         ModuleMain.StopBackgroundWorkermitrlink()
         ModuleMain.gOtherProcess = True
 
@@ -187,7 +187,7 @@ Partial Public Class FormHome
         End If
 
         FillPie()
-        SetPasswordMenu()
+        If gLoginAbort = False Then SetPasswordMenu()
         ' The pie is refreshed from the newly loaded data before Edit_Org runs.
         Edit_Org()
 

@@ -19,9 +19,9 @@ Public Class ExcelTests
         Program.Pump()
     End Sub
 
-    Friend Shared Function ImportEmployees(org As String) As String
+    Friend Shared Function ImportEmployees(org As String, Optional reversed As Boolean = False) As String
         Program.AddOrganisation(Program.Start(), org)
-        Dim file As String = Program.MakeXls(IO.Path.Combine(IO.Path.GetTempPath(), "employees.xls"), "Staff", {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "Email_Address", "Total_Gross_Salary", "Date_of_Birth"}, Employees)
+        Dim file As String = Program.MakeXls(IO.Path.Combine(IO.Path.GetTempPath(), "employees.xls"), "Staff", {"Employee_Serial_Number", "Employee_PAN", "Full_Name", "Email_Address", "Total_Gross_Salary", "Date_of_Birth"}, If(reversed, Employees.Reverse(), Employees))
         ImportExcel(file, "Form 16")
         Return file
     End Function

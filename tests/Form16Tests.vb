@@ -3,9 +3,11 @@ Imports Xunit
 
 Public Class Form16Tests
     ' Create Form16 for two of three imported employees (their links filled): the wizard is set up
-    ' as a user would and started; the restart that ends a run is left out of the test.
-    Private Shared Function RunWizard(org As String, folder As String, setup As Action(Of CytaTra.Dallalin_Form16), Optional turbo As Boolean = False) As formForm16
-        ExcelTests.ImportEmployees(org)
+    ' as a user would and started; the restart that ends a run is left out of the test. A turbo run
+    ' takes all three, imported in reverse order, so the table's order isn't the serial order.
+    Private Shared Function RunWizard(org As String, folder As String, setup As Action(Of CytaTra.Dallalin_Form16), Optional turbo As Boolean = False, Optional prepare As Action = Nothing) As formForm16
+        ExcelTests.ImportEmployees(org, turbo)
+        If prepare IsNot Nothing Then prepare()
         ModuleMain.gOtherProcess = False
         ModuleMain.StartBackgroundWorkermitrlink()
         Program.WaitFor(Function() Not SolviVio.My.MyProject.Forms.MDIMain.BackgroundWorkermitrlink.IsBusy)
@@ -88,16 +90,20 @@ Public Class Form16Tests
         Dim attach As String = IO.Path.Combine(IO.Path.GetTempPath(), "f16attach")
         IO.Directory.CreateDirectory(attach)
         Program.MakePdf(attach & "/Extra_X2.pdf", 2)
+        ' X2's signed file can't be written (a folder has its name): its unsigned file stays.
         RunWizard("TURBO ORG", folder, Sub(w)
                                             w.chkTurbo.Checked = True
-                                            w.CheckDSC.Checked = False
+                                            SignWith(w, "certpass")
+                                            w.CheckBoxAddPassword.Checked = False
+                                            IO.Directory.CreateDirectory(folder & "/Signed/X2[ABCPX2222B].pdf")
                                             w.Check12BA.Checked = True
                                             w.CheckS10.Checked = True
                                             w.txtDynaFilePath.Text = attach
                                             w.chkFile1.Checked = True
                                             w.txtAFileF1.Text = "Extra_"
                                         End Sub, True)
-        Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()
+        Assert.Equal({"X2[ABCPX2222B].pdf"}, IO.Directory.GetFiles(folder & "/Unsigned").Select(Function(p) IO.Path.GetFileName(p)).ToArray())
+        Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").Concat(IO.Directory.GetFiles(folder & "/Signed")).OrderBy(Function(p) IO.Path.GetFileName(p)).ToArray()
         Assert.Equal({"X1[ABCPX1111A].pdf", "X2[ABCPX2222B].pdf", "X3[ABCPX3333C].pdf"}, files.Select(Function(p) IO.Path.GetFileName(p)).ToArray())
         Assert.Equal({6, 8, 6}, files.Select(Function(p) Pages(p)).ToArray())
         For Each pair In {({"X1", "ASHA"}), ({"X2", "BALU"}), ({"X3", "CHITRA"})}
@@ -106,6 +112,21 @@ Public Class Form16Tests
             Assert.Equal(6, Text.RegularExpressions.Regex.Matches(content, "Employee: ").Count)
             Assert.DoesNotContain({"ASHA", "BALU", "CHITRA"}.Where(Function(n) n <> pair(1)), Function(n) content.Contains(n))
         Next
+        SolviVio.My.MyProject.Forms.formForm16.Close()
+        Dim x2 As String = ModuleMain.GetData("Select PDF_Filepath From F16 Where Employee_Serial_Number='X2'").Rows(0)(0).ToString.Replace("\", "/")
+        Assert.True(IO.File.Exists(x2) AndAlso x2.Contains("/Unsigned/"), x2)
+        ' A link's address is made secure without waiting for a key on the console.
+        Dim linked As String = attach & "/linked.pdf"
+        Using doc As New PdfSharp.Pdf.PdfDocument
+            doc.AddPage().AddWebLink(New PdfSharp.Pdf.PdfRectangle(New PdfSharp.Drawing.XRect(10, 10, 100, 20)), "http://www.taxportal.example/form16")
+            doc.Save(linked)
+        End Using
+        Dim input As IO.TextReader = Console.In
+        Console.SetIn(New IO.StringReader("k"))
+        CytaTra.ModuleSplitter.ChangeToHttps(linked)
+        Assert.Equal(AscW("k"c), Console.In.Peek())
+        Console.SetIn(input)
+        Assert.Contains("https://taxportal.example/form16", IO.File.ReadAllText(linked))
     End Sub
 
     <Fact>
@@ -116,18 +137,26 @@ Public Class Form16Tests
         IO.Directory.CreateDirectory(statements)
         Program.MakePdf(statements & "/ABCPX1111A_2018-19.pdf", 2)
         Program.MakePdf(statements & "/ABCPX3333C_2018-19.pdf", 2)
-        RunWizard("TRACES ORG", folder, Sub(w)
-                                             w.chkTurbo.Checked = True
-                                             w.CheckDSC.Checked = False
-                                             w.Check12BA.Checked = False
-                                             w.CheckS10.Checked = False
-                                             w.CheckNSDLFOrm16.Checked = True
-                                             w.tbNSDLFolder.Text = statements
-                                         End Sub, True)
+        ' The salary annexure (its block's 12BA page left out) and X1's 80G page.
+        Dim f As formForm16 = RunWizard("TRACES ORG", folder, Sub(w)
+                                                                   w.chkTurbo.Checked = True
+                                                                   w.CheckDSC.Checked = False
+                                                                   w.Check12BA.Checked = False
+                                                                   w.CheckS10.Checked = True
+                                                                   w.chk80Cert.Checked = True
+                                                                   w.CheckNSDLFOrm16.Checked = True
+                                                                   w.tbNSDLFolder.Text = statements
+                                                               End Sub, True, Sub() ModuleMain.ExecuteSQLWithParams("Update F16 Set section80G_GrossAmount=5000 Where Employee_Serial_Number=?", "X1"))
         Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()
         Assert.Equal({"X1[ABCPX1111A].pdf", "X3[ABCPX3333C].pdf"}, files.Select(Function(p) IO.Path.GetFileName(p)).ToArray())
-        Assert.Equal({5, 5}, files.Select(Function(p) Pages(p)).ToArray())
+        Assert.Equal({7, 6}, files.Select(Function(p) Pages(p)).ToArray())
+        Assert.Contains("Form 80G", Program.Run("pdftotext", "-f 7 -l 7 """ & files(0) & """ -"))
         Assert.Contains("Verification", Program.Run("pdftotext", "-f 5 -l 5 """ & files(1) & """ -"))
+        Assert.DoesNotContain("BALU", Program.Run("pdftotext", """" & files(1) & """ -"))
         Assert.Equal("ABCPX2222B", IO.File.ReadAllText(IO.Path.GetTempPath() & "NSDLMissing.txt").Trim())
+        f.Close()
+        Dim paths As DataTable = ModuleMain.GetData("Select PDF_Filepath From F16 Where Employee_Serial_Number In ('X1', 'X3') Order By Employee_Serial_Number")
+        Assert.EndsWith("X1[ABCPX1111A].pdf", paths.Rows(0)(0).ToString)
+        Assert.EndsWith("X3[ABCPX3333C].pdf", paths.Rows(1)(0).ToString)
     End Sub
 End Class

@@ -64,6 +64,7 @@ Public Class MailTests
                 m.TxtPort.Text = port.ToString
                 m.ChkSendPassword.Checked = True
                 m.rbSendInSeparateMail.Checked = True
+                m.TxtEmailBody.Text = "Your ""Form16"" is attached."
                 m.btnTestSendMail.PerformClick()
                 Assert.Contains(Program.Messages, Function(s) s.StartsWith("Test mail(s) was sent to hr@acme.example"))
                 m.OK_Button.PerformClick()
@@ -73,17 +74,19 @@ Public Class MailTests
                 server.Kill()
             End Try
         End Using
-        ' The test mail and each employee's mail, each followed by its password mail (sent with
-        ' the same attachments, as the control's test mail does).
+        ' The test mail and each employee's mail, each followed by its password mail (its own
+        ' subject, no attachment).
         Dim mails As String = received.ToString
         Assert.Equal(6, Text.RegularExpressions.Regex.Matches(mails, "MESSAGE FOLLOWS").Count)
-        Assert.Equal(4, Text.RegularExpressions.Regex.Matches(mails, "filename=X1\.pdf").Count)
-        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(mails, "filename=X3\.pdf").Count)
+        Assert.Equal(2, Text.RegularExpressions.Regex.Matches(mails, "filename=X1\.pdf").Count)
+        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(mails, "filename=X3\.pdf").Count)
         Dim parts() As String = mails.Split({"MESSAGE FOLLOWS"}, StringSplitOptions.None)
-        Assert.Equal(2, parts.Count(Function(x) x.Contains("Password: ABCPX1111A")))
+        Assert.Equal(2, parts.Count(Function(x) x.Contains("Password: ABCPX1111A") AndAlso x.Contains("Subject: Password for Digitally Signed Document") AndAlso Not x.Contains("filename=")))
         Assert.Single(parts, Function(x) x.Contains("Password: ABCPX3333C") AndAlso x.Contains("Subject: Password for Digitally Signed Document"))
         Assert.Contains("Mailing finished: 2 of 2 sent.", Program.Messages)
         Assert.Equal({"X1", "X3"}, Emailed())
+        ' The body is saved as typed, quotes and all.
+        Assert.Equal("Your ""Form16"" is attached.", CytaTra.ModuleMain.gOptionsDt.Rows(0)("Body").ToString)
         ' With the server gone, each mail is recorded as not emailed, with the reason.
         Dim down As CytaTra.DallalinEmailControl = OpenMailing("MAIL SMTP DOWN ORG")
         CytaTra.ModuleMain.gAllowMailing = True

@@ -347,19 +347,20 @@ Public Class DallalinEmailControl
                      (Replace(txtPwdBody.Text _
                               , "<Form Name>", gFormName)) _
                               , "<Password>", DtSelectedRecs.Rows(i)("PAN").ToString())
+                    ' The password mail goes with its own subject and without the protected files.
                     If rbMSOutlook.Checked Then
                         gIsMailsent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
-                                                   TxtEmailSubject.Text, gBody, gSignedPdfPath, txtCCAddress.Text)
+                                                   txtPwdSubject.Text, gBody, "", txtCCAddress.Text)
                     ElseIf CheckBoxSMPTPServerCredentials.Checked = False Then
                         gIsMailsent = sendSMTPMAil(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
-                                                   TxtEmailSubject.Text, gBody, gSignedPdfPath, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
+                                                   txtPwdSubject.Text, gBody, "", Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
                     Else
                         gIsMailsent = SendMailOneAttachment(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                             TxtEmailAddress.Text, "Test Password Mail", _
-                                                            TxtEmailSubject.Text, gBody, _
-                                                            gSignedPdfPath, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
+                                                            txtPwdSubject.Text, gBody, _
+                                                            "", Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
 
                     End If
                 End If
@@ -542,8 +543,8 @@ Public Class DallalinEmailControl
         R.Item("EmailFrom") = TxtEmailAddress.Text
         R.Item("EmailFromName") = TxtEmailName.Text
         R.Item("Subject") = TxtEmailSubject.Text
-        ' Quotes are doubled and ends trimmed: say "hi" is stored as say ""hi"".
-        R.Item("Body") = Trim(Replace(TxtEmailBody.Text, """", """"""))
+        ' Ends trimmed; WriteXml escapes the text itself.
+        R.Item("Body") = Trim(TxtEmailBody.Text)
         R.Item("BodyHtmlPath") = TextFileHTML.Text
 
         R.Item("IsFromOutlook") = rbMSOutlook.Checked
@@ -603,7 +604,7 @@ Public Class DallalinEmailControl
             objAttachments = objMessage.Attachments
             ' Every comma-separated piece becomes one attachment, so no single path may contain a
             ' comma.
-            For Each file As String In Split(AttachmentFile, ",")
+            For Each file As String In AttachmentFile.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
                 ' Outlook places each attachment at body length + 1, after the last body
                 ' character; a 120-character body puts every file at position 121.
                 objAttachment = objAttachments.Add(file, , CDbl(sBodyType) + 1, sFormName)
@@ -649,21 +650,22 @@ Public Class DallalinEmailControl
             If SMTPServerPort <> "" Then SMTP_Server.Port = CInt(SMTPServerPort)
             Dim SMTP_from As New System.Net.Mail.MailAddress(FromEmail, fromNameString)
             Dim SMTP_to As New System.Net.Mail.MailAddress(toEmailString, toNameString)
-            Dim WebMessages As New System.Net.Mail.MailMessage(SMTP_from, SMTP_to)
-            If Not (ccEmailString = "") Then
-                WebMessages.Bcc.Add(ccEmailString)
-            End If
-            WebMessages.Subject = Subject
-            WebMessages.IsBodyHtml = True
-            ' IsBodyHtml is always True here, so CRLF pairs become line breaks: "Dear A," CRLF
-            ' "Regards" is sent as "Dear A,<br />Regards".
-            WebMessages.Body = Replace(Body, vbCrLf, "<br />")
-            For Each file As String In Split(AttachmentFile, ",")
-                Dim attach As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(file)
-                WebMessages.Attachments.Add(attach)
-            Next
-            SMTP_Server.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
-            SMTP_Server.Send(WebMessages)
+            Using WebMessages As New System.Net.Mail.MailMessage(SMTP_from, SMTP_to)
+                If Not (ccEmailString = "") Then
+                    WebMessages.Bcc.Add(ccEmailString)
+                End If
+                WebMessages.Subject = Subject
+                WebMessages.IsBodyHtml = True
+                ' IsBodyHtml is always True here, so CRLF pairs become line breaks: "Dear A," CRLF
+                ' "Regards" is sent as "Dear A,<br />Regards".
+                WebMessages.Body = Replace(Body, vbCrLf, "<br />")
+                For Each file As String In AttachmentFile.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
+                    Dim attach As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(file)
+                    WebMessages.Attachments.Add(attach)
+                Next
+                SMTP_Server.DeliveryMethod = System.Net.Mail.SmtpDeliveryMethod.Network
+                SMTP_Server.Send(WebMessages)
+            End Using
             Return True
         Catch
             gErrMail = (Err.Description)
@@ -696,7 +698,7 @@ Public Class DallalinEmailControl
             message.From = New System.Net.Mail.MailAddress(FromEmail)
             message.Body = Replace(Body, vbCrLf, "<br/>")
             message.Subject = Subject
-            For Each file As String In Split(AttachmentFile, ",")
+            For Each file As String In AttachmentFile.Split(New Char() {","c}, StringSplitOptions.RemoveEmptyEntries)
                 Dim attach As System.Net.Mail.Attachment = New System.Net.Mail.Attachment(file)
                 message.Attachments.Add(attach)
             Next
@@ -714,6 +716,9 @@ Public Class DallalinEmailControl
                 FormErrRecover.ShowDialog()
             End If
             Return False
+        Finally
+            message.Dispose()
+            Smtp.Dispose()
         End Try
     End Function
 

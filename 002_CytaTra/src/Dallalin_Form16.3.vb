@@ -198,7 +198,7 @@ Partial Public Class Dallalin_Form16
             report.Database.Tables("Options").SetDataSource(gOptionsDt)
 
         Catch exp
-            MsgBox("Error while asigning database to report. Error :" & exp.Message & vbCrLf & "Sub Report Name: " & rpt.Name)
+            MsgBox("Error while asigning database to report. Error :" & exp.Message & vbCrLf & "Sub Report Name: " & If(rpt Is Nothing, "", rpt.Name))
         End Try
 
 
@@ -240,6 +240,9 @@ Partial Public Class Dallalin_Form16
                 Form16StartTime = Now
 
                 If BackgroundWorker1.CancellationPending Then
+                    report.Close()
+                    report.Dispose()
+                    If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -317,6 +320,9 @@ Partial Public Class Dallalin_Form16
                 End If
 
                 If BackgroundWorker1.CancellationPending Then
+                    report.Close()
+                    report.Dispose()
+                    If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -370,6 +376,9 @@ Partial Public Class Dallalin_Form16
 
                         ' A failed signature stops the whole run, not just this record.
                         If Not SignPDF(Ifile, Ofile, PassStr) Then
+                            report.Close()
+                            report.Dispose()
+                            If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
                             Exit Sub
                         End If
 
@@ -572,7 +581,7 @@ Partial Public Class Dallalin_Form16
                 ' Each attempt writes to a fresh temp name. The loop ends only on success or when
                 ' Try_Again returns False, which cancels the run.
                 While True
-                    TempForm16 = System.IO.Path.GetTempFileName() + ".pdf" 'Create new file for the Turbo Form16
+                    TempForm16 = System.IO.Path.Combine(System.IO.Path.GetTempPath(), System.IO.Path.GetRandomFileName() + ".pdf") 'Create new file for the Turbo Form16
 
                     Me.lblStatus.Text = "Creating Form16 ..."
                     Application.DoEvents()
@@ -722,8 +731,13 @@ Partial Public Class Dallalin_Form16
                 ' The progress count rises for every file, whether or not signing is on.
                 For count = 0 To PDFFiles.Length - 1
                     If ModuleMain.gSign = True Then
-                        SignPDF(PDFFiles(count), PdfSignedFilenames(count), PdfPasswords(count))
-                        If IO.File.Exists(PDFFiles(count)) Then IO.File.Delete(PDFFiles(count))
+                        ' A file that fails to sign is kept and recorded unsigned, without a password.
+                        If SignPDF(PDFFiles(count), PdfSignedFilenames(count), PdfPasswords(count)) Then
+                            If IO.File.Exists(PDFFiles(count)) Then IO.File.Delete(PDFFiles(count))
+                        Else
+                            PdfSignedFilenames(count) = PDFFiles(count)
+                            PdfPasswords(count) = ""
+                        End If
                     End If
 
                     dgvProcess.Rows(0).Cells(1).Value += 1
@@ -738,8 +752,8 @@ Partial Public Class Dallalin_Form16
                     'Update status 
                     gUpdateTable.Rows.Add()  'Increase the Rows
                     gUpdateTable.Rows(curr)("EmpNo") = drowf16("Employee_Serial_Number").ToString
-                    gUpdateTable.Rows(curr)("PDFFilePath") = IIf(ModuleMain.gSign = True, PdfSignedFilenames(dtTempTable.Tables("F16").Rows.IndexOf(drowf16)), PDFFiles(dtTempTable.Tables("F16").Rows.IndexOf(drowf16)))
-                    gUpdateTable.Rows(curr)("Password") = PdfPasswords(dtTempTable.Tables("F16").Rows.IndexOf(drowf16))
+                    gUpdateTable.Rows(curr)("PDFFilePath") = IIf(ModuleMain.gSign = True, PdfSignedFilenames(Array.IndexOf(selectrows, drowf16)), PDFFiles(Array.IndexOf(selectrows, drowf16)))
+                    gUpdateTable.Rows(curr)("Password") = PdfPasswords(Array.IndexOf(selectrows, drowf16))
                     gUpdateTable.Rows(curr)("Status") = "Created on " & Format(Now, "dd/MM/yyyy hh:mm tt")
                     curr += 1
                 Next
@@ -756,7 +770,7 @@ Partial Public Class Dallalin_Form16
                     ' (10-3)*40 = 280 s.
                     dgvProcess.Rows(3).Cells(1).Value = SecondsToText(((ModuleMain.gDS_Data.Tables("F16").Rows.Count / progress - sRptCount / progress) * dInterval))
                 End If
-                If ((gSelectedRecs.Rows.Count / progress - sRptCount / progress) * dInterval) > 60 Then
+                If ((ModuleMain.gDS_Data.Tables("F16").Rows.Count / progress - sRptCount / progress) * dInterval) > 60 Then
                     dgvProcess.Rows(4).Cells(1).Value = Format(DateTime.Now.AddMinutes(((ModuleMain.gDS_Data.Tables("F16").Rows.Count / progress - sRptCount / progress) * dInterval) / 60), "hh:mm:ss tt")
                 Else
                     dgvProcess.Rows(4).Cells(1).Value = Format(DateTime.Now.AddSeconds(((ModuleMain.gDS_Data.Tables("F16").Rows.Count / progress - sRptCount / progress) * dInterval)), "hh:mm:ss tt")

@@ -58,7 +58,7 @@ Public Class FormProcess
                 gErrMail = ""
                 Dim bSent As Boolean = Send(sTo, r("EmpName").ToString, Mailer.TxtEmailSubject.Text, sBody, sAttach)
                 If bSent AndAlso Mailer.ChkSendPassword.Checked AndAlso Mailer.rbSendInSeparateMail.Checked Then
-                    bSent = Send(sTo, r("EmpName").ToString, Mailer.txtPwdSubject.Text, sPwdBody, sAttach)
+                    bSent = Send(sTo, r("EmpName").ToString, Mailer.txtPwdSubject.Text, sPwdBody, "")
                 End If
                 sStatus = If(bSent, "Emailed to " & sTo & " on " & Format(Now, "dd/MM/yyyy hh:mm tt"), "Not emailed: " & gErrMail)
             End If

@@ -86,6 +86,7 @@ Module ModuleSplitter
 
             dst_doc.Save(DestFilename, CType(0, SDFDoc.SaveOptions))
             in_doc3.Close()
+            NSDL_in_doc3.Close()
 
             dst_doc.Close()
             PDFNet.Terminate()
@@ -95,6 +96,8 @@ Module ModuleSplitter
             ' Any failure is logged with the PAN and flagged, the same as a missing statement.
             My.Computer.FileSystem.WriteAllText(NSDLMissing, PAN & vbCrLf, True)
             NSDLMissingCount = True
+            If in_doc3 IsNot Nothing Then in_doc3.Close()
+            If NSDL_in_doc3 IsNot Nothing Then NSDL_in_doc3.Close()
         End Try
     End Sub
     Public Sub RemoveFooter(ByVal FileName As String)
@@ -175,8 +178,11 @@ Module ModuleSplitter
                 MergeFiles(Pages, sDestFile(counter), sSourceFile)
 
             End If
-            ChangeToHttps(sDestFile(counter))
-            AttachPDF(sEmployeeNumber(counter), sDestFile(counter))
+            ' A merge that failed wrote no file, so the follow-on steps are skipped.
+            If My.Computer.FileSystem.FileExists(sDestFile(counter)) Then
+                ChangeToHttps(sDestFile(counter))
+                AttachPDF(sEmployeeNumber(counter), sDestFile(counter))
+            End If
             counter += 1
             ' Moves past every page of this employee, including the extra page when present.
             i += iSplitAfter
@@ -212,9 +218,9 @@ Module ModuleSplitter
                     Pages(index2) = (i + index2 + 1)
                 ElseIf isF16_SalAnnx = True And gISgenerateForm12BA = False Then
                     SplitAfterEvery = 5
-                    If index2 = 3 Then
-                        ' Skips the fourth page of the block, e.g. i=0 gives pages 1,2,3,5 once
-                        ' index 3 is reached.
+                    If index2 >= 3 Then
+                        ' Skips the fourth page of the block, e.g. i=0 gives pages 1,2,3,5 (and 6
+                        ' for an extra 80G page) once index 3 is reached.
                         Pages(index2) = (i + index2 + 2)
                     Else
                         Pages(index2) = (i + index2 + 1)
@@ -235,9 +241,8 @@ Module ModuleSplitter
             End If
 
             counter += 1
-            ' The next block start comes from the employee count times a fixed 4 or 5, not from
-            ' iSplitAfter, so an extra page from s80G does not shift later blocks here.
-            i = counter * SplitAfterEvery
+            ' The next block starts a fixed 4 or 5 pages on, plus the extra page from s80G.
+            i += SplitAfterEvery + iSplitAfter - OGSplitAfter
         End While
     End Sub
 
@@ -266,7 +271,6 @@ Module ModuleSplitter
                 ' Output some common annotation properties if the annotation is valid
                 If cur_annot.IsValid() Then
                     Console.WriteLine("Annot Type: {0:s}", cur_annot.GetSDFObj().Get("Subtype").Value().GetName())
-                    Console.Read()
                     Dim annot_rect As Rect = cur_annot.GetRect()
                     Console.WriteLine("  Position: {0:f}, {1:f}, {2:f}, {3:f}", annot_rect.x1, annot_rect.y1, annot_rect.x2, annot_rect.y2)
 

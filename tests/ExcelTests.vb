@@ -69,27 +69,31 @@ Public Class ExcelTests
         pic.llTemplate.Links(0).Enabled = True
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(pic.llTemplate, {New LinkLabelLinkClickedEventArgs(pic.llTemplate.Links(0))})
         Assert.True(IO.File.Exists(template))
-        ' The user fills the template's columns A-K: two changes and a serial that doesn't exist.
+        ' The user fills the template's columns A-K: two changes, a salary that isn't a number and a
+        ' serial that doesn't exist.
         Dim book As New NPOI.HSSF.UserModel.HSSFWorkbook(IO.File.OpenRead(template))
         Dim columns() As String = book.GetSheetAt(0).GetRow(0).Cells.Select(Function(c) c.StringCellValue).ToArray()
         Assert.Equal(11, columns.Length)
         Dim file As String = Program.MakeXls(template, book.GetSheetName(0), columns, {
-            New Object() {"X1", "", "asha@new.example", "", "", "", "", "", 650000, "", ""},
+            New Object() {"X1", "", "asha@new.example", "", "", "", "", "", "6,50,000", "", ""},
+            New Object() {"X2", "", "balu@new.example", "", "", "", "", "", "N/A", "", ""},
             New Object() {"X3", "", "", "", "MANAGER", "", "", "", 750000, "", 750000},
             New Object() {"X9", "", "nobody@acme.example", "", "", "", "", "", "", "", ""}})
         Program.Answers.Enqueue(file)
         pic.btnBrowse.PerformClick()
         pic.btnImport.PerformClick()
-        Assert.Equal(3, pic.dgvList.Rows.Count)
+        Assert.Equal(4, pic.dgvList.Rows.Count)
         Program.Answers.Enqueue(DialogResult.Yes)
         Program.Answers.Enqueue(DialogResult.No)
         pic.btnCorrect.PerformClick()
         Program.Pump()
-        Assert.Contains("Total Record(s) updated 2/3.", Program.Messages)
+        Assert.Contains("Total Record(s) updated 2/4.", Program.Messages)
+        Assert.Equal("x2@acme.example", ModuleMain.DT_F16.Select("Employee_Serial_Number='X2'")(0)("Email_Address"))
         Dim f16 As DataTable = ModuleMain.GetData("Select * From F16 Order By Employee_Serial_Number")
         Assert.Equal("asha@new.example", f16.Rows(0)("Email_Address"))
         Assert.Equal(650000.0, CDbl(f16.Rows(0)("Total_Gross_Salary")))
         Assert.Equal(480000.0, CDbl(f16.Rows(1)("Total_Gross_Salary")))
+        Assert.Equal("x2@acme.example", f16.Rows(1)("Email_Address"))
         Assert.Equal("MANAGER", f16.Rows(2)("Designation"))
         Assert.Equal(750000.0, CDbl(f16.Rows(2)("Balance_Gross_Salary_Allowance")))
         Assert.Contains("X9 - No record found in database", IO.File.ReadAllText(IO.Path.GetTempPath() & "TempPIC.txt"))

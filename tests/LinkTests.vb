@@ -40,5 +40,15 @@ Public Class LinkTests
         Assert.Equal("MUMA12345B", shown("TAN of Deductor"))
         Assert.Equal(ModuleMain.AYear, shown("Assessment Year"))
         Assert.Equal("2", shown("EncryptionCVal"))
+        ' A short link shows its few fields; a link that isn't Base64 is refused with a message.
+        decoder = New Dialog1
+        decoder.Show()
+        decoder.TextBox1.Text = "https://myitreturn.com/f16?Input=" & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("E7^ABCPE7777K"))
+        decoder.Button1.PerformClick()
+        Assert.Equal("ABCPE7777K", CStr(decoder.DataGridView1.Rows(1).Cells(1).Value))
+        decoder.TextBox1.Text = links(1) & "&lang=en"
+        decoder.Button1.PerformClick()
+        decoder.Close()
+        Assert.Contains(Program.Messages, Function(m) m.StartsWith("Unable to decode the link."))
     End Sub
 End Class

@@ -9,6 +9,23 @@ Public Class OrganisationTests
         Assert.True(IO.File.Exists(ModuleMain.DBPath & "ACME TEST.mdb"))
         Assert.Contains("ACME TEST", home.lbOrg.Items.Cast(Of Object).Select(Function(o) o.ToString))
         Assert.Equal("MUMA12345B", ModuleMain.DT_Deductor.Rows(0)("TANofDeductorSeller"))
+        ' The same name again is saved under the name given in the save dialog.
+        home.btnAddnewOrg.PerformClick()
+        Program.FillDeductor(home, "ACME TEST", "PUNA12345C", "AAACA1234F")
+        Program.Answers.Enqueue(DialogResult.OK)
+        Program.Answers.Enqueue("ACME TEST 2.mdb")
+        home.OK_Button.PerformClick()
+        Program.Pump()
+        Assert.Contains("The database with the name 'ACME TEST' already exists. Please give other name to save database.", Program.Messages)
+        home.lbOrg.SelectedItem = "ACME TEST 2"
+        Program.Pump()
+        Assert.Equal("PUNA12345C", ModuleMain.DT_Deductor.Rows(0)("TANofDeductorSeller"))
+        home.lbOrg.SelectedItem = "ACME TEST"
+        Program.Pump()
+        Assert.Equal("MUMA12345B", ModuleMain.DT_Deductor.Rows(0)("TANofDeductorSeller"))
+        ' A year that can't be read gives the link worker back.
+        Assert.False(home.AY_Changed(""))
+        Assert.False(ModuleMain.gOtherProcess)
     End Sub
 
     <Fact>

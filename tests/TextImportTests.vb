@@ -37,7 +37,8 @@ Public Class TextImportTests
     Public Sub Form16FileFillsF16AndSection80C()
         Program.AddOrganisation(Program.Start(), "TEXT F16 ORG")
         Dim cols = Columns(ModuleMain.DT_F16)
-        Dim emps = {"T1", "T2", "T3"}.Select(Function(s) New Dictionary(Of String, String) From {{"Employee_Serial_Number", s}, {"Employee_PAN", "ABCPT1234" & s.Last}, {"Full_Name", "Name " & s}, {"Total_Gross_Salary", "600000"}, {"CVIA1_GrossAmount", "150000"}, {"CVIA1_DeductibleAmount", "150000"}})
+        ' A line with no serial number is left out.
+        Dim emps = {"T1", "T2", "T3", ""}.Select(Function(s) New Dictionary(Of String, String) From {{"Employee_Serial_Number", s}, {"Employee_PAN", "ABCPT1234" & s.LastOrDefault}, {"Full_Name", "Name " & s}, {"Total_Gross_Salary", "600000"}, {"CVIA1_GrossAmount", "150000"}, {"CVIA1_DeductibleAmount", "150000"}})
         ImportText("Form 16", cols, Rows(cols, ModuleMain.DT_F16, emps))
         Assert.Contains("Data Import Completed Successfully.", Program.Messages)
         Assert.Equal(3, Count("Select * From F16 Where Total_Gross_Salary=600000"))
@@ -74,5 +75,10 @@ Public Class TextImportTests
         ImportText("Form 16", cols, Rows(cols, ModuleMain.DT_Annexure, {New Dictionary(Of String, String) From {{"Employee_Serial_Number", "B1"}}}))
         Assert.Contains(Program.Messages, Function(m) m.StartsWith("Please check Form Type:"))
         Assert.Equal(0, Count("Select * From F16"))
+        ' A row that can't be read stops the import and leaves none of its rows pending.
+        cols = Columns(ModuleMain.DT_F16)
+        ImportText("Form 16", cols, Rows(cols, ModuleMain.DT_F16, {"B1", "B2"}.Select(Function(s) New Dictionary(Of String, String) From {{"Employee_Serial_Number", s}, {"Total_Gross_Salary", If(s = "B2", "abc", "1000")}})))
+        Assert.Equal(2, Program.Messages.Where(Function(m) m.StartsWith("Please check Form Type:")).Count)
+        Assert.Equal(0, ModuleMain.DT_F16.Rows.Count)
     End Sub
 End Class

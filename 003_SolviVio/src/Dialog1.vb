@@ -30,9 +30,14 @@ Public Class Dialog1
         Dim splitText As String() = Split(linktext, "Input=")
         linktext = splitText(splitText.Length - 1)
         Dim actualtext As String
-        ' The payload must be Base64. Otherwise FromBase64String throws a FormatException, and
-        ' nothing here catches it.
-        Dim obfuscated As Byte() = Convert.FromBase64String(linktext)
+        ' The payload must be Base64. Otherwise the link is refused with a message.
+        Dim obfuscated As Byte()
+        Try
+            obfuscated = Convert.FromBase64String(linktext)
+        Catch ex As FormatException
+            MsgBox("Unable to decode the link. Error: " & ex.Message, MsgBoxStyle.Critical)
+            Exit Sub
+        End Try
         ' ASCII decoding turns every byte above 127 into "?".
         actualtext = System.Text.Encoding.ASCII.GetString(obfuscated)
         ' Fields are "^"-separated and positional: part N is shown beside FieldData(N), so the
@@ -61,9 +66,9 @@ Public Class Dialog1
     End Sub
 
     Public Sub LoadFields(ByVal len As Integer)
-        ' ReDim takes an upper bound, so len parts give len + 1 slots. For example, 76 parts give
-        ' indices 0 to 76.
-        ReDim FieldData(len)
+        ' ReDim takes an upper bound, so len parts give len + 1 slots, and never fewer than the 76
+        ' names below. For example, 76 parts give indices 0 to 76.
+        ReDim FieldData(Math.Max(len, 75))
         FieldData(0) = "Employee Serial Number"
         FieldData(1) = "Employee PAN"
         FieldData(2) = "First Name"

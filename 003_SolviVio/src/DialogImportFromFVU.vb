@@ -44,6 +44,7 @@ Public Class DialogImportFromFVU
                 Else
                     MsgBox("Source file not found it may be deleted/removed.", MsgBoxStyle.Critical)
                     Me.Close()
+                    Exit Sub
                 End If
 
                 Try
@@ -56,13 +57,14 @@ Public Class DialogImportFromFVU
                     Dim Path_Renamed As String = Path.GetDirectoryName(sFVUTempFilePath) & "\"
 
                     ' fvu is listed among Extensions so the driver accepts that file extension.
-                    Dim dbConnection As New OdbcConnection(("Driver={Microsoft Text Driver (*.txt; *.csv)};Dbq=" & Path_Renamed & ";Extensions=asc,csv,tab,txt,fvu;Persist Security Info=False").Trim)
-                    dbConnection.Open()
-                    Dim strQuery As String = "select * from [" & FileName & "]"
-                    Dim dbDataAdapter = New OdbcDataAdapter(strQuery, dbConnection)
-                    ' The table name carries k so Fill_In_Grids can look it up.
-                    dbDataAdapter.Fill(dataSet, "Table" & k)
-                    dbConnection.Close()
+                    Using dbConnection As New OdbcConnection(("Driver={Microsoft Text Driver (*.txt; *.csv)};Dbq=" & Path_Renamed & ";Extensions=asc,csv,tab,txt,fvu;Persist Security Info=False").Trim)
+                        dbConnection.Open()
+                        Dim strQuery As String = "select * from [" & FileName & "]"
+                        Dim dbDataAdapter = New OdbcDataAdapter(strQuery, dbConnection)
+                        ' The table name carries k so Fill_In_Grids can look it up.
+                        dbDataAdapter.Fill(dataSet, "Table" & k)
+                        dbConnection.Close()
+                    End Using
 
                     ' The deductor database is chosen from the first file holding a BH record;
                     ' later quarters are read into it.
@@ -385,7 +387,9 @@ Public Class DialogImportFromFVU
             If gLoginAbort = False Then StartBackgroundWorkermitrlink()
             Application.DoEvents()
         Catch ex As Exception
+            ' The caller reports the error and writes nothing into the removed database.
             If st <> "" AndAlso File.Exists(DBPath & st & ".mdb") Then File.Delete(DBPath & st & ".mdb")
+            Throw
         End Try
     End Sub
 

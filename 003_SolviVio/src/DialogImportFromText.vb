@@ -55,10 +55,12 @@ Public Class DialogImportFromText
 				End If
 			Next
 		Catch ex As Exception
-			' Only the null-reference message is reported; any other error here ends the renaming
-			' with no message.
+			' The null-reference message means a column name with special characters; any other
+			' error ends the renaming with its own message.
 			If ex.Message = "Object reference not set to an instance of an object." Then
 				MsgBox("One of the text file column names contains special characters like '.',* and etc. Please remove and try again.", MsgBoxStyle.Critical)
+			Else
+				MsgBox("Unable to map the text file columns. Error: " & ex.Message, MsgBoxStyle.Critical)
 			End If
 		End Try
 		Application.DoEvents()
@@ -133,7 +135,7 @@ Public Class DialogImportFromText
 			da.Fill(dataSet, "Payments")
 			' Rows whose first column is Null are removed. The grid's default view hides deleted
 			' rows, so the import loop over dgv.Rows skips them.
-			j = dataSet.Tables("Payments").Select("[" & (dataSet.Tables("Payments").Columns(0).ColumnName.ToString & "]=Null"))
+			j = dataSet.Tables("Payments").Select("[" & (dataSet.Tables("Payments").Columns(0).ColumnName.ToString & "] Is Null"))
 			Dim s As DataRow
 			For Each s In j
 				s.Delete()
@@ -145,6 +147,7 @@ Public Class DialogImportFromText
 		Catch ex As Exception
 			MessageBox.Show(ex.Message)
 			Me.Close()
+			Exit Sub
 		End Try
 
 		' The import looks up grid cells by the target table's column names, so the renaming has
@@ -175,9 +178,8 @@ Public Class DialogImportFromText
 						DuplicateFound = True
 					End If
 
-					' DuplicateFound is not reset inside the loop, so after the first match every
-					' following serial is also deleted from all seven tables.
-					If DuplicateFound Then
+					' Only a serial already stored is deleted from all seven tables.
+					If flRows.Length > 0 Then
                         Dim dSQL As String
 						dSQL = "delete * from  12BA where Employee_Serial_Number='" & sSerial & "'"
 						ExecuteSQL(dSQL)
@@ -279,6 +281,8 @@ Public Class DialogImportFromText
 			gJustImported = True
 			Me.Close()
 		Catch ex As Exception
+			' Rows added before the failure are dropped, so Import can be run again.
+			DT_Import.RejectChanges()
 			MsgBox("Please check Form Type:" & ex.Message, MsgBoxStyle.Critical)
 		End Try
 	End Sub

@@ -43,6 +43,7 @@ Partial Public Class FormHome
         Try
             Dim f1 As FormLoading = New FormLoading(lbOrg.SelectedItem.ToString)
             f1.ShowDialog()
+            f1.Dispose()
         Catch ex As Exception
             MsgBox("Unable to process deductor details. Error: " & ex.ToString, MsgBoxStyle.Critical)
         End Try
@@ -172,6 +173,7 @@ Partial Public Class FormHome
             ' reported by the message box below.
             Dim f1 As FormLoading = New FormLoading(lbOrg.SelectedItem.ToString)
             f1.ShowDialog()
+            f1.Dispose()
         Catch ex As Exception
             MsgBox("Unable to process deductor details. Error: " & ex.ToString, MsgBoxStyle.Critical)
         End Try
@@ -263,6 +265,7 @@ Partial Public Class FormHome
             Dim bounds As New Size(150, 150)
 
             DrawPieChart(Percentages, slices, gr, origin, bounds)
+            gr.Dispose()
             My.Application.DoEvents()
 
         Catch ex As Exception

@@ -26,10 +26,12 @@ Partial Public Class FormHome
         start_angle = 0
 
         For i As Integer = 0 To percents.Length - 1
-            surface.FillPie(New SolidBrush(colors(i)), _
-                New Rectangle(location, pieSize), _
-                CSng(start_angle * 360 / 100), _
-                CSng(percents(i) * 360 / 100))
+            Using brush As New SolidBrush(colors(i))
+                surface.FillPie(brush, _
+                    New Rectangle(location, pieSize), _
+                    CSng(start_angle * 360 / 100), _
+                    CSng(percents(i) * 360 / 100))
+            End Using
             ' Each slice starts where the previous one ended. Because the total is 100, the last
             ' slice ends at 360 degrees.
             start_angle += percents(i)
@@ -138,7 +140,11 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
 
             Return True
         Catch ex As Exception
-
+            ' The worker and the status bar are given back as the end of the Try leaves them.
+            gOtherProcess = False
+            StartBackgroundWorkermitrlink()
+            MDIMain.ToolStripProgressBar1.Visible = False
+            MDIMain.ToolStripStatusLabel1.Text = "Ready"
             Return False
         End Try
     End Function
@@ -381,7 +387,7 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
     End Sub
 
     Private Sub btnBrowseLogo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Browse_Image("Logo")
+        If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then Browse_Image("Logo")
     End Sub
 
     ''' <summary>
@@ -407,12 +413,12 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
     End Sub
 
     Private Sub btnBrowseScanImg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Browse_Image("ScanSign")
+        If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then Browse_Image("ScanSign")
 
     End Sub
 
     Private Sub btnStampBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Browse_Image("Stamp")
+        If OpenFileDialog.ShowDialog = Windows.Forms.DialogResult.OK Then Browse_Image("Stamp")
     End Sub
 
     ''' <summary>

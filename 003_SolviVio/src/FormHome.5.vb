@@ -11,6 +11,8 @@ Partial Public Class FormHome
     Private Sub OK_Button_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
         Dim sDeductorName As String = ""
+        ' The database this save copied from the template, removed again if the save fails.
+        Dim sNewDB As String = ""
 
         Try
             If Validate_Data() = True Then
@@ -26,13 +28,18 @@ Partial Public Class FormHome
                             ' The folder comes from the year selector: characters 4 to 7 of its
                             ' text name the subfolder under data.
                             DBPath = My.Application.Info.DirectoryPath & "\data\" & Mid(ddAY.Text, 4, 4) & "\"
-                            If MsgBox("The database with the name '" & ModuleMain.FileNameStr & "' already exists. Please give other name to save database.", MsgBoxStyle.Information) = MsgBoxResult.Ok Then
+                            If MsgBox("The database with the name '" & ModuleMain.DeductorName & "' already exists. Please give other name to save database.", MsgBoxStyle.Information) = MsgBoxResult.Ok Then
                                 SaveFileDialog1.Title = "Give a new name to store database"
                                 SaveFileDialog1.FileName = ModuleMain.DeductorName & ".mdb"
                                 SaveFileDialog1.Filter = "Microsoft Access Database (*.mdb) |*.mdb;"
 
+                                ' The new deductor is saved under the name given; no name, no save.
                                 If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-                                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName) & ".mdb")
+                                    ModuleMain.DeductorName = Path.GetFileNameWithoutExtension(SaveFileDialog1.FileName)
+                                    My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & ModuleMain.DeductorName & ".mdb")
+                                    sNewDB = DBPath & ModuleMain.DeductorName & ".mdb"
+                                Else
+                                    Exit Sub
                                 End If
 
                             Else
@@ -43,6 +50,7 @@ Partial Public Class FormHome
                             ' My.Computer.FileSystem.CopyFile throws if the target already exists,
                             ' which is why the existence check runs first.
                             My.Computer.FileSystem.CopyFile(My.Application.Info.DirectoryPath & "\data\format\F16C.mdb", DBPath & DeductorName & ".mdb")
+                            sNewDB = DBPath & DeductorName & ".mdb"
                         End If
                     End If
 
@@ -166,8 +174,8 @@ Partial Public Class FormHome
             MsgBox(ex.Message)
             ' When a new deductor fails partway, the database just copied for it is removed. A
             ' retry then does not land in the "already exists" branch.
-            If ModuleMain.isEditMode = False Then
-                File.Delete(ModuleMain.DBPath & ModuleMain.DeductorName & ".mdb")
+            If sNewDB <> "" Then
+                File.Delete(sNewDB)
             End If
         End Try
     End Sub

@@ -310,12 +310,13 @@ Partial Module ModuleMain
         If Not My.Computer.FileSystem.FileExists(FileDataPath) Then MsgBox("Unable to insert/update/delete into from database '" & FileNameStr & "'.It may be renamed/moved/deleted.", MsgBoxStyle.Critical)
         Try
             Dim objOleDbCommand As New OleDb.OleDbCommand
-            Dim objOleDbConnection As New OleDb.OleDbConnection(sConStr)
-            objOleDbCommand.CommandText = sSQL
-            objOleDbCommand.Connection = objOleDbConnection
-            objOleDbConnection.Open()
-            ExecuteSQL = objOleDbCommand.ExecuteNonQuery()
-            objOleDbConnection.Close()
+            Using objOleDbConnection As New OleDb.OleDbConnection(sConStr)
+                objOleDbCommand.CommandText = sSQL
+                objOleDbCommand.Connection = objOleDbConnection
+                objOleDbConnection.Open()
+                ExecuteSQL = objOleDbCommand.ExecuteNonQuery()
+                objOleDbConnection.Close()
+            End Using
             ExecuteSQL = 1 'set the return value
         Catch ex As Exception
             ExecuteSQL = 0 'set the return value
@@ -836,7 +837,7 @@ Partial Module ModuleMain
         Dim k As Int32
         Dim TDSEmpCode As String = ""
         Try
-            sSQL = "SELECT F16.[Employee Serial Number],F16.[TDS Amount_12], F16.[TDS Amount_1], F16.[Surcharge Amount_1], F16.[Education Cess Amount_1], F16.Higher_Education_Cess_1, F16.Total_Tax_Deposited_1, F16.[TDS Amount_2], F16.[Surcharge Amount_2], F16.[Education Cess Amount_2], F16.Higher_Education_Cess_2, F16.Total_Tax_Deposited_2, F16.[TDS Amount_3], F16.[Surcharge Amount_3], F16.[Education Cess Amount_3], F16.Higher_Education_Cess_3, F16.Total_Tax_Deposited_3, F16.[TDS Amount_4], F16.[Surcharge Amount_4], F16.[Education Cess Amount_4], F16.Higher_Education_Cess_4, F16.Total_Tax_Deposited_4, F16.[TDS Amount_5], F16.[Surcharge Amount_5], F16.[Education Cess Amount_5],F16.Higher_Education_Cess_5, F16.Total_Tax_Deposited_5, F16.[TDS Amount_6], F16.[Surcharge Amount_6], F16.[Education Cess Amount_6], F16.Higher_Education_Cess_6, F16.Total_Tax_Deposited_6, F16.[TDS Amount_7], F16.[Surcharge Amount_7], F16.[Education Cess Amount_7], F16.Higher_Education_Cess_7, F16.Total_Tax_Deposited_7, F16.[TDS Amount_8], F16.[Surcharge Amount_8], F16.[Education Cess Amount_8], F16.Higher_Education_Cess_8, F16.Total_Tax_Deposited_8, F16.[TDS Amount_9], F16.[Surcharge Amount_9], F16.[Education Cess Amount_9], F16.Higher_Education_Cess_9, F16.Total_Tax_Deposited_9, F16.[TDS Amount_10], F16.[Surcharge Amount_10],F16.[Education Cess Amount_10] ,F16.Higher_Education_Cess_10, F16.Total_Tax_Deposited_10, F16.[TDS Amount_11], F16.[Surcharge Amount_11], F16.[Education Cess Amount_11], F16.Higher_Education_Cess_11, F16.Total_Tax_Deposited_11, F16.[Surcharge Amount_12], F16.[Education Cess Amount_12], F16.Higher_Education_Cess_12, F16.Total_Tax_Deposited_12, F16.[TDS Amount_13],F16.[Surcharge Amount_13], F16.Higher_Education_Cess_13,[Education Cess Amount_13], F16.Total_Tax_Deposited_13, F16.[TDS Amount_14], F16.[Surcharge Amount_14], F16.[Education Cess Amount_14], F16.Higher_Education_Cess_14, F16.Total_Tax_Deposited_14, F16.[TDS Amount_15], F16.[TDS Amount_15], F16.[Surcharge Amount_15], F16.[Education Cess Amount_15], F16.Higher_Education_Cess_15, F16.Total_Tax_Deposited_15, F16.[TDS Amount_16], F16.[Surcharge Amount_16], F16.[Education Cess Amount_16], F16.Higher_Education_Cess_16, F16.Total_Tax_Deposited_16, F16.[Surcharge Amount_17], F16.[Education Cess Amount_17], F16.Higher_Education_Cess_17, F16.Total_Tax_Deposited_17, F16.[TDS Amount_18], F16.[Surcharge Amount_18], F16.[Education Cess Amount_18], F16.Higher_Education_Cess_18, F16.Total_Tax_Deposited_18 FROM F16;  "
+            sSQL = "SELECT F16.[Employee Serial Number],F16.[TDS Amount_12], F16.[TDS Amount_1], F16.[Surcharge Amount_1], F16.[Education Cess Amount_1], F16.Higher_Education_Cess_1, F16.Total_Tax_Deposited_1, F16.[TDS Amount_2], F16.[Surcharge Amount_2], F16.[Education Cess Amount_2], F16.Higher_Education_Cess_2, F16.Total_Tax_Deposited_2, F16.[TDS Amount_3], F16.[Surcharge Amount_3], F16.[Education Cess Amount_3], F16.Higher_Education_Cess_3, F16.Total_Tax_Deposited_3, F16.[TDS Amount_4], F16.[Surcharge Amount_4], F16.[Education Cess Amount_4], F16.Higher_Education_Cess_4, F16.Total_Tax_Deposited_4, F16.[TDS Amount_5], F16.[Surcharge Amount_5], F16.[Education Cess Amount_5],F16.Higher_Education_Cess_5, F16.Total_Tax_Deposited_5, F16.[TDS Amount_6], F16.[Surcharge Amount_6], F16.[Education Cess Amount_6], F16.Higher_Education_Cess_6, F16.Total_Tax_Deposited_6, F16.[TDS Amount_7], F16.[Surcharge Amount_7], F16.[Education Cess Amount_7], F16.Higher_Education_Cess_7, F16.Total_Tax_Deposited_7, F16.[TDS Amount_8], F16.[Surcharge Amount_8], F16.[Education Cess Amount_8], F16.Higher_Education_Cess_8, F16.Total_Tax_Deposited_8, F16.[TDS Amount_9], F16.[Surcharge Amount_9], F16.[Education Cess Amount_9], F16.Higher_Education_Cess_9, F16.Total_Tax_Deposited_9, F16.[TDS Amount_10], F16.[Surcharge Amount_10],F16.[Education Cess Amount_10] ,F16.Higher_Education_Cess_10, F16.Total_Tax_Deposited_10, F16.[TDS Amount_11], F16.[Surcharge Amount_11], F16.[Education Cess Amount_11], F16.Higher_Education_Cess_11, F16.Total_Tax_Deposited_11, F16.[Surcharge Amount_12], F16.[Education Cess Amount_12], F16.Higher_Education_Cess_12, F16.Total_Tax_Deposited_12, F16.[TDS Amount_13],F16.[Surcharge Amount_13], F16.Higher_Education_Cess_13,[Education Cess Amount_13], F16.Total_Tax_Deposited_13, F16.[TDS Amount_14], F16.[Surcharge Amount_14], F16.[Education Cess Amount_14], F16.Higher_Education_Cess_14, F16.Total_Tax_Deposited_14, F16.[TDS Amount_15], F16.[Surcharge Amount_15], F16.[Education Cess Amount_15], F16.Higher_Education_Cess_15, F16.Total_Tax_Deposited_15, F16.[TDS Amount_16], F16.[Surcharge Amount_16], F16.[Education Cess Amount_16], F16.Higher_Education_Cess_16, F16.Total_Tax_Deposited_16, F16.[TDS Amount_17], F16.[Surcharge Amount_17], F16.[Education Cess Amount_17], F16.Higher_Education_Cess_17, F16.Total_Tax_Deposited_17, F16.[TDS Amount_18], F16.[Surcharge Amount_18], F16.[Education Cess Amount_18], F16.Higher_Education_Cess_18, F16.Total_Tax_Deposited_18 FROM F16;  "
             dtTable1 = GetData(sSQL)
             For k = 0 To dtTable1.Rows.Count - 1
                 TDSEmpCode = dtTable1.Rows(k)("Employee Serial Number").ToString
@@ -881,6 +882,7 @@ Partial Module ModuleMain
 
             If Not My.Computer.FileSystem.DirectoryExists(gSignedPath) Then My.Computer.FileSystem.CreateDirectory(gSignedPath)
             gSignedPath = dtTable.Rows(0)("SignedPDFPath").ToString()
+            If Not My.Computer.FileSystem.DirectoryExists(gSignedPath) Then My.Computer.FileSystem.CreateDirectory(gSignedPath)
             If Not My.Computer.FileSystem.DirectoryExists(gUnsignedPath) Then My.Computer.FileSystem.CreateDirectory(gUnsignedPath)
             gUnsignedPath = dtTable.Rows(0)("UnsignedPDFPath").ToString()
             If Not My.Computer.FileSystem.DirectoryExists(gUnsignedPath) Then My.Computer.FileSystem.CreateDirectory(gUnsignedPath)
@@ -1065,7 +1067,9 @@ Partial Module ModuleMain
 
                     ElseIf (accRuleSecurity.AccessControlType.Equals(AccessControlType.Allow)) Then
                         ' Allowd write access
-                        AllowedWithUserPermission = True
+                        If (accRuleSecurity.FileSystemRights And FileSystemRights.Write) = FileSystemRights.Write Then
+                            AllowedWithUserPermission = True
+                        End If
                     End If
 
                 End If
@@ -1088,8 +1092,29 @@ Partial Module ModuleMain
 #Region "Function: Create EventLog to Log Errors"
     Public Function LogEntry(ByVal sEntry As String) As Boolean
         Try
-            If gEvtWriteAccess Then
-                If gOSName = "Microsoft® Windows Vista™ Business" Or Not gEvtWriteAccess Then
+            If gOSName = "Microsoft® Windows Vista™ Business" Or Not gEvtWriteAccess Then
+                Dim FileNum As Short
+                If Not My.Computer.FileSystem.DirectoryExists(gLogFilePath) Then
+                    My.Computer.FileSystem.CreateDirectory(gLogFilePath)
+                End If
+                Dim Path As String = gLogFilePath & Format(Now(), "dd_MM_yyyy") & ".Log"
+                FileNum = FreeFile()
+                FileOpen(FileNum, Path, OpenMode.Append)
+                PrintLine(FileNum, vbNewLine & sEntry & "--------------------@-------------------" & vbNewLine)
+                FileClose(FileNum)
+            Else
+                Try
+                    Dim evtLog As New EventLog
+                    'set the event log and its source
+                    evtLog.Log = "SDF16"
+                    evtLog.Source = "Dallalin DF16 Log"
+                    'write an entry to the log
+                    evtLog.WriteEntry(sEntry)
+                    'change settings as necessary
+                    evtLog.ModifyOverflowPolicy(OverflowAction.OverwriteAsNeeded, 7)
+                    evtLog.MaximumKilobytes = 3072
+                Catch ex As Exception
+                    'Write Errors to Log file's.
                     Dim FileNum As Short
                     If Not My.Computer.FileSystem.DirectoryExists(gLogFilePath) Then
                         My.Computer.FileSystem.CreateDirectory(gLogFilePath)
@@ -1099,30 +1124,7 @@ Partial Module ModuleMain
                     FileOpen(FileNum, Path, OpenMode.Append)
                     PrintLine(FileNum, vbNewLine & sEntry & "--------------------@-------------------" & vbNewLine)
                     FileClose(FileNum)
-                Else
-                    Try
-                        Dim evtLog As New EventLog
-                        'set the event log and its source
-                        evtLog.Log = "SDF16"
-                        evtLog.Source = "Dallalin DF16 Log"
-                        'write an entry to the log
-                        evtLog.WriteEntry(sEntry)
-                        'change settings as necessary
-                        evtLog.ModifyOverflowPolicy(OverflowAction.OverwriteAsNeeded, 7)
-                        evtLog.MaximumKilobytes = 3072
-                    Catch ex As Exception
-                        'Write Errors to Log file's.
-                        Dim FileNum As Short
-                        If Not My.Computer.FileSystem.DirectoryExists(gLogFilePath) Then
-                            My.Computer.FileSystem.CreateDirectory(gLogFilePath)
-                        End If
-                        Dim Path As String = gLogFilePath & Format(Now(), "dd_MM_yyyy") & ".Log"
-                        FileNum = FreeFile()
-                        FileOpen(FileNum, Path, OpenMode.Append)
-                        PrintLine(FileNum, vbNewLine & sEntry & "--------------------@-------------------" & vbNewLine)
-                        FileClose(FileNum)
-                    End Try
-                End If
+                End Try
             End If
         Catch ex As Exception
         End Try
@@ -1155,7 +1157,13 @@ Partial Module ModuleMain
 
 #Region "Sub: Export Grid to Excel"
     Public Sub ExportGridToExcel(ByVal dgTable As DataGridView)
-        Dim xlApp As Object = CreateObject("Excel.Application")
+        Dim xlApp As Object
+        ' No spreadsheet application leaves xlApp Nothing, which the message below reports.
+        Try
+            xlApp = CreateObject("Excel.Application")
+        Catch ex As Exception
+            xlApp = Nothing
+        End Try
         If xlApp Is Nothing Then
             MsgBox("It appears that Excel is not installed on this machine. This operation requires MS Excel to be installed on this machine.", MsgBoxStyle.Critical)
             LogEntry("It appears that Excel is not installed on this machine. This operation requires MS Excel to be installed on this machine.")

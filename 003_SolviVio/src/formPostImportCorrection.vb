@@ -97,36 +97,41 @@ Public Class formPostImportCorrection
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(5).Value.ToString) <> "" Then
-                        ' Salary figures are written into the SQL text through Val, which reads
-                        ' only the leading number. For example, "12,500" becomes 12 and
-                        ' non-numeric text becomes 0.
-                        f16_rest = f16_rest & " " & "Salary_as_per_Sec_17_1=" & Val(Trim(dgvList.Rows(i).Cells(5).Value.ToString)) & ","
-                        gDTrow(0)("Salary_as_per_Sec_17_1") = Val(Trim(dgvList.Rows(i).Cells(5).Value.ToString))
+                        ' Salary figures are read whole, separators and all: "12,500" is 12500,
+                        ' and non-numeric text fails the row.
+                        f16_rest = f16_rest & " Salary_as_per_Sec_17_1=?,"
+                        gDTrow(0)("Salary_as_per_Sec_17_1") = CDbl(Trim(dgvList.Rows(i).Cells(5).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Salary_as_per_Sec_17_1", gDTrow(0)("Salary_as_per_Sec_17_1")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(6).Value.ToString) <> "" Then
-                        f16_rest = f16_rest & " " & "Perquisites_under_Sec_17_2=" & Val(Trim(dgvList.Rows(i).Cells(6).Value.ToString)) & ","
-                        gDTrow(0)("Perquisites_under_Sec_17_2") = Val(Trim(dgvList.Rows(i).Cells(6).Value.ToString))
+                        f16_rest = f16_rest & " Perquisites_under_Sec_17_2=?,"
+                        gDTrow(0)("Perquisites_under_Sec_17_2") = CDbl(Trim(dgvList.Rows(i).Cells(6).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Perquisites_under_Sec_17_2", gDTrow(0)("Perquisites_under_Sec_17_2")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(7).Value.ToString) <> "" Then
-                        f16_rest = f16_rest & " " & "Profits_in_lieu_of_Salary_Sec_17_3=" & Val(Trim(dgvList.Rows(i).Cells(7).Value.ToString)) & ","
-                        gDTrow(0)("Profits_in_lieu_of_Salary_Sec_17_3") = Val(Trim(dgvList.Rows(i).Cells(7).Value.ToString))
+                        f16_rest = f16_rest & " Profits_in_lieu_of_Salary_Sec_17_3=?,"
+                        gDTrow(0)("Profits_in_lieu_of_Salary_Sec_17_3") = CDbl(Trim(dgvList.Rows(i).Cells(7).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Profits_in_lieu_of_Salary_Sec_17_3", gDTrow(0)("Profits_in_lieu_of_Salary_Sec_17_3")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(8).Value.ToString) <> "" Then
-                        f16_rest = f16_rest & " " & "Total_Gross_Salary=" & Val(Trim(dgvList.Rows(i).Cells(8).Value.ToString)) & ","
-                        gDTrow(0)("Total_Gross_Salary") = Val(Trim(dgvList.Rows(i).Cells(8).Value.ToString))
+                        f16_rest = f16_rest & " Total_Gross_Salary=?,"
+                        gDTrow(0)("Total_Gross_Salary") = CDbl(Trim(dgvList.Rows(i).Cells(8).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Total_Gross_Salary", gDTrow(0)("Total_Gross_Salary")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(9).Value.ToString) <> "" Then
-                        f16_rest = f16_rest & " " & "Allowance_exempt_us_10=" & Val(Trim(dgvList.Rows(i).Cells(9).Value.ToString)) & ","
-                        gDTrow(0)("Allowance_exempt_us_10") = Val(Trim(dgvList.Rows(i).Cells(9).Value.ToString))
+                        f16_rest = f16_rest & " Allowance_exempt_us_10=?,"
+                        gDTrow(0)("Allowance_exempt_us_10") = CDbl(Trim(dgvList.Rows(i).Cells(9).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Allowance_exempt_us_10", gDTrow(0)("Allowance_exempt_us_10")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(10).Value.ToString) <> "" Then
-                        f16_rest = f16_rest & " " & "Balance_Gross_Salary_Allowance=" & Val(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
-                        gDTrow(0)("Balance_Gross_Salary_Allowance") = Val(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
+                        f16_rest = f16_rest & " Balance_Gross_Salary_Allowance=?,"
+                        gDTrow(0)("Balance_Gross_Salary_Allowance") = CDbl(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Balance_Gross_Salary_Allowance", gDTrow(0)("Balance_Gross_Salary_Allowance")))
                     End If
 
                     updParams.Add(New OleDb.OleDbParameter("Employee_Serial_Number", Trim(dgvList.Rows(i).Cells(0).Value.ToString)))
@@ -140,8 +145,9 @@ Public Class formPostImportCorrection
                     MDIMain.ToolStripProgressBar1.Value += 1
 
                 Catch ex As Exception
-                    ' A failure is logged against its serial number and the loop moves on to the
-                    ' next row.
+                    ' A failure is logged against its serial number, its in-memory changes are
+                    ' dropped so no later update sends them, and the loop moves on to the next row.
+                    DT_F16.RejectChanges()
                     sInvalid = sInvalid & dgvList.Rows(i).Cells(0).Value.ToString & " - " & ex.Message & vbCrLf
                 End Try
             Next

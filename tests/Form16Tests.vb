@@ -137,7 +137,7 @@ Public Class Form16Tests
         IO.Directory.CreateDirectory(statements)
         Program.MakePdf(statements & "/ABCPX1111A_2018-19.pdf", 2)
         Program.MakePdf(statements & "/ABCPX3333C_2018-19.pdf", 2)
-        ' The salary annexure (its block's 12BA page left out) and X1's 80G page.
+        ' The salary annexure (its block's 12BA page left out) and the 80G pages of X1 and X2.
         Dim f As formForm16 = RunWizard("TRACES ORG", folder, Sub(w)
                                                                    w.chkTurbo.Checked = True
                                                                    w.CheckDSC.Checked = False
@@ -146,7 +146,7 @@ Public Class Form16Tests
                                                                    w.chk80Cert.Checked = True
                                                                    w.CheckNSDLFOrm16.Checked = True
                                                                    w.tbNSDLFolder.Text = statements
-                                                               End Sub, True, Sub() ModuleMain.ExecuteSQLWithParams("Update F16 Set section80G_GrossAmount=5000 Where Employee_Serial_Number=?", "X1"))
+                                                               End Sub, True, Sub() ModuleMain.ExecuteSQL("Update F16 Set section80G_GrossAmount=5000 Where Employee_Serial_Number In ('X1', 'X2')"))
         Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()
         Assert.Equal({"X1[ABCPX1111A].pdf", "X3[ABCPX3333C].pdf"}, files.Select(Function(p) IO.Path.GetFileName(p)).ToArray())
         Assert.Equal({7, 6}, files.Select(Function(p) Pages(p)).ToArray())

@@ -152,6 +152,7 @@ Module ModuleSplitter
             ' Val turns blank or non-numeric text into 0, so only a positive amount adds a page.
             If Val(s80G(counter).ToString) > 0 Then
                 iSplitAfter += 1
+                totalcount += 1
             End If
             Dim Pages(iSplitAfter - 1) As String
             If isF16_SalAnnx = True Then
@@ -191,7 +192,8 @@ Module ModuleSplitter
 
     Public Sub Main_SplitNSDL(ByVal sSourceFile As String, ByVal sDestFile() As String, ByVal iSplitAfter As Integer, ByVal s80G() As String, ByVal EmpCount As Double, ByVal sEmployeeNumber() As String, ByVal isF16_SalAnnx As Boolean, ByVal isNSDLMergeAllowed As Boolean, ByVal NSDLFILEpath As String, ByVal sPAN() As String, ByVal gISgenerateForm12BA As Boolean)
         Dim counter As Integer = 0
-        Dim totalcount As Double = EmpCount * (iSplitAfter - 2)
+        ' Each employee's block is 5 pages with the annexure, else 4, as the loop below steps.
+        Dim totalcount As Double = EmpCount * IIf(isF16_SalAnnx, 5, 4)
         Dim OGSplitAfter As Integer = iSplitAfter
         Dim SkippedPages As Integer = 0
         Dim i As Integer = 0
@@ -205,6 +207,7 @@ Module ModuleSplitter
             iSplitAfter = OGSplitAfter
             If Val(s80G(counter).ToString) > 0 Then
                 iSplitAfter += 1
+                totalcount += 1
             End If
             Dim Pages(iSplitAfter - 3) As String
 

@@ -5,7 +5,7 @@ Public Class DialogITReport
 
 #Region "ClickEvents"
 
-    Private Sub formITReport_Load( _
+    Private Sub DialogITReport_Load( _
        ByVal sender As Object, _
        ByVal e As System.EventArgs) Handles MyBase.Load
 

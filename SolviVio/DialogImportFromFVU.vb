@@ -54,10 +54,10 @@ Public Class DialogImportFromFVU
                     End If
 
                     Dim FileName As String = Path.GetFileName(sFVUTempFilePath)
-                    Dim Path_Renamed As String = Path.GetDirectoryName(sFVUTempFilePath) & "\"
+                    Dim sFVUFolder As String = Path.GetDirectoryName(sFVUTempFilePath) & "\"
 
                     ' fvu is listed among Extensions so the driver accepts that file extension.
-                    Using dbConnection As New OdbcConnection(("Driver={Microsoft Text Driver (*.txt; *.csv)};Dbq=" & Path_Renamed & ";Extensions=asc,csv,tab,txt,fvu;Persist Security Info=False").Trim)
+                    Using dbConnection As New OdbcConnection(("Driver={Microsoft Text Driver (*.txt; *.csv)};Dbq=" & sFVUFolder & ";Extensions=asc,csv,tab,txt,fvu;Persist Security Info=False").Trim)
                         dbConnection.Open()
                         Dim strQuery As String = "select * from [" & FileName & "]"
                         Dim dbDataAdapter = New OdbcDataAdapter(strQuery, dbConnection)
@@ -254,7 +254,7 @@ Public Class DialogImportFromFVU
                         dtTDS.Rows.Add(drTDS)
 
                     Case "SD"
-                        Dim tmpGEN As String = ""
+                        Dim sGender As String = ""
                         ' Reorders an 8-character date, e.g. "31032017" becomes "31/03/2017".
                         Dim newDESF As String = Strings.Left(WorkTable.Rows(n)(10), 2) & "/" & Mid(WorkTable.Rows(n)(10), 3, 2) & "/" & Mid(WorkTable.Rows(n)(10), 5, 4)
                         Dim newDEST As String = Strings.Left(WorkTable.Rows(n)(11), 2) & "/" & Mid(WorkTable.Rows(n)(11), 3, 2) & "/" & Mid(WorkTable.Rows(n)(11), 5, 4)
@@ -268,11 +268,11 @@ Public Class DialogImportFromFVU
 
                         ' G maps to MALE and W to FEMALE; any other code leaves Gender blank.
                         If (WorkTable.Rows(n)(9) = "G") Then
-                            tmpGEN = "MALE"
+                            sGender = "MALE"
                         ElseIf (WorkTable.Rows(n)(9) = "W") Then
-                            tmpGEN = "FEMALE"
+                            sGender = "FEMALE"
                         End If
-                        drSD("Gender") = tmpGEN
+                        drSD("Gender") = sGender
                         drSD("Period_of_Employment_From") = newDESF
                         drSD("Period_of_Employment_To") = newDEST
                         drSD("Total_Gross_Salary") = WorkTable.Rows(n)(12)

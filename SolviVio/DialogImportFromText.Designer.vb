@@ -89,7 +89,7 @@ Partial Class DialogImportFromText
         Me.chkOverwrite.Text = "Overwrite Existing Record"
         Me.chkOverwrite.UseVisualStyleBackColor = True
         '
-        'DialogueImportFromText
+        'DialogImportFromText
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -102,7 +102,7 @@ Partial Class DialogImportFromText
         Me.Controls.Add(Me.ProgressBar1)
         Me.Controls.Add(Me.dgv)
         Me.MaximizeBox = False
-        Me.Name = "DialogueImportFromText"
+        Me.Name = "DialogImportFromText"
         Me.ShowIcon = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Import From Text File"

@@ -11,7 +11,7 @@ Public Class DialogImportFromText
 	Dim thrCreateForm16 As Threading.Thread
 	Dim dataSet As New DataSet()
 
-	Private Sub DialogueImportFromText_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+	Private Sub DialogImportFromText_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 		gProgressCounter = 0
 		'System.Resources.ResourceManager is used to reference the icon resource of FormImport
 		Dim res As New System.Resources.ResourceManager(GetType(FormImport))
@@ -111,7 +111,7 @@ Public Class DialogImportFromText
 		End If
 	End Sub
 
-	Private Sub DialogueImportFromText_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+	Private Sub DialogImportFromText_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 		Try
 			Dim j As DataRow()
 			Dim IfExists = If(dataSet.Tables.Count > 0, True, False)

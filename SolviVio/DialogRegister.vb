@@ -1,10 +1,10 @@
 Public Class DialogRegister
 
-    Private Sub FormRegister_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub DialogRegister_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Replaces the icon InitializeComponent loaded, taking the one stored in FormImport's
         ' resources instead.
-        Dim System_resources As New System.Resources.ResourceManager(GetType(FormImport))
-        Me.Icon = CType(System_resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Dim resources As New System.Resources.ResourceManager(GetType(FormImport))
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
 
         Me.Dallalin_Registration1.DallalinProductID = gDallalinProductID
         ' The certificate file is expected in the executable's own folder, under this fixed name.

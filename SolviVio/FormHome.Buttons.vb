@@ -94,34 +94,34 @@ Partial Public Class FormHome
                     ' OleDb ignores the parameter names, so the values must be added in the same
                     ' order as the ? marks: SignImagePath first, then TAN, PAN, and so on down to
                     ' Ack4.
-                    Dim command5 As New OleDbCommand("update deductor set SignImagePath=?, TANofDeductorSeller=?, PANNumberofTAN=?, NameofDeductorSellerEmployer=?,  FlatDoorBlockNo=?, NameofpremisesBuildingVillage=?, RoadStreetLanePostOffice=?, AreaLocalityTalukaSubdivision=?, TownCityDistrict=?, StateoftheDeductorEmployerSeller=?, PINoftheDeductorEmployerSeller=?, EmailoftheDeductorEmployerSeller=?,  ResponsibleNameofthePerson=?, ResponsibleDesignationofthePerson=?, ResponsibleFather=?, TDSAssessmentRange=?, Ack1=?, Ack2=?, Ack3=?, Ack4=?", DA_Deductor.SelectCommand.Connection)
+                    Dim cmdUpdateDeductor As New OleDbCommand("update deductor set SignImagePath=?, TANofDeductorSeller=?, PANNumberofTAN=?, NameofDeductorSellerEmployer=?,  FlatDoorBlockNo=?, NameofpremisesBuildingVillage=?, RoadStreetLanePostOffice=?, AreaLocalityTalukaSubdivision=?, TownCityDistrict=?, StateoftheDeductorEmployerSeller=?, PINoftheDeductorEmployerSeller=?, EmailoftheDeductorEmployerSeller=?,  ResponsibleNameofthePerson=?, ResponsibleDesignationofthePerson=?, ResponsibleFather=?, TDSAssessmentRange=?, Ack1=?, Ack2=?, Ack3=?, Ack4=?", DA_Deductor.SelectCommand.Connection)
                     ' The field is untyped, and concatenating Nothing with "" gives "". An unset
                     ' path is therefore stored as an empty string, not as a null.
-                    command5.Parameters.AddWithValue("@SignImagePath", CStr(sScanImgPath & ""))
-                    command5.Parameters.AddWithValue("@TANofDeductorSeller", TxtTan.Text)
-                    command5.Parameters.AddWithValue("@PANNumberofTAN", TxtPan.Text)
-                    command5.Parameters.AddWithValue("@NameofDeductorSellerEmployer", TxtDeductor.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@SignImagePath", CStr(sScanImgPath & ""))
+                    cmdUpdateDeductor.Parameters.AddWithValue("@TANofDeductorSeller", TxtTan.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@PANNumberofTAN", TxtPan.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@NameofDeductorSellerEmployer", TxtDeductor.Text)
                     ' The database gets a leading space before this value. The in-memory row above
                     ' keeps the text without it.
-                    command5.Parameters.AddWithValue("@FlatDoorBlockNo", " " & TxtAdd1.Text)
-                    command5.Parameters.AddWithValue("@NameofpremisesBuildingVillage", TxtAdd2.Text)
-                    command5.Parameters.AddWithValue("@RoadStreetLanePostOffice", TxtAdd3.Text)
-                    command5.Parameters.AddWithValue("@AreaLocalityTalukaSubdivision", TxtAdd4.Text)
-                    command5.Parameters.AddWithValue("@TownCityDistrict", TxtCity.Text)
-                    command5.Parameters.AddWithValue("@StateoftheDeductorEmployerSeller", cmbState.Text)
-                    command5.Parameters.AddWithValue("@PINoftheDeductorEmployerSeller", TxtPin.Text)
-                    command5.Parameters.AddWithValue("@EmailoftheDeductorEmployerSeller", TxtEmail.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@FlatDoorBlockNo", " " & TxtAdd1.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@NameofpremisesBuildingVillage", TxtAdd2.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@RoadStreetLanePostOffice", TxtAdd3.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@AreaLocalityTalukaSubdivision", TxtAdd4.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@TownCityDistrict", TxtCity.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@StateoftheDeductorEmployerSeller", cmbState.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@PINoftheDeductorEmployerSeller", TxtPin.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@EmailoftheDeductorEmployerSeller", TxtEmail.Text)
                     ' The database gets a trailing space after this value. The in-memory row keeps
                     ' the text without it.
-                    command5.Parameters.AddWithValue("@ResponsibleNameofthePerson", TxtPerson.Text & " ")
-                    command5.Parameters.AddWithValue("@ResponsibleDesignationofthePerson", TxtPersonDesig.Text)
-                    command5.Parameters.AddWithValue("@ResponsibleFather", TxtFather.Text)
-                    command5.Parameters.AddWithValue("@TDSAssessmentRange", TxtTDSRange.Text)
-                    command5.Parameters.AddWithValue("@Ack1", TextAck1.Text)
-                    command5.Parameters.AddWithValue("@Ack2", TextAck2.Text)
-                    command5.Parameters.AddWithValue("@Ack3", TextAck3.Text)
-                    command5.Parameters.AddWithValue("@Ack4", TextAck4.Text)
-                    DA_Deductor.UpdateCommand = command5
+                    cmdUpdateDeductor.Parameters.AddWithValue("@ResponsibleNameofthePerson", TxtPerson.Text & " ")
+                    cmdUpdateDeductor.Parameters.AddWithValue("@ResponsibleDesignationofthePerson", TxtPersonDesig.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@ResponsibleFather", TxtFather.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@TDSAssessmentRange", TxtTDSRange.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@Ack1", TextAck1.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@Ack2", TextAck2.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@Ack3", TextAck3.Text)
+                    cmdUpdateDeductor.Parameters.AddWithValue("@Ack4", TextAck4.Text)
+                    DA_Deductor.UpdateCommand = cmdUpdateDeductor
                     ' The DataAdapter sends only rows whose state is Modified through this
                     ' UpdateCommand. A row that was just added because the table was empty goes
                     ' through the adapter's InsertCommand instead.

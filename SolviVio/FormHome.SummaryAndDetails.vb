@@ -85,10 +85,10 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
 
                 ' When the user is not logged in, the menu states are left as they were.
                 If gIsLoggedIn Then
-                    MDIMain.ToolStripMenuItem1.Enabled = True
-                    MDIMain.CreateFdorm16ToolStripMenuItem.Enabled = True
+                    MDIMain.ImportToolStripMenuItem.Enabled = True
+                    MDIMain.CreateForm16ToolStripMenuItem.Enabled = True
                     MDIMain.DistributeForm16ToolStripMenuItem.Enabled = True
-                    MDIMain.verifyToolStripMenuItem1.Enabled = True
+                    MDIMain.VerifyToolStripMenuItem.Enabled = True
                     MDIMain.RegisterToolStripMenuItem.Enabled = True
                     pb_Home_Logo.Visible = True
                 End If
@@ -96,10 +96,10 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
                 ' With no organisations, everything is disabled whatever the login state, and the
                 ' summary grid shows zeros.
                 MDIMain.LabelOrgName.Text = ""
-                MDIMain.ToolStripMenuItem1.Enabled = False
-                MDIMain.CreateFdorm16ToolStripMenuItem.Enabled = False
+                MDIMain.ImportToolStripMenuItem.Enabled = False
+                MDIMain.CreateForm16ToolStripMenuItem.Enabled = False
                 MDIMain.DistributeForm16ToolStripMenuItem.Enabled = False
-                MDIMain.verifyToolStripMenuItem1.Enabled = False
+                MDIMain.VerifyToolStripMenuItem.Enabled = False
                 MDIMain.RegisterToolStripMenuItem.Enabled = False
                 pb_Home_Logo.Visible = False
                 Fill_Empty_Grid()

@@ -19,12 +19,12 @@ Partial Class MDIMain
         Me.components = New System.ComponentModel.Container()
         Me.MenuStrip1 = New System.Windows.Forms.MenuStrip()
         Me.HomeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ImportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FromTextFileToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FromFVUToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.FromExcelToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.verifyToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
-        Me.CreateFdorm16ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.VerifyToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.CreateForm16ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.DistributeForm16ToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.ProtectDeductorToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -50,24 +50,24 @@ Partial Class MDIMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeToolStripMenuItem, Me.ToolStripMenuItem1, Me.verifyToolStripMenuItem1, Me.CreateFdorm16ToolStripMenuItem, Me.DistributeForm16ToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.HomeToolStripMenuItem, Me.ImportToolStripMenuItem, Me.VerifyToolStripMenuItem, Me.CreateForm16ToolStripMenuItem, Me.DistributeForm16ToolStripMenuItem, Me.ToolsToolStripMenuItem, Me.HelpToolStripMenuItem})
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.TabIndex = 0
         Me.HomeToolStripMenuItem.Name = "HomeToolStripMenuItem"
         Me.HomeToolStripMenuItem.Text = "&Home"
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FromTextFileToolStripMenuItem, Me.FromFVUToolStripMenuItem, Me.FromExcelToolStripMenuItem})
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "&Import"
+        Me.ImportToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FromTextFileToolStripMenuItem, Me.FromFVUToolStripMenuItem, Me.FromExcelToolStripMenuItem})
+        Me.ImportToolStripMenuItem.Name = "ImportToolStripMenuItem"
+        Me.ImportToolStripMenuItem.Text = "&Import"
         Me.FromTextFileToolStripMenuItem.Name = "FromTextFileToolStripMenuItem"
         Me.FromTextFileToolStripMenuItem.Text = "From &text file"
         Me.FromFVUToolStripMenuItem.Name = "FromFVUToolStripMenuItem"
         Me.FromFVUToolStripMenuItem.Text = "From NSDL &FVU"
         Me.FromExcelToolStripMenuItem.Name = "FromExcelToolStripMenuItem"
         Me.FromExcelToolStripMenuItem.Text = "From MS &Excel"
-        Me.verifyToolStripMenuItem1.Name = "verifyToolStripMenuItem1"
-        Me.verifyToolStripMenuItem1.Text = "&Verify"
-        Me.CreateFdorm16ToolStripMenuItem.Name = "CreateFdorm16ToolStripMenuItem"
-        Me.CreateFdorm16ToolStripMenuItem.Text = "&Create Form16"
+        Me.VerifyToolStripMenuItem.Name = "VerifyToolStripMenuItem"
+        Me.VerifyToolStripMenuItem.Text = "&Verify"
+        Me.CreateForm16ToolStripMenuItem.Name = "CreateForm16ToolStripMenuItem"
+        Me.CreateForm16ToolStripMenuItem.Text = "&Create Form16"
         Me.DistributeForm16ToolStripMenuItem.Name = "DistributeForm16ToolStripMenuItem"
         Me.DistributeForm16ToolStripMenuItem.Text = "&Distribute Form16"
         Me.ToolsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ProtectDeductorToolStripMenuItem, Me.RemovePasswordToolStripMenuItem, Me.CheckLinkToolStripMenuItem})
@@ -146,12 +146,12 @@ Partial Class MDIMain
 
     Friend WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
     Friend WithEvents HomeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FromTextFileToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FromFVUToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FromExcelToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents verifyToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents CreateFdorm16ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VerifyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CreateForm16ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents DistributeForm16ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolsToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProtectDeductorToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

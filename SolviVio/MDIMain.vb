@@ -2,15 +2,15 @@ Imports Microsoft.Win32
 
 Public Class MDIMain
 
-    ' The order of the link's fields is the one Dialog1 labels when it decodes a link: the
+    ' The order of the link's fields is the one DialogCheckLink labels when it decodes a link: the
     ' employee's F16 columns (the label with "_" for spaces), then the deductor's.
     Private MITRFields() As String
     Private ReadOnly DeductorFields() As String = {"NameofDeductorSellerEmployer", "PANNumberofTAN", "TANofDeductorSeller", "FlatDoorBlockNo", "NameofpremisesBuildingVillage", "RoadStreetLanePostOffice", "AreaLocalityTalukaSubdivision", "TownCityDistrict", "StateoftheDeductorEmployerSeller", "PINoftheDeductorEmployerSeller"}
 
     Private Sub MDIMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Using Decryptor As New Dialog1
-            Decryptor.LoadFields(75)
-            MITRFields = Decryptor.FieldData
+        Using LinkDialog As New DialogCheckLink
+            LinkDialog.LoadFields(75)
+            MITRFields = LinkDialog.FieldData
         End Using
         Get_Options()
         OpenForm("Home")
@@ -39,11 +39,11 @@ Public Class MDIMain
         OpenForm("IFE")
     End Sub
 
-    Private Sub verifyToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles verifyToolStripMenuItem1.Click
+    Private Sub verifyToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerifyToolStripMenuItem.Click
         OpenForm("Verify")
     End Sub
 
-    Private Sub CreateFdorm16ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateFdorm16ToolStripMenuItem.Click
+    Private Sub CreateForm16ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CreateForm16ToolStripMenuItem.Click
         OpenForm("CreateForm16")
     End Sub
 
@@ -76,7 +76,7 @@ Public Class MDIMain
     End Sub
 
     Private Sub CheckLinkToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckLinkToolStripMenuItem.Click
-        Dialog1.ShowDialog()
+        DialogCheckLink.ShowDialog()
     End Sub
 #End Region
 

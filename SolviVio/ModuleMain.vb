@@ -145,21 +145,21 @@ Partial Module ModuleMain
                     FormVerifyData.MdiParent = MDIMain
                     FormVerifyData.WindowState = FormWindowState.Maximized
                     FormVerifyData.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to Browse records, Alter headings, Post import correction and Checks totals."
                 Case "CreateForm16"
                     gWhichForm = "CF16"
                     formForm16.MdiParent = MDIMain
                     formForm16.WindowState = FormWindowState.Maximized
                     formForm16.Show()
-                    Set_Selected(MDIMain.CreateFdorm16ToolStripMenuItem)
+                    Set_Selected(MDIMain.CreateForm16ToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to generate digitally signed form16 and creates report which can be submitted to IT Department."
                 Case "Browse"
                     gWhichForm = "Browse"
                     formForm16.MdiParent = MDIMain
                     formForm16.WindowState = FormWindowState.Maximized
                     formForm16.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to add,update and delete the records"
                 Case "DF16Email"
                     gWhichForm = "DF16Email"
@@ -173,85 +173,85 @@ Partial Module ModuleMain
                     formCorrection.MdiParent = MDIMain
                     formCorrection.WindowState = FormWindowState.Maximized
                     formCorrection.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to Verify data which was imported"
                 Case "IFT"
                     FormImportFromText.MdiParent = MDIMain
                     FormImportFromText.WindowState = FormWindowState.Maximized
                     FormImportFromText.Show()
-                    Set_Selected(MDIMain.ToolStripMenuItem1)
+                    Set_Selected(MDIMain.ImportToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to import data from text file which is faster than the other import options"
                 Case "IFF"
                     FormImportFromFVU.MdiParent = MDIMain
                     FormImportFromFVU.WindowState = FormWindowState.Maximized
                     FormImportFromFVU.Show()
-                    Set_Selected(MDIMain.ToolStripMenuItem1)
+                    Set_Selected(MDIMain.ImportToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to import data from NSDL FVU"
                 Case "IFE"
                     FormImpFromExcel.MdiParent = MDIMain
                     FormImpFromExcel.WindowState = FormWindowState.Maximized
                     FormImpFromExcel.Show()
-                    Set_Selected(MDIMain.ToolStripMenuItem1)
+                    Set_Selected(MDIMain.ImportToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to import data from MS Excel Template provided by the software"
                 Case "PIC"
                     formPostImportCorrection.MdiParent = MDIMain
                     formPostImportCorrection.WindowState = FormWindowState.Maximized
                     formPostImportCorrection.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to correct a batch of records."
                 Case "AH"
                     formAlterheadings.MdiParent = MDIMain
                     formAlterheadings.WindowState = FormWindowState.Maximized
                     formAlterheadings.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to alter the text of main items like deductions etc."
                 Case "CVIA"
                     Dim changeTable As New formChangeHeadings(0)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to alter the text of main items like deductions etc."
                 Case "IFOS"
                     Dim changeTable As New formChangeHeadings(1)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to alter the heading of income from other sources as you like."
                 Case "EU10"
                     Dim changeTable As New formChangeHeadings(2)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allow you to alter the heading of exemption u/s 10 as you like."
                 Case "ANH"
                     Dim changeTable As New formChangeHeadings(3)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to alter the heading of section 17(1) in annexure as you like."
                 Case "PH"
                     Dim changeTable As New formChangeHeadings(4)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                     MDIMain.LabelTitle.Text = "This screen allows you to alter the heading of perquisites as you like."
                 Case "ChangeF16"
                     Dim changeTable As New formChangeHeadings(5)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                 Case "Challan"
                     Dim changeTable As New formChangeHeadings(6)
                     changeTable.MdiParent = MDIMain
                     changeTable.WindowState = FormWindowState.Maximized
                     changeTable.Show()
-                    Set_Selected(MDIMain.verifyToolStripMenuItem1)
+                    Set_Selected(MDIMain.VerifyToolStripMenuItem)
                 Case "AboutForm16"
 
                     Dim ShowWebForm As New FormWebForm16("")
@@ -782,10 +782,10 @@ Partial Module ModuleMain
             FormHome.fillDeductorSummary()
             If Not DeductorName = "" Then
                 MDIMain.LabelOrgName.Text = DeductorName
-                MDIMain.ToolStripMenuItem1.Enabled = True
-                MDIMain.CreateFdorm16ToolStripMenuItem.Enabled = True
+                MDIMain.ImportToolStripMenuItem.Enabled = True
+                MDIMain.CreateForm16ToolStripMenuItem.Enabled = True
                 MDIMain.DistributeForm16ToolStripMenuItem.Enabled = True
-                MDIMain.verifyToolStripMenuItem1.Enabled = True
+                MDIMain.VerifyToolStripMenuItem.Enabled = True
             End If
             dtTable = DT_Deductor
             If dtTable.Rows.Count > 0 Then

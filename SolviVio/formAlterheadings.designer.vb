@@ -27,9 +27,9 @@ Partial Class formAlterheadings
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
         Me.btnForm12BA = New System.Windows.Forms.Button
         Me.btnAnnexures17_1 = New System.Windows.Forms.Button
-        Me.btnExemptus10 = New System.Windows.Forms.Button
+        Me.btnExemptUs10 = New System.Windows.Forms.Button
         Me.btnIFOS = New System.Windows.Forms.Button
-        Me.btnChpaterVIA = New System.Windows.Forms.Button
+        Me.btnChapterVIA = New System.Windows.Forms.Button
         Me.Panel6 = New System.Windows.Forms.Panel
         Me.Panel4 = New System.Windows.Forms.Panel
         Me.Panel3 = New System.Windows.Forms.Panel
@@ -99,9 +99,9 @@ Partial Class formAlterheadings
         Me.GroupBox1.BackgroundImageLayout = System.Windows.Forms.ImageLayout.None
         Me.GroupBox1.Controls.Add(Me.btnForm12BA)
         Me.GroupBox1.Controls.Add(Me.btnAnnexures17_1)
-        Me.GroupBox1.Controls.Add(Me.btnExemptus10)
+        Me.GroupBox1.Controls.Add(Me.btnExemptUs10)
         Me.GroupBox1.Controls.Add(Me.btnIFOS)
-        Me.GroupBox1.Controls.Add(Me.btnChpaterVIA)
+        Me.GroupBox1.Controls.Add(Me.btnChapterVIA)
         Me.GroupBox1.Controls.Add(Me.Panel6)
         Me.GroupBox1.Controls.Add(Me.Panel4)
         Me.GroupBox1.Controls.Add(Me.Panel3)
@@ -148,14 +148,14 @@ Partial Class formAlterheadings
         Me.btnAnnexures17_1.Text = "Click here"
         Me.btnAnnexures17_1.UseVisualStyleBackColor = True
         '
-        'btnExemptus10
+        'btnExemptUs10
         '
-        Me.btnExemptus10.Location = New System.Drawing.Point(522, 292)
-        Me.btnExemptus10.Name = "btnExemptus10"
-        Me.btnExemptus10.Size = New System.Drawing.Size(130, 30)
-        Me.btnExemptus10.TabIndex = 31
-        Me.btnExemptus10.Text = "Click here"
-        Me.btnExemptus10.UseVisualStyleBackColor = True
+        Me.btnExemptUs10.Location = New System.Drawing.Point(522, 292)
+        Me.btnExemptUs10.Name = "btnExemptUs10"
+        Me.btnExemptUs10.Size = New System.Drawing.Size(130, 30)
+        Me.btnExemptUs10.TabIndex = 31
+        Me.btnExemptUs10.Text = "Click here"
+        Me.btnExemptUs10.UseVisualStyleBackColor = True
         '
         'btnIFOS
         '
@@ -166,14 +166,14 @@ Partial Class formAlterheadings
         Me.btnIFOS.Text = "Click here"
         Me.btnIFOS.UseVisualStyleBackColor = True
         '
-        'btnChpaterVIA
+        'btnChapterVIA
         '
-        Me.btnChpaterVIA.Location = New System.Drawing.Point(522, 111)
-        Me.btnChpaterVIA.Name = "btnChpaterVIA"
-        Me.btnChpaterVIA.Size = New System.Drawing.Size(130, 30)
-        Me.btnChpaterVIA.TabIndex = 29
-        Me.btnChpaterVIA.Text = "Click here"
-        Me.btnChpaterVIA.UseVisualStyleBackColor = True
+        Me.btnChapterVIA.Location = New System.Drawing.Point(522, 111)
+        Me.btnChapterVIA.Name = "btnChapterVIA"
+        Me.btnChapterVIA.Size = New System.Drawing.Size(130, 30)
+        Me.btnChapterVIA.TabIndex = 29
+        Me.btnChapterVIA.Text = "Click here"
+        Me.btnChapterVIA.UseVisualStyleBackColor = True
         '
         'Panel6
         '
@@ -361,7 +361,7 @@ Partial Class formAlterheadings
     Friend WithEvents Panel2 As System.Windows.Forms.Panel
     Friend WithEvents btnForm12BA As System.Windows.Forms.Button
     Friend WithEvents btnAnnexures17_1 As System.Windows.Forms.Button
-    Friend WithEvents btnExemptus10 As System.Windows.Forms.Button
+    Friend WithEvents btnExemptUs10 As System.Windows.Forms.Button
     Friend WithEvents btnIFOS As System.Windows.Forms.Button
-    Friend WithEvents btnChpaterVIA As System.Windows.Forms.Button
+    Friend WithEvents btnChapterVIA As System.Windows.Forms.Button
 End Class

@@ -1,5 +1,5 @@
 Public Class formAlterheadings
-    Private Sub btnChpaterVIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChpaterVIA.Click
+    Private Sub btnChapterVIA_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChapterVIA.Click
         OpenForm("CVIA")
     End Sub
 
@@ -7,7 +7,7 @@ Public Class formAlterheadings
         OpenForm("IFOS")
     End Sub
 
-    Private Sub btnExemptus10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExemptus10.Click
+    Private Sub btnExemptUs10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExemptUs10.Click
         OpenForm("EU10")
     End Sub
 

@@ -245,8 +245,8 @@ Public Class formBatchFilter
             formForm16.txtFilter.Text = "Batch Filter"
             ' RunWorkerAsync throws if the worker is already running. In that case the refresh
             ' already in progress is relied on instead.
-            If formForm16.BackgroundWorker2.IsBusy <> True Then
-                formForm16.BackgroundWorker2.RunWorkerAsync()
+            If formForm16.BackgroundWorkerRecords.IsBusy <> True Then
+                formForm16.BackgroundWorkerRecords.RunWorkerAsync()
             End If
             Me.Close()
         Else

@@ -2,7 +2,7 @@
 ''' The open deductor's F16 records, one screen for Browse, CreateForm16 ("CF16") and DF16Email
 ''' (gWhichForm). Browse adds, changes and deletes records through DA_F16. txtFilter holds the
 ''' ShortListCode that the batch filter wrote ("Batch Filter"): only those records are shown.
-''' BackgroundWorker2 reloads the records. In CF16 and DF16Email the user ticks the records to work
+''' BackgroundWorkerRecords reloads the records. In CF16 and DF16Email the user ticks the records to work
 ''' on (Select column); FillSelectedRecs hands them on as gSelectedRecs. CF16 hosts the Form16
 ''' wizard (Dallalin_Form16) for them and writes its run's Status table back to F16 on closing.
 ''' DF16Email hosts the mailing control (DallalinEmailControl) for them, and prints them.
@@ -26,7 +26,7 @@ Public Class formForm16
     Friend WithEvents mailer As DallalinEmailControl
     Friend WithEvents ProgressBar1 As New ProgressBar With {.Style = ProgressBarStyle.Marquee, .Width = 150, .Visible = False}
     Friend WithEvents dgvF16 As New DataGridView With {.Dock = DockStyle.Fill, .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect}
-    Friend WithEvents BackgroundWorker2 As New System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorkerRecords As New System.ComponentModel.BackgroundWorker
 
     Public Sub New()
         Me.Text = "Form16"
@@ -50,14 +50,14 @@ Public Class formForm16
         dgvF16.AllowUserToDeleteRows = False
         txtFilter.Text = ""
         ProgressBar1.Visible = True
-        BackgroundWorker2.RunWorkerAsync()
+        BackgroundWorkerRecords.RunWorkerAsync()
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker2.DoWork
+    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerRecords.DoWork
         Get_Data_DT("F16")
     End Sub
 
-    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker2.RunWorkerCompleted
+    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerRecords.RunWorkerCompleted
         If e.Error IsNot Nothing Then MsgBox("Unable to load the records. Error: " & e.Error.Message, MsgBoxStyle.Critical)
         DT_F16.DefaultView.RowFilter = If(txtFilter.Text = "", "", "ShortListCode='" & Replace(txtFilter.Text, "'", "''") & "'")
         dgvF16.DataSource = DT_F16.DefaultView
@@ -181,9 +181,9 @@ Public Class formForm16
 
     Private Sub btnClearFilter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnClearFilter.Click
         txtFilter.Text = ""
-        If Not BackgroundWorker2.IsBusy Then
+        If Not BackgroundWorkerRecords.IsBusy Then
             ProgressBar1.Visible = True
-            BackgroundWorker2.RunWorkerAsync()
+            BackgroundWorkerRecords.RunWorkerAsync()
         End If
     End Sub
 

@@ -60,7 +60,7 @@ Public Class ExcelTests
     <Fact>
     Public Sub CorrectionTemplateChangesRowsAndLogsUnknownSerial()
         ImportEmployees("EXCEL PIC ORG")
-        SolviVio.My.MyProject.Forms.MDIMain.verifyToolStripMenuItem1.PerformClick()
+        SolviVio.My.MyProject.Forms.MDIMain.VerifyToolStripMenuItem.PerformClick()
         SolviVio.My.MyProject.Forms.FormVerifyData.Controls.OfType(Of Button).First(Function(b) b.Text = "Post import correction").PerformClick()
         Dim pic As formPostImportCorrection = SolviVio.My.MyProject.Forms.formPostImportCorrection
         ' Create template: saved where the user says.

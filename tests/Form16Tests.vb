@@ -11,9 +11,9 @@ Public Class Form16Tests
         ModuleMain.gOtherProcess = False
         ModuleMain.StartBackgroundWorkermitrlink()
         Program.WaitFor(Function() Not SolviVio.My.MyProject.Forms.MDIMain.BackgroundWorkermitrlink.IsBusy)
-        SolviVio.My.MyProject.Forms.MDIMain.CreateFdorm16ToolStripMenuItem.PerformClick()
+        SolviVio.My.MyProject.Forms.MDIMain.CreateForm16ToolStripMenuItem.PerformClick()
         Dim f As formForm16 = SolviVio.My.MyProject.Forms.formForm16
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
         f.dgvF16.Rows(0).Cells("Select").Value = True
         f.dgvF16.Rows(2).Cells("Select").Value = True
         If turbo Then f.btnSelectAll.PerformClick()

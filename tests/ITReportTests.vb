@@ -5,9 +5,9 @@ Public Class ITReportTests
     <Fact>
     Public Sub SelectedEmployeesAreExportedToExcel()
         ExcelTests.ImportEmployees("IT REPORT ORG")
-        SolviVio.My.MyProject.Forms.MDIMain.CreateFdorm16ToolStripMenuItem.PerformClick()
+        SolviVio.My.MyProject.Forms.MDIMain.CreateForm16ToolStripMenuItem.PerformClick()
         Dim f As formForm16 = SolviVio.My.MyProject.Forms.formForm16
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
         f.dgvF16.Rows(0).Cells("Select").Value = True
         f.dgvF16.Rows(2).Cells("Select").Value = True
         Dim folder As String = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data/Excel")

@@ -26,11 +26,11 @@ Public Class LinkTests
         Dim links = ModuleMain.DT_F16.Rows.Cast(Of DataRow).Select(Function(r) r("mITrString").ToString).ToList()
         Assert.All(links, Sub(l) Assert.Contains("myitreturn.com", l))
 
-        Dim decoder As New Dialog1
+        Dim decoder As New DialogCheckLink
         decoder.Show()
-        decoder.TextBox1.Text = links(1)
-        decoder.Button1.PerformClick()
-        Dim shown = decoder.DataGridView1.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) <> "").ToDictionary(Function(r) CStr(r.Cells(0).Value), Function(r) CStr(r.Cells(1).Value))
+        decoder.txtLink.Text = links(1)
+        decoder.btnDecode.PerformClick()
+        Dim shown = decoder.dgvFields.Rows.Cast(Of DataGridViewRow).Where(Function(r) CStr(r.Cells(0).Value) <> "").ToDictionary(Function(r) CStr(r.Cells(0).Value), Function(r) CStr(r.Cells(1).Value))
         decoder.Close()
         Assert.Equal("E2", shown("Employee Serial Number"))
         Assert.Equal("ABCPE5678G", shown("Employee PAN"))
@@ -41,13 +41,13 @@ Public Class LinkTests
         Assert.Equal(ModuleMain.AYear, shown("Assessment Year"))
         Assert.Equal("2", shown("EncryptionCVal"))
         ' A short link shows its few fields; a link that isn't Base64 is refused with a message.
-        decoder = New Dialog1
+        decoder = New DialogCheckLink
         decoder.Show()
-        decoder.TextBox1.Text = "https://myitreturn.com/f16?Input=" & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("E7^ABCPE7777K"))
-        decoder.Button1.PerformClick()
-        Assert.Equal("ABCPE7777K", CStr(decoder.DataGridView1.Rows(1).Cells(1).Value))
-        decoder.TextBox1.Text = links(1) & "&lang=en"
-        decoder.Button1.PerformClick()
+        decoder.txtLink.Text = "https://myitreturn.com/f16?Input=" & Convert.ToBase64String(Text.Encoding.ASCII.GetBytes("E7^ABCPE7777K"))
+        decoder.btnDecode.PerformClick()
+        Assert.Equal("ABCPE7777K", CStr(decoder.dgvFields.Rows(1).Cells(1).Value))
+        decoder.txtLink.Text = links(1) & "&lang=en"
+        decoder.btnDecode.PerformClick()
         decoder.Close()
         Assert.Contains(Program.Messages, Function(m) m.StartsWith("Unable to decode the link."))
     End Sub

@@ -14,7 +14,7 @@ Public Class MailTests
         Next
         SolviVio.My.MyProject.Forms.MDIMain.DistributeForm16ToolStripMenuItem.PerformClick()
         Dim f As formForm16 = SolviVio.My.MyProject.Forms.formForm16
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
         f.dgvF16.Rows(0).Cells("Select").Value = True
         f.dgvF16.Rows(2).Cells("Select").Value = True
         f.btnMail.PerformClick()
@@ -133,7 +133,7 @@ Public Class MailTests
         ModuleMain.ExecuteSQLWithParams("Update F16 Set PDF_Filepath=? Where Employee_Serial_Number='X3'", "/nonexistent/X3.pdf")
         Dim f As formForm16 = SolviVio.My.MyProject.Forms.formForm16
         f.btnClearFilter.PerformClick()
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy)
         f.dgvF16.Rows(2).Cells("Select").Value = True
         f.btnPrint.PerformClick()
         Assert.Contains("The File /nonexistent/X3.pdf is not found.It May be deleted/not created.", Program.Messages)

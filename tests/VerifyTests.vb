@@ -4,14 +4,14 @@ Imports Xunit
 Public Class VerifyTests
     ' Opens a screen of the Verify hub (Verify menu, then the hub's button).
     Private Shared Sub OpenFromVerify(caption As String)
-        SolviVio.My.MyProject.Forms.MDIMain.verifyToolStripMenuItem1.PerformClick()
+        SolviVio.My.MyProject.Forms.MDIMain.VerifyToolStripMenuItem.PerformClick()
         SolviVio.My.MyProject.Forms.FormVerifyData.Controls.OfType(Of Button).First(Function(b) b.Text = caption).PerformClick()
     End Sub
 
     Private Shared Function Browse() As formForm16
         OpenFromVerify("Browse")
         Dim f As formForm16 = SolviVio.My.MyProject.Forms.formForm16
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso f.dgvF16.DataSource IsNot Nothing)
         Return f
     End Function
 
@@ -55,7 +55,7 @@ Public Class VerifyTests
                                                   d.btnFilter.PerformClick()
                                               End Sub)
         f.btnBatchFilter.PerformClick()
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso Not f.ProgressBar1.Visible)
         Assert.Contains("template True", Program.Messages)
         Assert.Equal("Batch Filter", f.txtFilter.Text)
         Assert.Equal({"X1", "X3"}, Shown(f))
@@ -66,7 +66,7 @@ Public Class VerifyTests
                                                                                           d.btnFilter.PerformClick()
                                                                                       End Sub)
                                                 f.btnBatchFilter.PerformClick()
-                                                Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
+                                                Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso Not f.ProgressBar1.Visible)
                                             End Sub
         ' A serial that matches nothing shortlists nothing.
         refilter("Z9")
@@ -75,7 +75,7 @@ Public Class VerifyTests
         refilter("X2" & vbLf & "ABCPX1111A" & vbLf & "NOSUCH99")
         Assert.Equal({"X1", "X2"}, Shown(f))
         f.btnClearFilter.PerformClick()
-        Program.WaitFor(Function() Not f.BackgroundWorker2.IsBusy AndAlso Not f.ProgressBar1.Visible)
+        Program.WaitFor(Function() Not f.BackgroundWorkerRecords.IsBusy AndAlso Not f.ProgressBar1.Visible)
         Assert.Equal(3, Shown(f).Length)
     End Sub
 
@@ -102,7 +102,7 @@ Public Class VerifyTests
         Program.AddOrganisation(Program.Start(), "HEADINGS ORG")
         Dim changed As formChangeHeadings = Nothing
         Try
-            For Each heading In {({"btnChpaterVIA", 0}), ({"btnIFOS", 1})}
+            For Each heading In {({"btnChapterVIA", 0}), ({"btnIFOS", 1})}
                 OpenFromVerify("Alter headings")
                 CType(SolviVio.My.MyProject.Forms.formAlterheadings.Controls.Find(CStr(heading(0)), True)(0), Button).PerformClick()
                 changed = SolviVio.My.MyProject.Forms.MDIMain.MdiChildren.OfType(Of formChangeHeadings).Last()

@@ -2,7 +2,7 @@
 ''' Dialog that decodes the payload at the end of a verification link and lists each value beside
 ''' its label.
 ''' </summary>
-Public Class Dialog1
+Public Class DialogCheckLink
 
     ''' <summary>
     ''' Labels indexed by position in the decoded payload. LoadFields sizes and fills this array.
@@ -19,8 +19,8 @@ Public Class Dialog1
         Me.Close()
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        Dim linktext As String = Me.TextBox1.Text
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDecode.Click
+        Dim linktext As String = Me.txtLink.Text
         If linktext = "" Then
             MsgBox("Nothing to decrypt")
             Exit Sub
@@ -31,36 +31,36 @@ Public Class Dialog1
         linktext = splitText(splitText.Length - 1)
         Dim actualtext As String
         ' The payload must be Base64. Otherwise the link is refused with a message.
-        Dim obfuscated As Byte()
+        Dim linkBytes As Byte()
         Try
-            obfuscated = Convert.FromBase64String(linktext)
+            linkBytes = Convert.FromBase64String(linktext)
         Catch ex As FormatException
             MsgBox("Unable to decode the link. Error: " & ex.Message, MsgBoxStyle.Critical)
             Exit Sub
         End Try
         ' ASCII decoding turns every byte above 127 into "?".
-        actualtext = System.Text.Encoding.ASCII.GetString(obfuscated)
+        actualtext = System.Text.Encoding.ASCII.GetString(linkBytes)
         ' Fields are "^"-separated and positional: part N is shown beside FieldData(N), so the
         ' payload order must match LoadFields. "^^" yields an empty value.
         Dim chars As String() = Split(actualtext, "^")
         LoadFields(chars.Length)
         ' Clearing first lets the button be pressed again. Rows(iter) below relies on the new rows
         ' starting at index 0.
-        DataGridView1.Rows.Clear()
-        DataGridView1.Columns.Clear()
-        DataGridView1.Columns.Add("Field", "Field")
-        DataGridView1.Columns.Add("Data", "Data")
+        dgvFields.Rows.Clear()
+        dgvFields.Columns.Clear()
+        dgvFields.Columns.Add("Field", "Field")
+        dgvFields.Columns.Add("Data", "Data")
         ' "/" yields a Double that is rounded into the Integer width. At 562 pixels each column
         ' gets 281.
-        DataGridView1.Columns(0).Width = DataGridView1.Width / 2
-        DataGridView1.Columns(1).Width = DataGridView1.Width / 2
+        dgvFields.Columns(0).Width = dgvFields.Width / 2
+        dgvFields.Columns(1).Width = dgvFields.Width / 2
         Dim chars_len As Integer = chars.Length
         Dim iter As Integer
         Dim allfields As String = "Field" + Chr(9) + "Data" + vbNewLine
         For iter = 0 To chars_len - 1
-            DataGridView1.Rows.Add()
-            DataGridView1.Rows(iter).Cells(0).Value = FieldData(iter)
-            DataGridView1.Rows(iter).Cells(1).Value = chars(iter)
+            dgvFields.Rows.Add()
+            dgvFields.Rows(iter).Cells(0).Value = FieldData(iter)
+            dgvFields.Rows(iter).Cells(1).Value = chars(iter)
             allfields += FieldData(iter) + Chr(9) + chars(iter) + vbNewLine
         Next
     End Sub
@@ -152,11 +152,11 @@ Public Class Dialog1
 
     End Sub
 
-    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBox1.TextChanged
+    Private Sub TextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtLink.TextChanged
 
     End Sub
 
-    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
+    Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvFields.CellContentClick
 
     End Sub
 End Class

@@ -54,14 +54,11 @@ Public Class DialogCheckLink
         ' gets 281.
         dgvFields.Columns(0).Width = dgvFields.Width / 2
         dgvFields.Columns(1).Width = dgvFields.Width / 2
-        Dim chars_len As Integer = chars.Length
         Dim iter As Integer
-        Dim allfields As String = "Field" + Chr(9) + "Data" + vbNewLine
-        For iter = 0 To chars_len - 1
+        For iter = 0 To chars.Length - 1
             dgvFields.Rows.Add()
             dgvFields.Rows(iter).Cells(0).Value = FieldData(iter)
             dgvFields.Rows(iter).Cells(1).Value = chars(iter)
-            allfields += FieldData(iter) + Chr(9) + chars(iter) + vbNewLine
         Next
     End Sub
 

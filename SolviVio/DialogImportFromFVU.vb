@@ -151,8 +151,6 @@ Public Class DialogImportFromFVU
     Public Sub Fill_In_Grids(ByVal strK As String)
         Try
             Dim n As Integer = 0
-            Dim m As Integer = 0
-            Dim MyModulo As Integer = 1
 
             Dim WorkTable As DataTable = dataSet.Tables(strK)
             ' Columns are added once per dialog, so later quarter files append to the same tables.
@@ -201,7 +199,7 @@ Public Class DialogImportFromFVU
                 AreColCreated = True
             End If
             Dim TDSDetailsRow As DataRow = Nothing
-            Dim newEmps_Ser_Number As String = ""
+            Dim sEmpPAN As String = ""
 
             For n = 0 To WorkTable.Rows.Count - 1
                 ' Column F2 holds the record type, the same second field that
@@ -215,7 +213,7 @@ Public Class DialogImportFromFVU
                         sAY = "AY:" & Strings.Left(WorkTable.Rows(n)(15), 4) & "-" & Microsoft.VisualBasic.Right(WorkTable.Rows(n)(15), 2) & " (FY:" & Strings.Left(WorkTable.Rows(n)(16), 4) & "-" & Microsoft.VisualBasic.Right(WorkTable.Rows(n)(16), 2) & ")"
                         ' Takes the text after the first colon and keeps 7 characters, e.g.
                         ' "2017-18".
-                        AYear = Mid(Split(sAY, ":")(1).ToString, 1, 7)
+                        AYear = Mid(Split(sAY, ":")(1), 1, 7)
                         For Each AY As String In gAYFY
                             If (sAY = AY) Then
                                 IsAYFound = True
@@ -224,7 +222,7 @@ Public Class DialogImportFromFVU
                         Next
 
                         If Not IsAYFound Then
-                            MsgBox("Ivalid Assessment Year. Please choose FVU of any one of below Assessment Year." & vbCrLf & String.Join(vbCrLf, gAYFY).ToString, MsgBoxStyle.Information)
+                            MsgBox("Ivalid Assessment Year. Please choose FVU of any one of below Assessment Year." & vbCrLf & String.Join(vbCrLf, gAYFY), MsgBoxStyle.Information)
                             ' Leaves before any row of this file is added and before the grids are
                             ' rebound; the deductor database has already been set up by then.
                             Exit Sub
@@ -264,7 +262,7 @@ Public Class DialogImportFromFVU
                         drSD("Full_Name") = WorkTable.Rows(n)(8)
                         ' Holds the PAN stored from column 6; the S16 and C6A rows that follow an
                         ' SD row are matched to it through Employee_PAN.
-                        newEmps_Ser_Number = WorkTable.Rows(n)(6)
+                        sEmpPAN = WorkTable.Rows(n)(6)
 
                         ' G maps to MALE and W to FEMALE; any other code leaves Gender blank.
                         If (WorkTable.Rows(n)(9) = "G") Then
@@ -296,7 +294,7 @@ Public Class DialogImportFromFVU
                     Case "S16"
                         ' dtSD keeps rows from every quarter file read so far, so this updates
                         ' every SD row with the current PAN, not only the one just added.
-                        Dim drF As DataRow() = dtSD.Select("Employee_PAN='" & newEmps_Ser_Number & "'")
+                        Dim drF As DataRow() = dtSD.Select("Employee_PAN='" & sEmpPAN & "'")
                         For Each r As DataRow In drF
                             If (WorkTable.Rows(n)(5) = "16(ii)") Then
                                 r("Entertainment_Allowance") = WorkTable.Rows(n)(6)
@@ -305,7 +303,7 @@ Public Class DialogImportFromFVU
                             End If
                         Next
                     Case "C6A"
-                        Dim drF As DataRow() = dtSD.Select("Employee_PAN='" & newEmps_Ser_Number & "'")
+                        Dim drF As DataRow() = dtSD.Select("Employee_PAN='" & sEmpPAN & "'")
                         For Each r As DataRow In drF
                             If (WorkTable.Rows(n)(5) = "OTHERS") Then
                                 r("Total_80_others") = WorkTable.Rows(n)(6)

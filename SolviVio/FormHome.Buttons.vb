@@ -5,12 +5,10 @@ Imports System.Net.NetworkInformation
 Imports System.Management
 
 Partial Public Class FormHome
-    Inherits System.Windows.Forms.Form
 
 
     Private Sub OK_Button_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
 
-        Dim sDeductorName As String = ""
         ' The database this save copied from the template, removed again if the save fails.
         Dim sNewDB As String = ""
 
@@ -97,7 +95,7 @@ Partial Public Class FormHome
                     Dim cmdUpdateDeductor As New OleDbCommand("update deductor set SignImagePath=?, TANofDeductorSeller=?, PANNumberofTAN=?, NameofDeductorSellerEmployer=?,  FlatDoorBlockNo=?, NameofpremisesBuildingVillage=?, RoadStreetLanePostOffice=?, AreaLocalityTalukaSubdivision=?, TownCityDistrict=?, StateoftheDeductorEmployerSeller=?, PINoftheDeductorEmployerSeller=?, EmailoftheDeductorEmployerSeller=?,  ResponsibleNameofthePerson=?, ResponsibleDesignationofthePerson=?, ResponsibleFather=?, TDSAssessmentRange=?, Ack1=?, Ack2=?, Ack3=?, Ack4=?", DA_Deductor.SelectCommand.Connection)
                     ' The field is untyped, and concatenating Nothing with "" gives "". An unset
                     ' path is therefore stored as an empty string, not as a null.
-                    cmdUpdateDeductor.Parameters.AddWithValue("@SignImagePath", CStr(sScanImgPath & ""))
+                    cmdUpdateDeductor.Parameters.AddWithValue("@SignImagePath", sScanImgPath & "")
                     cmdUpdateDeductor.Parameters.AddWithValue("@TANofDeductorSeller", TxtTan.Text)
                     cmdUpdateDeductor.Parameters.AddWithValue("@PANNumberofTAN", TxtPan.Text)
                     cmdUpdateDeductor.Parameters.AddWithValue("@NameofDeductorSellerEmployer", TxtDeductor.Text)
@@ -143,7 +141,6 @@ Partial Public Class FormHome
                 DisplayImageAtPanel(pb_Home_Logo, "Logo")
                 ModuleMain.gSelectedAY = ddAY.Text
                 ModuleMain.DeductorName = Trim(UCase(TxtDeductor.Text))
-                sDeductorName = Trim(UCase(TxtDeductor.Text))
 
                 MDIMain.ToolStripStatusLabel1.Text = "Loading deductor(s) ..."
                 MDIMain.ToolStripProgressBar1.Style = ProgressBarStyle.Marquee

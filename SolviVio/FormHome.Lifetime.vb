@@ -20,7 +20,6 @@ Imports SecureBlackbox.Licensing
 
 
 Partial Public Class FormHome
-    Inherits System.Windows.Forms.Form
 
 
 

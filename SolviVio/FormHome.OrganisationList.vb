@@ -18,7 +18,6 @@ Imports SolviVio.ModuleMain
 
 
 Partial Public Class FormHome
-    Inherits System.Windows.Forms.Form
 
 
 
@@ -73,7 +72,7 @@ Partial Public Class FormHome
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' The trailing backslash makes DBPath end in a separator before the organisation list
             ' is reloaded.
-            ModuleMain.DBPath = FolderBrowserDialog1.SelectedPath.ToString & "\"
+            ModuleMain.DBPath = FolderBrowserDialog1.SelectedPath & "\"
             ModuleMain.loadorg()
         End If
     End Sub
@@ -206,8 +205,6 @@ Partial Public Class FormHome
     ''' </summary>
     ''' <remarks></remarks>
     Sub FillPie()
-        Dim w As Integer = 300
-        Dim h As Integer = 200
         Dim totForms As Double = 0.0
         Dim totGenerated As Double = 0.0
 
@@ -239,19 +236,17 @@ Partial Public Class FormHome
             PanelSlice2.BackColor = Slice2Color
 
             Dim to_be_gen As Double = totForms - totGenerated
-            Dim generated As Double = totGenerated
-            Dim Total As Double = totForms
 
             Dim Percentages(1) As Integer
 
 
-            If Total > 0 Then
+            If totForms > 0 Then
                 ' Percentages is an Integer array, so the value already rounded to two places is
                 ' rounded again to a whole number. For example, 1 pending out of 3 gives 33.33
                 ' stored as 33, and the second slice gets 66.67 stored as 67. The second share is
                 ' taken from the unrounded first share.
-                Percentages(0) = Math.Round(to_be_gen * 100 / Total, 2)
-                Percentages(1) = Math.Round(100.0 - to_be_gen * 100 / Total, 2)
+                Percentages(0) = Math.Round(to_be_gen * 100 / totForms, 2)
+                Percentages(1) = Math.Round(100.0 - to_be_gen * 100 / totForms, 2)
             Else
                 Percentages(0) = 100
                 Percentages(1) = 0

@@ -1,5 +1,4 @@
 Partial Public Class FormHome
-    Inherits System.Windows.Forms.Form
 
 
 
@@ -39,7 +38,7 @@ Partial Public Class FormHome
     End Sub
     Public Sub ViewDocument(ByVal sFile As String)
         On Error GoTo L0
-        Dim ret As Integer = ShellExecuteForExplore(0, "open", sFile, 0, 0, 1)
+        ShellExecuteForExplore(0, "open", sFile, 0, 0, 1)
         Exit Sub
 L0: MsgBox(Err.Number & vbCrLf & Err.Description)
     End Sub
@@ -60,8 +59,7 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
             DBPath = My.Application.Info.DirectoryPath & "\data\" & Mid(sAY, 4, 4) & "\"
             ' Takes the first seven characters after the first colon. Text with no colon makes
             ' Split(...)(1) throw, which returns False.
-            Dim sYear As String = Mid(Split(sAY, ":")(1).ToString, 1, 7)
-            AYear = sYear
+            AYear = Mid(Split(sAY, ":")(1), 1, 7)
             gSelectedAY = sAY
             ' lbOrg is inspected right after this call, so loadorg has to run first.
             loadorg()
@@ -124,7 +122,7 @@ L0: MsgBox(Err.Number & vbCrLf & Err.Description)
             Else
                 ' RegisteredYear and gAYFY share ddAY's index. A SelectedIndex of -1 throws here
                 ' and returns False.
-                RegisteredYear(ddAY.SelectedIndex) = gAYFY(ddAY.SelectedIndex).ToString
+                RegisteredYear(ddAY.SelectedIndex) = gAYFY(ddAY.SelectedIndex)
                 MDIMain.RegisterToolStripMenuItem.Visible = False
                 GroupBoxRegistration.Visible = False
             End If

@@ -477,15 +477,12 @@ Partial Module ModuleMain
         ' This Function takes Input Parameter as Filename of the file to be printed.
         ' This Function return value "" if Print command is successfully executed else returns the error message.
 
-        Dim filetoprint As String = sFilename ' Filename is read from Parameter.
-        Dim bFiletoPrintExist As Boolean
         Try
-            bFiletoPrintExist = My.Computer.FileSystem.FileExists(filetoprint)
-            If bFiletoPrintExist Then ' Check for file is exist or not.
+            If My.Computer.FileSystem.FileExists(sFilename) Then ' Check for file is exist or not.
                 Dim printjob As Process = New Process ' Process Class to Print file using "print" command.
                 printjob.StartInfo.CreateNoWindow = True
                 printjob.StartInfo.Verb = "print"
-                printjob.StartInfo.FileName = filetoprint
+                printjob.StartInfo.FileName = sFilename
                 printjob.Start()
                 printjob.WaitForExit(10000)
                 printjob.CloseMainWindow()
@@ -560,8 +557,6 @@ Partial Module ModuleMain
         Dim dtCVIA As DataTable
         Dim i As Int32
         Dim Sec_Cols() As String
-        Dim ColName As String = ""
-        Dim CustHead As String = ""
         Dim dtAlterHeadings As DataTable = DT_AH_Options
         Dim CVIAHead As String = ""
         Try
@@ -581,11 +576,11 @@ Partial Module ModuleMain
                     If IsDBNull(dtCVIA.Rows(0)(dtCVIA.Columns(i).ColumnName)) OrElse Val(dtCVIA.Rows(0)(dtCVIA.Columns(i).ColumnName)) = 0 Then
                         Continue For
                     End If
-                    If Trim(Sec_Cols(1).ToString) = "DeductibleAmount" Then Continue For
+                    If Trim(Sec_Cols(1)) = "DeductibleAmount" Then Continue For
                     For k = 0 To dtAlterHeadings.Rows.Count - 1
                         If dtAlterHeadings.Rows(k)("Table_Column").ToString = Replace(dtCVIA.Columns(i).ColumnName, "_GrossAmount", "") Then CVIAHead = dtAlterHeadings.Rows(k)("Custom_Heading").ToString
                     Next
-                    If CVIAHead = "" Then CVIAHead = Sec_Cols(0).ToString
+                    If CVIAHead = "" Then CVIAHead = Sec_Cols(0)
                     Dim drVia As DataRow
                     drVia = DT_Sec_80C.NewRow()
                     drVia("Employee_Serial_Number") = EmpCode
@@ -614,8 +609,6 @@ Partial Module ModuleMain
         Dim dtAnnexure As DataTable
         Dim k As Int32
         Dim i As Int32
-        Dim ColName As String = ""
-        Dim CustHead As String = ""
         Dim dtAlterHeadings As DataTable = DT_AH_Options
         Dim CVIAHead As String = ""
         Try
@@ -807,13 +800,10 @@ Partial Module ModuleMain
 
 #Region "Function: myITreturn Link"
     Public Function CreatemyITreturnLink(ByVal EmpCode As String, ByVal MITRPart As String, ByVal RowCount As Int64) As String
-        Dim Len_TAN As Int32 = 0
-        Dim Ver As String = ""
         Dim sData As String = ""
         Try
             sData = MITRPart & gDeductorString & AYear & "^" & My.Application.Info.Version.ToString & "^" & ComputerID & "^" & RowCount & "^"
-            Dim bytesToEncode(Len(sData) + 1000) As Byte
-            bytesToEncode = System.Text.Encoding.ASCII.GetBytes(sData)
+            Dim bytesToEncode As Byte() = System.Text.Encoding.ASCII.GetBytes(sData)
             Dim sQueryString As String = "?RID=" & Trim(gTAN) & "&Input=" & System.Convert.ToBase64String(bytesToEncode)
             Dim sDataString As String = "http://www.myitreturn.com/Form16.html" & sQueryString
 
@@ -971,12 +961,11 @@ Partial Module ModuleMain
                 MsgBox("Please add organisaton first and then load images.", MsgBoxStyle.Information)
                 Return False
             End If
-            Dim sFileName As String = ImageLocation
             Dim connPass As New OleDbConnection(sConStr)
             Dim cmdPassOleDb As New OleDbCommand("UPDATE Deductor SET " & sColName & "=? ", connPass)
 
             '0. Open input stream
-            Dim fs As New FileStream(sFileName, FileMode.Open, FileAccess.Read)
+            Dim fs As New FileStream(ImageLocation, FileMode.Open, FileAccess.Read)
 
             '1. Create array with size equal file
             Dim pic As Byte() = New Byte(fs.Length - 1) {}
@@ -1211,7 +1200,6 @@ Partial Module ModuleMain
 
 #Region "Function: Display Image in PictureBox"
     Public Function DisplayImageAtPanel(ByVal PbImg As PictureBox, ByVal sCol As String) As Boolean
-        Dim varChk As Double = 0
         If DT_Deductor Is Nothing Then
         Else
             Dim inRows As Integer = DT_Deductor.Rows.Count
@@ -1416,14 +1404,12 @@ InstallErrMsg:      Dim sMsg As String = "You have not installed the software fr
     End Function
     Public Function EncPassword(ByVal sPwd As String) As String
         EncPassword = ""
-        Dim bytesToEncode(Len(sPwd)) As Byte
-        bytesToEncode = System.Text.Encoding.ASCII.GetBytes(sPwd)
+        Dim bytesToEncode As Byte() = System.Text.Encoding.ASCII.GetBytes(sPwd)
         EncPassword = System.Convert.ToBase64String(bytesToEncode)
     End Function
     Public Function DecPassword(ByVal sPwd As String) As String
         DecPassword = ""
-        Dim TextByte(Len(sPwd)) As Byte
-        TextByte = System.Convert.FromBase64String(sPwd)
+        Dim TextByte As Byte() = System.Convert.FromBase64String(sPwd)
         DecPassword = System.Text.Encoding.ASCII.GetString(TextByte)
     End Function
 #End Region

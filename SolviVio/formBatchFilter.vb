@@ -35,7 +35,6 @@ Public Class formBatchFilter
             If sFormType = "CF16" Then
                 formForm16.ProgressBar1.Visible = True
                 Application.DoEvents()
-                Dim sData As DataTable = Nothing
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
@@ -43,15 +42,9 @@ Public Class formBatchFilter
                 ' part of the value, which matters for exact search.
                 sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
-                Dim sFilterString As String
-                sFilterString = ""
-                Dim sClListFilter As String
-                sClListFilter = ""
-                Dim sValue As String
                 ' All old marks are cleared before anything else so that the new list replaces the
                 ' previous shortlist instead of adding to it.
                 sSql = "update f16 set [ShortListCode]=''"
-                Dim sStatus As String
                 ExecuteSQL(sSql)
                 ' Runs after the reset so that data read here no longer carries the old marks.
                 Get_Data_DT("F16")
@@ -100,17 +93,11 @@ Public Class formBatchFilter
             ElseIf sFormType = "DF16Email" Then
                 formForm16.ProgressBar1.Visible = True
                 Application.DoEvents()
-                Dim sData As DataTable = Nothing
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
                 sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
-                Dim sFilterString As String
-                sFilterString = ""
-                Dim sDF16ListFilter As String
-                sDF16ListFilter = ""
-                Dim sValue As String
                 sSql = "update f16 set [ShortListCode]=''"
                 ExecuteSQL(sSql)
                 Get_Data_DT("F16")
@@ -147,17 +134,11 @@ Public Class formBatchFilter
             ElseIf sFormType = "DF16Print" Then
                 formForm16.ProgressBar1.Visible = True
                 Application.DoEvents()
-                Dim sData As DataTable = Nothing
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
                 sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
-                Dim sFilterString As String
-                sFilterString = ""
-                Dim sDF16ListFilter As String
-                sDF16ListFilter = ""
-                Dim sValue As String
                 sSql = "update f16 set [ShortListCode]=''"
                 ExecuteSQL(sSql)
                 Get_Data_DT("F16")
@@ -194,17 +175,11 @@ Public Class formBatchFilter
             ElseIf sFormType = "Browse" Then
                 formForm16.ProgressBar1.Visible = True
                 Application.DoEvents()
-                Dim sData As DataTable = Nothing
                 Dim sArray() As String
                 Dim sSqlFinder As String
                 Dim sCurrentFilter As String
                 sArray = Split(Replace(txtFilter.Text, vbCrLf, vbLf), vbLf)
                 Dim i As Double
-                Dim sFilterString As String
-                sFilterString = ""
-                Dim sDF16ListFilter As String
-                sDF16ListFilter = ""
-                Dim sValue As String
 
                 sSql = "update f16 set [ShortListCode]=''"
                 ExecuteSQL(sSql)

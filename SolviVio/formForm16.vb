@@ -53,11 +53,11 @@ Public Class formForm16
         BackgroundWorkerRecords.RunWorkerAsync()
     End Sub
 
-    Private Sub BackgroundWorker2_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerRecords.DoWork
+    Private Sub BackgroundWorkerRecords_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerRecords.DoWork
         Get_Data_DT("F16")
     End Sub
 
-    Private Sub BackgroundWorker2_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerRecords.RunWorkerCompleted
+    Private Sub BackgroundWorkerRecords_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerRecords.RunWorkerCompleted
         If e.Error IsNot Nothing Then MsgBox("Unable to load the records. Error: " & e.Error.Message, MsgBoxStyle.Critical)
         DT_F16.DefaultView.RowFilter = If(txtFilter.Text = "", "", "ShortListCode='" & Replace(txtFilter.Text, "'", "''") & "'")
         dgvF16.DataSource = DT_F16.DefaultView

@@ -46,12 +46,12 @@ Public Class DialogImportFromText
 	Sub AlterColNames()
 		'Update new-field name with original filed names
 		Try
-			For Each rOW As DataGridViewRow In FormImportFromText.dgv1.Rows
-				If rOW.Cells(1).Value.ToString() IsNot Nothing And rOW.Cells(1).Value.ToString() <> "" Then
+			For Each row As DataGridViewRow In FormImportFromText.dgv1.Rows
+				If row.Cells(1).Value.ToString() IsNot Nothing And row.Cells(1).Value.ToString() <> "" Then
 					' Each mapped source name is looked up with every "." turned into "#", e.g.
 					' "Sec.80C" is found as "Sec#80C", and that column is renamed to the target
 					' name in cell 4.
-					dataSet.Tables("Payments").Columns(Replace(rOW.Cells(1).Value.ToString(), ".", "#")).ColumnName = rOW.Cells(4).Value.ToString()
+					dataSet.Tables("Payments").Columns(Replace(row.Cells(1).Value.ToString(), ".", "#")).ColumnName = row.Cells(4).Value.ToString()
 				End If
 			Next
 		Catch ex As Exception
@@ -114,8 +114,7 @@ Public Class DialogImportFromText
 	Private Sub DialogImportFromText_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
 		Try
 			Dim j As DataRow()
-			Dim IfExists = If(dataSet.Tables.Count > 0, True, False)
-			If IfExists Then
+			If dataSet.Tables.Count > 0 Then
 				dataSet.Tables.Clear()
 			End If
 			ProgressBar1.Style = ProgressBarStyle.Marquee
@@ -135,7 +134,7 @@ Public Class DialogImportFromText
 			da.Fill(dataSet, "Payments")
 			' Rows whose first column is Null are removed. The grid's default view hides deleted
 			' rows, so the import loop over dgv.Rows skips them.
-			j = dataSet.Tables("Payments").Select("[" & (dataSet.Tables("Payments").Columns(0).ColumnName.ToString & "] Is Null"))
+			j = dataSet.Tables("Payments").Select("[" & (dataSet.Tables("Payments").Columns(0).ColumnName & "] Is Null"))
 			Dim s As DataRow
 			For Each s In j
 				s.Delete()
@@ -217,38 +216,38 @@ Public Class DialogImportFromText
 					Else
 						' Only these data types are copied; empty cells and columns of any other
 						' type stay unset in the new row.
-						Select Case DT_Import.Columns.Item(col.ColumnName).DataType.FullName.ToString
+						Select Case DT_Import.Columns.Item(col.ColumnName).DataType.FullName
 							Case "System.Int32"
-								If r.Cells(col.ColumnName.ToString).Value.ToString() <> "" Then
+								If r.Cells(col.ColumnName).Value.ToString() <> "" Then
 									' Spaces are removed before converting, e.g. "1 25 000"
 									' becomes 125000.
-									dRow(col.ColumnName.ToString()) = CInt(Replace(Trim(r.Cells(col.ColumnName.ToString()).Value.ToString()), " ", ""))
+									dRow(col.ColumnName) = CInt(Replace(Trim(r.Cells(col.ColumnName).Value.ToString()), " ", ""))
 								End If
 							Case "System.DateTime"
 								Try
-									If r.Cells(col.ColumnName.ToString()).Value.ToString() <> "" Then
-										dRow(col.ColumnName.ToString()) = IIf(r.Cells(col.ColumnName.ToString()).Value.ToString() = "", DBNull.Value, FormatDateTime(CDate(r.Cells(col.ColumnName.ToString).Value.ToString), DateFormat.ShortDate))
+									If r.Cells(col.ColumnName).Value.ToString() <> "" Then
+										dRow(col.ColumnName) = IIf(r.Cells(col.ColumnName).Value.ToString() = "", DBNull.Value, FormatDateTime(CDate(r.Cells(col.ColumnName).Value.ToString), DateFormat.ShortDate))
 									End If
 								Catch ex As Exception
 									' A date that cannot be parsed is stored as DBNull instead of
 									' stopping the import.
-									dRow(col.ColumnName.ToString()) = DBNull.Value
+									dRow(col.ColumnName) = DBNull.Value
 								End Try
 							Case "System.String"
-								If r.Cells(col.ColumnName.ToString()).Value.ToString() <> "" Then
-									dRow(col.ColumnName.ToString()) = Trim(r.Cells(col.ColumnName.ToString()).Value.ToString())
+								If r.Cells(col.ColumnName).Value.ToString() <> "" Then
+									dRow(col.ColumnName) = Trim(r.Cells(col.ColumnName).Value.ToString())
 								End If
 							Case "System.Decimal"
-								If r.Cells(col.ColumnName.ToString()).Value.ToString() <> "" Then
-									dRow(col.ColumnName.ToString()) = CDec(Replace(Trim(r.Cells(col.ColumnName.ToString()).Value.ToString()), " ", ""))
+								If r.Cells(col.ColumnName).Value.ToString() <> "" Then
+									dRow(col.ColumnName) = CDec(Replace(Trim(r.Cells(col.ColumnName).Value.ToString()), " ", ""))
 								End If
 							Case "System.Double"
-								If r.Cells(Trim(col.ColumnName.ToString())).Value.ToString() <> "" Then
-									dRow(col.ColumnName.ToString()) = CDbl(Replace(Trim(r.Cells(col.ColumnName.ToString()).Value.ToString()), " ", ""))
+								If r.Cells(Trim(col.ColumnName)).Value.ToString() <> "" Then
+									dRow(col.ColumnName) = CDbl(Replace(Trim(r.Cells(col.ColumnName).Value.ToString()), " ", ""))
 								End If
 							Case "System.Int16"
-								If r.Cells(col.ColumnName.ToString()).Value.ToString <> "" Then
-									dRow(col.ColumnName.ToString()) = CShort(Replace(Trim(r.Cells(col.ColumnName.ToString).Value.ToString), " ", ""))
+								If r.Cells(col.ColumnName).Value.ToString <> "" Then
+									dRow(col.ColumnName) = CShort(Replace(Trim(r.Cells(col.ColumnName).Value.ToString), " ", ""))
 
 								End If
 

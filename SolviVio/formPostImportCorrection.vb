@@ -23,7 +23,7 @@ Public Class formPostImportCorrection
         Dim icount As Integer = 0
         Dim isMsg As MsgBoxResult
         Dim f16_PAN As String = ""
-        Dim f16_address As String = ""
+        Dim f16_email As String = ""
         Dim f16_name As String = ""
         Dim f16_desig As String = ""
         Dim f16_rest As String = ""
@@ -45,7 +45,7 @@ Public Class formPostImportCorrection
 
             For i = 0 To dgvList.Rows.Count - 1
                 f16_PAN = ""
-                f16_address = ""
+                f16_email = ""
                 f16_name = ""
                 f16_desig = ""
                 f16_rest = ""
@@ -57,10 +57,10 @@ Public Class formPostImportCorrection
                         Continue For
                     End If
 
-                    ' Only the first matching row, gDTrow(0), is changed.
-                    Dim gDTrow() As DataRow = DT_F16.Select("Employee_Serial_Number='" & dgvList.Rows(i).Cells(0).Value.ToString & "'")
+                    ' Only the first matching row, drF16(0), is changed.
+                    Dim drF16() As DataRow = DT_F16.Select("Employee_Serial_Number='" & dgvList.Rows(i).Cells(0).Value.ToString & "'")
 
-                    If gDTrow.Length = 0 Then
+                    If drF16.Length = 0 Then
                         sInvalid = sInvalid & dgvList.Rows(i).Cells(0).Value.ToString & " - No record found in database" & vbCrLf
                         Continue For
                     End If
@@ -73,25 +73,25 @@ Public Class formPostImportCorrection
                     If Trim(dgvList.Rows(i).Cells(1).Value.ToString) <> "" Then
                         ' The in-memory row is changed as well, which marks it modified so
                         ' DA_F16.Update sends it with the command built below.
-                        gDTrow(0)("Employee_PAN") = Trim(dgvList.Rows(i).Cells(1).Value.ToString)
+                        drF16(0)("Employee_PAN") = Trim(dgvList.Rows(i).Cells(1).Value.ToString)
                         f16_PAN = "Employee_PAN=?,"
                         updParams.Add(New OleDb.OleDbParameter("Employee_PAN", Trim(dgvList.Rows(i).Cells(1).Value.ToString)))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(2).Value.ToString) <> "" Then
-                        gDTrow(0)("Email_Address") = Trim(dgvList.Rows(i).Cells(2).Value.ToString)
-                        f16_address = "Email_Address=?,"
+                        drF16(0)("Email_Address") = Trim(dgvList.Rows(i).Cells(2).Value.ToString)
+                        f16_email = "Email_Address=?,"
                         updParams.Add(New OleDb.OleDbParameter("Email_Address", Trim(dgvList.Rows(i).Cells(2).Value.ToString)))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(3).Value.ToString) <> "" Then
-                        gDTrow(0)("Full_Name") = Trim(dgvList.Rows(i).Cells(3).Value.ToString)
+                        drF16(0)("Full_Name") = Trim(dgvList.Rows(i).Cells(3).Value.ToString)
                         f16_name = "Full_Name=?,"
                         updParams.Add(New OleDb.OleDbParameter("Full_Name", Trim(dgvList.Rows(i).Cells(3).Value.ToString)))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(4).Value.ToString) <> "" Then
-                        gDTrow(0)("Designation") = Trim(dgvList.Rows(i).Cells(4).Value.ToString)
+                        drF16(0)("Designation") = Trim(dgvList.Rows(i).Cells(4).Value.ToString)
                         f16_desig = "Designation=?,"
                         updParams.Add(New OleDb.OleDbParameter("Designation", Trim(dgvList.Rows(i).Cells(4).Value.ToString)))
                     End If
@@ -100,42 +100,42 @@ Public Class formPostImportCorrection
                         ' Salary figures are read whole, separators and all: "12,500" is 12500,
                         ' and non-numeric text fails the row.
                         f16_rest = f16_rest & " Salary_as_per_Sec_17_1=?,"
-                        gDTrow(0)("Salary_as_per_Sec_17_1") = CDbl(Trim(dgvList.Rows(i).Cells(5).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Salary_as_per_Sec_17_1", gDTrow(0)("Salary_as_per_Sec_17_1")))
+                        drF16(0)("Salary_as_per_Sec_17_1") = CDbl(Trim(dgvList.Rows(i).Cells(5).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Salary_as_per_Sec_17_1", drF16(0)("Salary_as_per_Sec_17_1")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(6).Value.ToString) <> "" Then
                         f16_rest = f16_rest & " Perquisites_under_Sec_17_2=?,"
-                        gDTrow(0)("Perquisites_under_Sec_17_2") = CDbl(Trim(dgvList.Rows(i).Cells(6).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Perquisites_under_Sec_17_2", gDTrow(0)("Perquisites_under_Sec_17_2")))
+                        drF16(0)("Perquisites_under_Sec_17_2") = CDbl(Trim(dgvList.Rows(i).Cells(6).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Perquisites_under_Sec_17_2", drF16(0)("Perquisites_under_Sec_17_2")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(7).Value.ToString) <> "" Then
                         f16_rest = f16_rest & " Profits_in_lieu_of_Salary_Sec_17_3=?,"
-                        gDTrow(0)("Profits_in_lieu_of_Salary_Sec_17_3") = CDbl(Trim(dgvList.Rows(i).Cells(7).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Profits_in_lieu_of_Salary_Sec_17_3", gDTrow(0)("Profits_in_lieu_of_Salary_Sec_17_3")))
+                        drF16(0)("Profits_in_lieu_of_Salary_Sec_17_3") = CDbl(Trim(dgvList.Rows(i).Cells(7).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Profits_in_lieu_of_Salary_Sec_17_3", drF16(0)("Profits_in_lieu_of_Salary_Sec_17_3")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(8).Value.ToString) <> "" Then
                         f16_rest = f16_rest & " Total_Gross_Salary=?,"
-                        gDTrow(0)("Total_Gross_Salary") = CDbl(Trim(dgvList.Rows(i).Cells(8).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Total_Gross_Salary", gDTrow(0)("Total_Gross_Salary")))
+                        drF16(0)("Total_Gross_Salary") = CDbl(Trim(dgvList.Rows(i).Cells(8).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Total_Gross_Salary", drF16(0)("Total_Gross_Salary")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(9).Value.ToString) <> "" Then
                         f16_rest = f16_rest & " Allowance_exempt_us_10=?,"
-                        gDTrow(0)("Allowance_exempt_us_10") = CDbl(Trim(dgvList.Rows(i).Cells(9).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Allowance_exempt_us_10", gDTrow(0)("Allowance_exempt_us_10")))
+                        drF16(0)("Allowance_exempt_us_10") = CDbl(Trim(dgvList.Rows(i).Cells(9).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Allowance_exempt_us_10", drF16(0)("Allowance_exempt_us_10")))
                     End If
 
                     If Trim(dgvList.Rows(i).Cells(10).Value.ToString) <> "" Then
                         f16_rest = f16_rest & " Balance_Gross_Salary_Allowance=?,"
-                        gDTrow(0)("Balance_Gross_Salary_Allowance") = CDbl(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
-                        updParams.Add(New OleDb.OleDbParameter("Balance_Gross_Salary_Allowance", gDTrow(0)("Balance_Gross_Salary_Allowance")))
+                        drF16(0)("Balance_Gross_Salary_Allowance") = CDbl(Trim(dgvList.Rows(i).Cells(10).Value.ToString))
+                        updParams.Add(New OleDb.OleDbParameter("Balance_Gross_Salary_Allowance", drF16(0)("Balance_Gross_Salary_Allowance")))
                     End If
 
                     updParams.Add(New OleDb.OleDbParameter("Employee_Serial_Number", Trim(dgvList.Rows(i).Cells(0).Value.ToString)))
-                    Dim updCommand As New OleDb.OleDbCommand("Update F16 Set " & (f16_PAN & f16_address & f16_name & f16_desig & f16_rest).TrimEnd(","c) & " Where " & "Employee_Serial_Number=?", DA_F16.SelectCommand.Connection)
+                    Dim updCommand As New OleDb.OleDbCommand("Update F16 Set " & (f16_PAN & f16_email & f16_name & f16_desig & f16_rest).TrimEnd(","c) & " Where " & "Employee_Serial_Number=?", DA_F16.SelectCommand.Connection)
                     updCommand.Parameters.AddRange(updParams.ToArray())
                     DA_F16.UpdateCommand = updCommand
                     DA_F16.Update(DT_F16)

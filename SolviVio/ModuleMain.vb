@@ -59,7 +59,7 @@ Partial Module ModuleMain
     Public gAuthSignatory As String
     Public gForm16HeaderText As String
     Public gForm16DecText As String
-    Public gFrom12BAText As String
+    Public gForm12BAText As String
     Public gAnnexureText As String
     Public gDSCHolder As String
     Public gDSCIssuer As String
@@ -888,7 +888,7 @@ Partial Module ModuleMain
             gAuthPersonDesignation = gSchemaTableDeductor.Rows(0)("ResponsibleDesignationofthePerson").ToString
             gForm16HeaderText = dtTable.Rows(0)("Form16 Text Header").ToString()
             gForm16DecText = dtTable.Rows(0)("Form16 Text").ToString()
-            gFrom12BAText = dtTable.Rows(0)("Form 12BA Text").ToString()
+            gForm12BAText = dtTable.Rows(0)("Form 12BA Text").ToString()
             gCoveringPageText = dtTable.Rows(0)("Covering Page Text").ToString()
             gForm16Note = dtTable.Rows(0)("Form16 Note").ToString()
             gForm12BANote = dtTable.Rows(0)("Form12BA Note").ToString()

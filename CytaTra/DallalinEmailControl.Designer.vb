@@ -37,7 +37,7 @@ Partial Class DallalinEmailControl
         Me.rbMSOutlook = New System.Windows.Forms.RadioButton
         Me.rbSMTP = New System.Windows.Forms.RadioButton
         Me.Label3 = New System.Windows.Forms.Label
-        Me.CheckBoxSMPTPServerCredentials = New System.Windows.Forms.CheckBox
+        Me.CheckBoxSMTPServerCredentials = New System.Windows.Forms.CheckBox
         Me.TabPage2 = New System.Windows.Forms.TabPage
         Me.Label16 = New System.Windows.Forms.Label
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
@@ -193,7 +193,7 @@ Partial Class DallalinEmailControl
         Me.GroupBox2.Controls.Add(Me.rbMSOutlook)
         Me.GroupBox2.Controls.Add(Me.rbSMTP)
         Me.GroupBox2.Controls.Add(Me.Label3)
-        Me.GroupBox2.Controls.Add(Me.CheckBoxSMPTPServerCredentials)
+        Me.GroupBox2.Controls.Add(Me.CheckBoxSMTPServerCredentials)
         Me.GroupBox2.Location = New System.Drawing.Point(4, 3)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(399, 214)
@@ -315,15 +315,15 @@ Partial Class DallalinEmailControl
         Me.Label3.TabIndex = 11
         Me.Label3.Text = "Your (From) Email would be used from default mail client."
         '
-        'CheckBoxSMPTPServerCredentials
+        'CheckBoxSMTPServerCredentials
         '
-        Me.CheckBoxSMPTPServerCredentials.AutoSize = True
-        Me.CheckBoxSMPTPServerCredentials.Location = New System.Drawing.Point(46, 88)
-        Me.CheckBoxSMPTPServerCredentials.Name = "CheckBoxSMPTPServerCredentials"
-        Me.CheckBoxSMPTPServerCredentials.Size = New System.Drawing.Size(338, 17)
-        Me.CheckBoxSMPTPServerCredentials.TabIndex = 10
-        Me.CheckBoxSMPTPServerCredentials.Text = "Use SMTP Server Credentials (for advanced users/Relay Servers)"
-        Me.CheckBoxSMPTPServerCredentials.UseVisualStyleBackColor = True
+        Me.CheckBoxSMTPServerCredentials.AutoSize = True
+        Me.CheckBoxSMTPServerCredentials.Location = New System.Drawing.Point(46, 88)
+        Me.CheckBoxSMTPServerCredentials.Name = "CheckBoxSMTPServerCredentials"
+        Me.CheckBoxSMTPServerCredentials.Size = New System.Drawing.Size(338, 17)
+        Me.CheckBoxSMTPServerCredentials.TabIndex = 10
+        Me.CheckBoxSMTPServerCredentials.Text = "Use SMTP Server Credentials (for advanced users/Relay Servers)"
+        Me.CheckBoxSMTPServerCredentials.UseVisualStyleBackColor = True
         '
         'TabPage2
         '
@@ -1021,7 +1021,7 @@ Partial Class DallalinEmailControl
     Friend WithEvents TxtPort As System.Windows.Forms.TextBox
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents Label3 As System.Windows.Forms.Label
-    Friend WithEvents CheckBoxSMPTPServerCredentials As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckBoxSMTPServerCredentials As System.Windows.Forms.CheckBox
     Friend WithEvents Label2 As System.Windows.Forms.Label
     Friend WithEvents LinkLabelWhat As System.Windows.Forms.LinkLabel
     Friend WithEvents CheckBoxLive As System.Windows.Forms.CheckBox

@@ -59,7 +59,7 @@ Public Class DallalinEmailControl
                     TxtPort.Text = gdtEmail.Rows(0)("SMTPPort").ToString()
                     ' CheckedChanged fires only when the value changes: True forces SMTP through
                     ' its handler, and False leaves the radios as they were loaded.
-                    CheckBoxSMPTPServerCredentials.Checked = CType(gdtEmail.Rows(0)("IsSMTPCredentials"), Boolean)
+                    CheckBoxSMTPServerCredentials.Checked = CType(gdtEmail.Rows(0)("IsSMTPCredentials"), Boolean)
 
 
                     If gIsRegister = False Then
@@ -114,8 +114,8 @@ Public Class DallalinEmailControl
     ''' <summary>
     ''' Server credentials imply SMTP, and clearing them falls back to Outlook.
     ''' </summary>
-    Private Sub CheckBoxSMPTPServerCredentials_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxSMPTPServerCredentials.CheckedChanged
-        If CheckBoxSMPTPServerCredentials.Checked = True Then
+    Private Sub CheckBoxSMTPServerCredentials_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CheckBoxSMTPServerCredentials.CheckedChanged
+        If CheckBoxSMTPServerCredentials.Checked = True Then
             rbSMTP.Checked = True
             rbMSOutlook.Checked = False
         Else
@@ -329,8 +329,8 @@ Public Class DallalinEmailControl
                                                TxtEmailAddress.Text, "Test Mail", _
                                                TxtEmailSubject.Text, gBody, gSignedPdfPath, txtCCAddress.Text)
                 ElseIf rbSMTP.Checked = True Then
-                    If CheckBoxSMPTPServerCredentials.Checked = False Then
-                        gIsMailsent = sendSMTPMAil(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
+                    If CheckBoxSMTPServerCredentials.Checked = False Then
+                        gIsMailsent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
                                                    gSignedPdfPath, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
 
                     Else
@@ -352,8 +352,8 @@ Public Class DallalinEmailControl
                         gIsMailsent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
                                                    txtPwdSubject.Text, gBody, "", txtCCAddress.Text)
-                    ElseIf CheckBoxSMPTPServerCredentials.Checked = False Then
-                        gIsMailsent = sendSMTPMAil(TxtEmailAddress.Text, TxtEmailName.Text, _
+                    ElseIf CheckBoxSMTPServerCredentials.Checked = False Then
+                        gIsMailsent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
                                                    txtPwdSubject.Text, gBody, "", Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
                     Else
@@ -551,7 +551,7 @@ Public Class DallalinEmailControl
         R.Item("IsFromSmtp") = rbSMTP.Checked
         R.Item("SMTPIP") = TxtIP.Text
         R.Item("SMTPPort") = TxtPort.Text
-        R.Item("IsSMTPCredentials") = CheckBoxSMPTPServerCredentials.Checked
+        R.Item("IsSMTPCredentials") = CheckBoxSMTPServerCredentials.Checked
         gIsMakeSysLive = CheckBoxLive.Checked
         gdtEmail.Rows.Add(R)
         gdtEmail.AcceptChanges()
@@ -627,7 +627,7 @@ Public Class DallalinEmailControl
     End Function
 
     <Description("Set n no of attachments file paths separated by comma")> _
-    Public Function sendSMTPMAil(ByVal FromEmail As String, ByVal FromEmailName As String, ByVal sendToEmail As String, _
+    Public Function sendSMTPMail(ByVal FromEmail As String, ByVal FromEmailName As String, ByVal sendToEmail As String, _
                                  ByVal sendToName As String, ByVal Subject As String, ByVal Body As String, _
                             Optional ByVal AttachmentFile As String = "", Optional ByVal SMTPServerString As String = "", _
                             Optional ByVal SMTPServerPort As String = "", Optional ByVal CCEmailID As String = "") As Boolean
@@ -732,7 +732,7 @@ Public Class DallalinEmailControl
     ''' </summary>
     Private Sub btnFolderBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnFolderBrowse.Click
         If FolderBrowserDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath.ToString()
+            txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath
         Else
             txtDynaFilePath.Text = ""
         End If

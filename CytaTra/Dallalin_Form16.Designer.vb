@@ -74,7 +74,7 @@ Partial Class Dallalin_Form16
         Me.TxtForm16Dec2 = New System.Windows.Forms.Label
         Me.TxtForm16Dec = New System.Windows.Forms.TextBox
         Me.GroupBox1 = New System.Windows.Forms.GroupBox
-        Me.CheckNSDLFOrm16 = New System.Windows.Forms.CheckBox
+        Me.CheckNSDLForm16 = New System.Windows.Forms.CheckBox
         Me.chkDedAmount = New System.Windows.Forms.CheckBox
         Me.chkShowGross = New System.Windows.Forms.CheckBox
         Me.chkLogoinAll = New System.Windows.Forms.CheckBox
@@ -812,7 +812,7 @@ Partial Class Dallalin_Form16
         '
         'GroupBox1
         '
-        Me.GroupBox1.Controls.Add(Me.CheckNSDLFOrm16)
+        Me.GroupBox1.Controls.Add(Me.CheckNSDLForm16)
         Me.GroupBox1.Controls.Add(Me.chkDedAmount)
         Me.GroupBox1.Controls.Add(Me.chkShowGross)
         Me.GroupBox1.Controls.Add(Me.chkLogoinAll)
@@ -832,19 +832,19 @@ Partial Class Dallalin_Form16
         Me.GroupBox1.TabStop = False
         Me.GroupBox1.Text = "Creation options"
         '
-        'CheckNSDLFOrm16
+        'CheckNSDLForm16
         '
-        Me.CheckNSDLFOrm16.AutoSize = True
-        Me.CheckNSDLFOrm16.Checked = True
-        Me.CheckNSDLFOrm16.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.CheckNSDLFOrm16.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CheckNSDLFOrm16.ForeColor = System.Drawing.Color.Red
-        Me.CheckNSDLFOrm16.Location = New System.Drawing.Point(20, 38)
-        Me.CheckNSDLFOrm16.Name = "CheckNSDLFOrm16"
-        Me.CheckNSDLFOrm16.Size = New System.Drawing.Size(196, 17)
-        Me.CheckNSDLFOrm16.TabIndex = 55
-        Me.CheckNSDLFOrm16.Text = "Merge TRACES Generated Form 16"
-        Me.CheckNSDLFOrm16.UseVisualStyleBackColor = True
+        Me.CheckNSDLForm16.AutoSize = True
+        Me.CheckNSDLForm16.Checked = True
+        Me.CheckNSDLForm16.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CheckNSDLForm16.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CheckNSDLForm16.ForeColor = System.Drawing.Color.Red
+        Me.CheckNSDLForm16.Location = New System.Drawing.Point(20, 38)
+        Me.CheckNSDLForm16.Name = "CheckNSDLForm16"
+        Me.CheckNSDLForm16.Size = New System.Drawing.Size(196, 17)
+        Me.CheckNSDLForm16.TabIndex = 55
+        Me.CheckNSDLForm16.Text = "Merge TRACES Generated Form 16"
+        Me.CheckNSDLForm16.UseVisualStyleBackColor = True
         '
         'chkDedAmount
         '

@@ -8,7 +8,6 @@ Imports ObraLia
 Imports System.Deployment.Application
 
 Partial Public Class Dallalin_Form16
-    Inherits System.Windows.Forms.UserControl
 
 #Region "Background Worker1_Dowork"
 
@@ -32,7 +31,7 @@ Partial Public Class Dallalin_Form16
 
         Dim strMsg As String = ""
 
-        Dim Instance1 As Integer = 0
+        Dim iStatusRow As Integer = 0
 
         Dim FileName As String = ""
         Dim sPanTag As String = ""
@@ -213,15 +212,12 @@ Partial Public Class Dallalin_Form16
 
         If chkTurbo.Checked = False Then
 
-            Dim strPwdTypeEn As String
-
             ' Maps the chosen password type to the gSelectedRecs column that supplies the
             ' password. The global is overwritten in place, and a value that is already a column
             ' name matches no case and passes through unchanged.
-            strPwdTypeEn = gPwd
 
             'mapping the password according to the events
-            Select Case strPwdTypeEn
+            Select Case gPwd
                 Case "PAN"
                     gPwd = "PAN"
                 Case "Date of Birth"
@@ -300,9 +296,9 @@ Partial Public Class Dallalin_Form16
                     System.IO.Directory.CreateDirectory(ModuleMain.gSignedPath)
                 End If
 
-                'Ifile and Ofile are global vars.
-                Ifile = ModuleMain.gUnsignedPath & "\" & FileName
-                Ofile = gSignedPath & "\" & FileName
+                'sUnsignedFile and sSignedFile are global vars.
+                sUnsignedFile = ModuleMain.gUnsignedPath & "\" & FileName
+                sSignedFile = gSignedPath & "\" & FileName
                 gTotalTDSTotalTaxPaidOnPerquisite = gSelectedRecs.Rows(counter)("TotalTDSTotalTaxPaidOnPerquisite").ToString
 
                 sEmpCode = gSelectedRecs.Rows(counter)("EmpCode").ToString
@@ -344,17 +340,17 @@ Partial Public Class Dallalin_Form16
 
                 gPreEmplrIncome = gSelectedRecs.Rows(counter)("PreEmplrIncome").ToString
 
-                If CheckNSDLFOrm16.Checked = True Then
-                    strMsg = GenerateForm16(sEmpCode, Ifile, True)
+                If CheckNSDLForm16.Checked = True Then
+                    strMsg = GenerateForm16(sEmpCode, sUnsignedFile, True)
                 Else
-                    strMsg = GenerateForm16(sEmpCode, Ifile, False)
+                    strMsg = GenerateForm16(sEmpCode, sUnsignedFile, False)
                 End If
 
-                ' These two steps run on Ifile before strMsg is checked, so they also run when
+                ' These two steps run on sUnsignedFile before strMsg is checked, so they also run when
                 ' GenerateForm16 returned an error.
-                ChangeToHttps(Ifile)
+                ChangeToHttps(sUnsignedFile)
 
-                AttachPDF(sEmpCode, Ifile)
+                AttachPDF(sEmpCode, sUnsignedFile)
 
                 If strMsg = "" Then
 
@@ -366,16 +362,16 @@ Partial Public Class Dallalin_Form16
                         If CheckBoxAddPassword.Checked = True Then
                             ' The password is the trimmed value of the column named by gPwd. It is
                             ' empty when the checkbox is off.
-                            PassStr = Trim(gSelectedRecs.Rows(counter).Item(gPwd).ToString)
+                            sPdfPassword = Trim(gSelectedRecs.Rows(counter).Item(gPwd).ToString)
                         Else
-                            PassStr = ""
+                            sPdfPassword = ""
                         End If
                         lblStatus.Text = "Signing Form16 ..."
 
                         Application.DoEvents()
 
                         ' A failed signature stops the whole run, not just this record.
-                        If Not SignPDF(Ifile, Ofile, PassStr) Then
+                        If Not SignPDF(sUnsignedFile, sSignedFile, sPdfPassword) Then
                             report.Close()
                             report.Dispose()
                             If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
@@ -384,8 +380,8 @@ Partial Public Class Dallalin_Form16
 
                         ' The unsigned file is removed only after SignPDF has succeeded.
                         If chkDeleteUnsigned.Checked Then
-                            If File.Exists(Ifile) Then
-                                File.Delete(Ifile)
+                            If File.Exists(sUnsignedFile) Then
+                                File.Delete(sUnsignedFile)
                             End If
                         End If
 
@@ -396,14 +392,14 @@ Partial Public Class Dallalin_Form16
                     Application.DoEvents()
 
 
-                    ' Instance1 equals the number of rows added since the table was cleared, so it
+                    ' iStatusRow equals the number of rows added since the table was cleared, so it
                     ' indexes the row just added.
                     gUpdateTable.Rows.Add()  'Increase the Rows
-                    gUpdateTable.Rows(Instance1)("EmpNo") = sEmpCode
-                    gUpdateTable.Rows(Instance1)("PDFFilePath") = IIf(ModuleMain.gSign = True, Ofile, Ifile)
-                    gUpdateTable.Rows(Instance1)("Password") = PassStr
-                    gUpdateTable.Rows(Instance1)("Status") = "Created on " & Format(Now, "dd/MM/yyyy hh:mm tt")
-                    Instance1 += 1
+                    gUpdateTable.Rows(iStatusRow)("EmpNo") = sEmpCode
+                    gUpdateTable.Rows(iStatusRow)("PDFFilePath") = IIf(ModuleMain.gSign = True, sSignedFile, sUnsignedFile)
+                    gUpdateTable.Rows(iStatusRow)("Password") = sPdfPassword
+                    gUpdateTable.Rows(iStatusRow)("Status") = "Created on " & Format(Now, "dd/MM/yyyy hh:mm tt")
+                    iStatusRow += 1
 
 
                     'Audit Logging
@@ -491,10 +487,9 @@ Partial Public Class Dallalin_Form16
 
 
             Dim TempForm16, Empcode As String
-            Dim strPwdTypeEn As String
             Dim pos As Integer
             Dim dtTempTable As DataSet
-            Dim PDFFiles(), PANS(), EMpCodeList(), Sec80ary() As String
+            Dim PDFFiles(), PANS(), EmpCodeList(), Sec80GAmounts() As String
             Dim PdfSignedFilenames(), PdfPasswords() As String
             Dim HeadCount As Integer
             Dim i As Integer
@@ -507,11 +502,10 @@ Partial Public Class Dallalin_Form16
             Form16StartTime = Now
 
 
-            strPwdTypeEn = gPwd
 
 
             'mapping the passwordDB according to the events
-            Select Case strPwdTypeEn
+            Select Case gPwd
                 Case "PAN"
                     gPwd = "Employee_PAN"
                 Case "Date of Birth"
@@ -587,7 +581,7 @@ Partial Public Class Dallalin_Form16
                     Application.DoEvents()
 
 
-                    If ModuleMain.GenerateForm16_Turbo(dtTempTable, TempForm16, CheckNSDLFOrm16.Checked) <> "" Then
+                    If ModuleMain.GenerateForm16_Turbo(dtTempTable, TempForm16, CheckNSDLForm16.Checked) <> "" Then
                         Me.lblStatus.Text = "Error occured trying to recover..."
                         Application.DoEvents()
                         If Try_Again() = False Then  'If the recover is not successful then Show error form 
@@ -603,7 +597,7 @@ Partial Public Class Dallalin_Form16
                 ' HeadCount is reset for each batch and depends only on the two options and on
                 ' NSDL mode. header is never reset, so once set True it stays True for all later
                 ' batches.
-                If CheckNSDLFOrm16.Checked = False Then
+                If CheckNSDLForm16.Checked = False Then
                     If ModuleMain.gIsGenerateSalaryAnnx = True And ModuleMain.gISgenerateForm12BA = True Then
                         HeadCount += 6
                     ElseIf ModuleMain.gIsGenerateSalaryAnnx = False And ModuleMain.gISgenerateForm12BA = True Then
@@ -632,10 +626,10 @@ Partial Public Class Dallalin_Form16
                 ReDim PDFFiles(dtTempTable.Tables("F16").Rows.Count - 1)
                 pos = 0
 
-                ReDim EMpCodeList(dtTempTable.Tables("F16").Rows.Count - 1)
+                ReDim EmpCodeList(dtTempTable.Tables("F16").Rows.Count - 1)
                 ReDim PdfSignedFilenames(dtTempTable.Tables("F16").Rows.Count - 1)
                 ReDim PdfPasswords(dtTempTable.Tables("F16").Rows.Count - 1)
-                ReDim Sec80ary(dtTempTable.Tables("F16").Rows.Count - 1)
+                ReDim Sec80GAmounts(dtTempTable.Tables("F16").Rows.Count - 1)
                 ReDim PANS(dtTempTable.Tables("F16").Rows.Count - 1)
 
 
@@ -684,27 +678,27 @@ Partial Public Class Dallalin_Form16
                         System.IO.Directory.CreateDirectory(ModuleMain.gSignedPath)
                     End If
 
-                    'Ifile and Ofile are global vars.
-                    Ifile = ModuleMain.gUnsignedPath & "\" & FileName
-                    Ofile = gSignedPath & "\" & FileName
+                    'sUnsignedFile and sSignedFile are global vars.
+                    sUnsignedFile = ModuleMain.gUnsignedPath & "\" & FileName
+                    sSignedFile = gSignedPath & "\" & FileName
 
                     'File placing the order of the datarow
-                    PDFFiles(pos) = Ifile
+                    PDFFiles(pos) = sUnsignedFile
                     PANS(pos) = Trim(datarowF16("Employee_PAN").ToString)
-                    EMpCodeList(pos) = Empcode
-                    PdfSignedFilenames(pos) = Ofile
+                    EmpCodeList(pos) = Empcode
+                    PdfSignedFilenames(pos) = sSignedFile
 
                     If ModuleMain.gAddPwd = True Then
-                        PdfPasswords(pos) = CStr(datarowF16.Item(gPwd).ToString)
+                        PdfPasswords(pos) = datarowF16.Item(gPwd).ToString
 
                     Else
                         PdfPasswords(pos) = ""
                     End If
                     If chk80Cert.Checked Then
-                        ' Sec80ary is a String array, so the 0 below is stored as "0".
-                        Sec80ary(pos) = IIf(IsDBNull(datarowF16.Item("section80G_GrossAmount")), "", datarowF16.Item("section80G_GrossAmount"))
+                        ' Sec80GAmounts is a String array, so the 0 below is stored as "0".
+                        Sec80GAmounts(pos) = IIf(IsDBNull(datarowF16.Item("section80G_GrossAmount")), "", datarowF16.Item("section80G_GrossAmount"))
                     Else
-                        Sec80ary(pos) = 0
+                        Sec80GAmounts(pos) = 0
                     End If
 
                     pos += 1
@@ -712,10 +706,10 @@ Partial Public Class Dallalin_Form16
                 Next
                 Me.lblStatus.Text = "Organising F16 ..."
                 Application.DoEvents()
-                If CheckNSDLFOrm16.Checked = False Then
-                    Main_Split(TempForm16, PDFFiles, HeadCount, Sec80ary, dtTempTable.Tables("F16").Rows.Count, EMpCodeList, header, CheckNSDLFOrm16.Checked, tbNSDLFolder.Text, PANS)
+                If CheckNSDLForm16.Checked = False Then
+                    Main_Split(TempForm16, PDFFiles, HeadCount, Sec80GAmounts, dtTempTable.Tables("F16").Rows.Count, EmpCodeList, header, CheckNSDLForm16.Checked, tbNSDLFolder.Text, PANS)
                 Else
-                    ModuleSplitter.Main_SplitNSDL(TempForm16, PDFFiles, HeadCount, Sec80ary, dtTempTable.Tables("F16").Rows.Count, EMpCodeList, header, CheckNSDLFOrm16.Checked, tbNSDLFolder.Text, PANS, ModuleMain.gISgenerateForm12BA)
+                    ModuleSplitter.Main_SplitNSDL(TempForm16, PDFFiles, HeadCount, Sec80GAmounts, dtTempTable.Tables("F16").Rows.Count, EmpCodeList, header, CheckNSDLForm16.Checked, tbNSDLFolder.Text, PANS, ModuleMain.gISgenerateForm12BA)
                 End If
 
                 Try
@@ -812,7 +806,7 @@ Partial Public Class Dallalin_Form16
                 Process.Start(gUnsignedPath)
             End If
             ' A nonzero NSDLMissingCount also opens the NSDLMissing path.
-            If CheckNSDLFOrm16.Checked And NSDLMissingCount Then
+            If CheckNSDLForm16.Checked And NSDLMissingCount Then
                 Process.Start(NSDLMissing)
             End If
         End If

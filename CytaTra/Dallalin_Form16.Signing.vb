@@ -19,7 +19,6 @@ Imports Outlook = Microsoft.Office.Interop.Outlook
 
 
 Partial Public Class Dallalin_Form16
-    Inherits System.Windows.Forms.UserControl
 
 #Region "variables"
 #End Region
@@ -74,7 +73,7 @@ Partial Public Class Dallalin_Form16
             Signature.WidgetProps.SectionTitleFontSize = 5
 
 
-            Signature.WidgetProps.BackgroundStyle = CType(2, TSBPDFWidgetBackgroundStyle)
+            Signature.WidgetProps.BackgroundStyle = TSBPDFWidgetBackgroundStyle.pbsCustom
             Signature.WidgetProps.Background.Height = 32
             Signature.WidgetProps.Background.Width = 140
 
@@ -82,7 +81,7 @@ Partial Public Class Dallalin_Form16
             ' Clear first, so that only the certificate from Cert() is in the storage used to
             ' sign.
             CertStorage.Clear()
-            PublicKeyHandler.SignatureType = CType(1, TSBPDFPublicKeySignatureType)
+            PublicKeyHandler.SignatureType = TSBPDFPublicKeySignatureType.pstPKCS7SHA1
 
             CertStorage.Add(Cert(), True)
             PublicKeyHandler.CertStorage = CertStorage

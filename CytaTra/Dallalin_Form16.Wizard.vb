@@ -8,7 +8,6 @@ Imports ObraLia.Dallalin_Class_EncryptDecrypt
 Imports ObraLia
 
 Partial Public Class Dallalin_Form16
-    Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
     ''' Rebuilds the report from the encrypted template after a failed run. Returns False if the
@@ -21,19 +20,19 @@ Partial Public Class Dallalin_Form16
         report.Dispose()
         Try
             ' The temp file name is fixed, so each retry overwrites the previous decrypted copy.
-            Dim Tempe As String = System.IO.Path.GetTempPath & "TempeForm16.rpt"
+            Dim sTempReport As String = System.IO.Path.GetTempPath & "TempeForm16.rpt"
             Try
                 ' A failed delete is ignored; Decrypt then writes to the same path.
-                If System.IO.File.Exists(Tempe) Then System.IO.File.Delete(Tempe)
+                If System.IO.File.Exists(sTempReport) Then System.IO.File.Delete(sTempReport)
             Catch ex As Exception
 
             End Try
             report = New ReportDocument
             ' The template must be decrypted to disk before Load, because the report engine only
             ' opens a plain .rpt file.
-            Decrypt(gSEFFile, Tempe, gDallalinProductID, False)
+            Decrypt(gSEFFile, sTempReport, gDallalinProductID, False)
             System.Windows.Forms.Application.DoEvents()
-            report.Load(Tempe)
+            report.Load(sTempReport)
             ' Appends to the log file and then opens it, so the user sees that recovery worked.
             My.Computer.FileSystem.WriteAllText(gTempFile, "Error recovery successful at " & Now & ". Generating Form16..." & vbNewLine & vbNewLine, True)
             Process.Start(gTempFile)
@@ -86,8 +85,8 @@ Partial Public Class Dallalin_Form16
         Try
             ' The whole application restarts once the worker finishes.
             System.Windows.Forms.Application.Restart()
-        Catch exx As Exception
-            MsgBox("Error while closing. Error: " & exx.Message, MsgBoxStyle.Critical)
+        Catch ex As Exception
+            MsgBox("Error while closing. Error: " & ex.Message, MsgBoxStyle.Critical)
         End Try
     End Sub
     <DescriptionAttribute("Sets Deductor Details")> Public Property Dallalin_Deductor() As System.Data.DataTable
@@ -203,7 +202,7 @@ Partial Public Class Dallalin_Form16
     Private Sub btnFolderBrowse_Click(sender As System.Object, e As System.EventArgs) Handles btnFolderBrowse.Click
         ' Cancelling the dialog clears the path instead of keeping the previous one.
         If FolderBrowserDialog1.ShowDialog = Windows.Forms.DialogResult.OK Then
-            txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath.ToString
+            txtDynaFilePath.Text = FolderBrowserDialog1.SelectedPath
         Else
             txtDynaFilePath.Text = ""
         End If
@@ -222,11 +221,11 @@ Partial Public Class Dallalin_Form16
     ''' <summary>
     ''' Both CheckedChanged and Click reload the list, so one toggle can load it twice.
     ''' </summary>
-    Private Sub CheckNSDLFOrm16_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckNSDLFOrm16.CheckedChanged
+    Private Sub CheckNSDLForm16_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckNSDLForm16.CheckedChanged
         Load_SEF()
     End Sub
 
-    Private Sub CheckNSDLFOrm16_Click(sender As System.Object, e As System.EventArgs) Handles CheckNSDLFOrm16.Click
+    Private Sub CheckNSDLForm16_Click(sender As System.Object, e As System.EventArgs) Handles CheckNSDLForm16.Click
         Load_SEF()
     End Sub
     ''' <summary>
@@ -241,7 +240,7 @@ Partial Public Class Dallalin_Form16
         My.Computer.FileSystem.CreateDirectory(sTemplateSEF_NSDLPath)
         My.Computer.FileSystem.CreateDirectory(sTemplateSEF_OtherPath)
         Dim fileList As System.Collections.ObjectModel.ReadOnlyCollection(Of String)
-        If CheckNSDLFOrm16.Checked Then
+        If CheckNSDLForm16.Checked Then
             fileList = My.Computer.FileSystem.GetFiles(sTemplateSEF_NSDLPath, FileIO.SearchOption.SearchTopLevelOnly, "*.sef")
         Else
             fileList = My.Computer.FileSystem.GetFiles(sTemplateSEF_OtherPath, FileIO.SearchOption.SearchTopLevelOnly, "*.sef")
@@ -264,7 +263,7 @@ Partial Public Class Dallalin_Form16
 
     Private Sub Check12BA_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles Check12BA.CheckedChanged
         ' S10 is cleared only when both 12BA and NSDL are unchecked.
-        If Check12BA.Checked = False And CheckNSDLFOrm16.Checked = False Then
+        If Check12BA.Checked = False And CheckNSDLForm16.Checked = False Then
             CheckS10.Checked = False
         End If
     End Sub
@@ -388,7 +387,7 @@ Partial Public Class Dallalin_Form16
     ' Saves the choices where the run reads them (the Options row, the template, the attach
     ' nomenclature), then starts the run.
     Public Sub StartCreation()
-        gSEFFile = If(CheckNSDLFOrm16.Checked, sTemplateSEF_NSDLPath, sTemplateSEF_OtherPath) & ComboBoxForm16SEF.Text & ".sef"
+        gSEFFile = If(CheckNSDLForm16.Checked, sTemplateSEF_NSDLPath, sTemplateSEF_OtherPath) & ComboBoxForm16SEF.Text & ".sef"
         PDFAttach = If(chkFile1.Checked AndAlso txtDynaFilePath.Text <> "", txtDynaFilePath.Text & "\" & txtAFileF1.Text & "<EmpNo>" & txtAFileS1.Text, "")
         NSDLMissingCount = False
         If IO.File.Exists(NSDLMissing) Then IO.File.Delete(NSDLMissing)

@@ -139,7 +139,7 @@ Partial Public Class Dallalin_Form16
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents tbNSDLFolder As System.Windows.Forms.TextBox
     Friend WithEvents btnNSDL As System.Windows.Forms.Button
-    Friend WithEvents CheckNSDLFOrm16 As System.Windows.Forms.CheckBox
+    Friend WithEvents CheckNSDLForm16 As System.Windows.Forms.CheckBox
     Friend WithEvents Label8 As System.Windows.Forms.Label
     Friend WithEvents ComboBoxForm16SEF As System.Windows.Forms.ComboBox
     Friend WithEvents LinkLabel1 As System.Windows.Forms.LinkLabel
@@ -161,8 +161,8 @@ Partial Public Class Dallalin_Form16
     ''' </summary>
     Dim thrBackground As Threading.Thread
     Dim sWchbtnPressed As String
-    Dim Ifile As String
-    Dim Ofile As String
+    Dim sUnsignedFile As String
+    Dim sSignedFile As String
     Dim sEmpCode As String
     ''' <summary>
     ''' Counts upward from 0 per panel instance. It is not reset between runs unless the code that
@@ -201,7 +201,7 @@ Partial Public Class Dallalin_Form16
     Dim i As Integer
     Dim sSQL As String
     Dim dt As DataTable
-    Dim PassStr As String
+    Dim sPdfPassword As String
     Dim thrCreateForm16 As System.Threading.Thread
 
     ''' <summary>

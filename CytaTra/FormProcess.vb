@@ -23,10 +23,10 @@ Public Class FormProcess
     Private Function Send(ByVal sendTo As String, ByVal sendToName As String, ByVal subject As String, ByVal body As String, ByVal attachments As String) As Boolean
         If gIsFromOutLook Then
             Return Mailer.sendMAPImail(gFromEmailAddress, gFormName, sendTo, sendToName, subject, body, attachments, gCCEmailID)
-        ElseIf Mailer.CheckBoxSMPTPServerCredentials.Checked Then
+        ElseIf Mailer.CheckBoxSMTPServerCredentials.Checked Then
             Return Mailer.SendMailOneAttachment(gFromEmailAddress, gFormName, sendTo, sendToName, subject, body, attachments, Trim(Mailer.TxtIP.Text), Trim(Mailer.TxtPort.Text), gCCEmailID)
         Else
-            Return Mailer.sendSMTPMAil(gFromEmailAddress, gFormName, sendTo, sendToName, subject, body, attachments, Trim(Mailer.TxtIP.Text), Trim(Mailer.TxtPort.Text), gCCEmailID)
+            Return Mailer.sendSMTPMail(gFromEmailAddress, gFormName, sendTo, sendToName, subject, body, attachments, Trim(Mailer.TxtIP.Text), Trim(Mailer.TxtPort.Text), gCCEmailID)
         End If
     End Function
 

@@ -15,13 +15,12 @@ Imports pdftron.PDF
 Module ModuleSplitter
 
     Public PDFPageCount As Double = 0
-    Private in_doc3 As PDFDoc
-    Private NSDL_in_doc3 As PDFDoc
+    Private in_doc As PDFDoc
+    Private NSDL_in_doc As PDFDoc
     ''' <summary>
     ''' Main_SplitNSDL uses its own local copy of this name, not this field.
     ''' </summary>
     Private SplitAfterEvery As Integer = 5
-    Private page_num3 As Integer
     Private src_page As PageIterator
     Public Function Split_PDF(ByVal sFilePath As String, ByVal SplitAfter As Double, ByVal EmpCodes() As String) As Boolean
 
@@ -35,58 +34,55 @@ Module ModuleSplitter
         Try
 
             PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
-            Dim p_filename As String = SourceFile
 
             ' Doubled backslashes are collapsed so a folder that already ends in "\" still works,
             ' e.g. "C:\nsdl\" plus "\" gives "C:\nsdl\".
             Dim NSDL_filename As String = Replace((NSDLFilePath) & "\", "\\", "\") & PAN & NSDLFileNameEndsWith
 
-            Dim NSDL_Exists As Boolean = My.Computer.FileSystem.FileExists(NSDL_filename)
-            If NSDL_Exists = False Then
+            If My.Computer.FileSystem.FileExists(NSDL_filename) = False Then
                 ' A missing statement logs the PAN and leaves without writing DestFilename, so the
                 ' caller's FileExists check skips the later steps.
                 My.Computer.FileSystem.WriteAllText(NSDLMissing, PAN & vbCrLf, True)
                 Exit Sub
             End If
 
-            in_doc3 = New pdftron.PDF.PDFDoc(p_filename)
+            in_doc = New pdftron.PDF.PDFDoc(SourceFile)
 
-            NSDL_in_doc3 = New pdftron.PDF.PDFDoc(NSDL_filename)
-            in_doc3.InitSecurityHandler()
-            NSDL_in_doc3.InitSecurityHandler()
-            page_num3 = in_doc3.GetPageCount()
-            src_page = in_doc3.GetPageIterator()
+            NSDL_in_doc = New pdftron.PDF.PDFDoc(NSDL_filename)
+            in_doc.InitSecurityHandler()
+            NSDL_in_doc.InitSecurityHandler()
+            src_page = in_doc.GetPageIterator()
 
             Dim dst_doc As PDFDoc = New PDFDoc
             ' Output order is the first source page, statement pages 1 and 2, then the remaining
             ' source pages. PageList needs at least two entries and the statement file needs two
             ' pages.
-            Dim pg_obj3 As Page = in_doc3.GetPage(CInt(PageList(0)))
-            dst_doc.PagePushBack(pg_obj3)
+            Dim pg_head As Page = in_doc.GetPage(CInt(PageList(0)))
+            dst_doc.PagePushBack(pg_head)
 
-            pg_obj3 = NSDL_in_doc3.GetPage(1)
+            pg_head = NSDL_in_doc.GetPage(1)
             ' Moves the lower edge of the crop box up to y=50 and keeps the other edges, trimming
             ' the bottom of each statement page.
-            Dim crop As Rect = New Rect(pg_obj3.GetCropBox.x1, 50.0, pg_obj3.GetCropBox.x2, pg_obj3.GetCropBox.y2)
-            pg_obj3.SetCropBox(crop)
-            dst_doc.PagePushBack(pg_obj3)
-            pg_obj3 = NSDL_in_doc3.GetPage(2)
-            Dim crop1 As Rect = New Rect(pg_obj3.GetCropBox.x1, 50.0, pg_obj3.GetCropBox.x2, pg_obj3.GetCropBox.y2)
-            pg_obj3.SetCropBox(crop1)
-            dst_doc.PagePushBack(pg_obj3)
+            Dim crop As Rect = New Rect(pg_head.GetCropBox.x1, 50.0, pg_head.GetCropBox.x2, pg_head.GetCropBox.y2)
+            pg_head.SetCropBox(crop)
+            dst_doc.PagePushBack(pg_head)
+            pg_head = NSDL_in_doc.GetPage(2)
+            Dim crop1 As Rect = New Rect(pg_head.GetCropBox.x1, 50.0, pg_head.GetCropBox.x2, pg_head.GetCropBox.y2)
+            pg_head.SetCropBox(crop1)
+            dst_doc.PagePushBack(pg_head)
 
-            pg_obj3 = in_doc3.GetPage(CInt(PageList(1)))
+            pg_head = in_doc.GetPage(CInt(PageList(1)))
 
-            dst_doc.PagePushBack(pg_obj3)
+            dst_doc.PagePushBack(pg_head)
             For i As Integer = 2 To (PageList.Length - 1)
-                Dim pg_obj As Page = in_doc3.GetPage(CInt(PageList(i)))
+                Dim pg_obj As Page = in_doc.GetPage(CInt(PageList(i)))
                 dst_doc.PagePushBack(pg_obj)
                 src_page.Next()
             Next
 
             dst_doc.Save(DestFilename, CType(0, SDFDoc.SaveOptions))
-            in_doc3.Close()
-            NSDL_in_doc3.Close()
+            in_doc.Close()
+            NSDL_in_doc.Close()
 
             dst_doc.Close()
             PDFNet.Terminate()
@@ -96,8 +92,8 @@ Module ModuleSplitter
             ' Any failure is logged with the PAN and flagged, the same as a missing statement.
             My.Computer.FileSystem.WriteAllText(NSDLMissing, PAN & vbCrLf, True)
             NSDLMissingCount = True
-            If in_doc3 IsNot Nothing Then in_doc3.Close()
-            If NSDL_in_doc3 IsNot Nothing Then NSDL_in_doc3.Close()
+            If in_doc IsNot Nothing Then in_doc.Close()
+            If NSDL_in_doc IsNot Nothing Then NSDL_in_doc.Close()
         End Try
     End Sub
     Public Sub RemoveFooter(ByVal FileName As String)
@@ -109,24 +105,22 @@ Module ModuleSplitter
 
 
             PDFNet.Initialize("YOUR_PDFNET_LICENSE_KEY")
-            Dim p_filename As String = SourceFile
 
-            in_doc3 = New pdftron.PDF.PDFDoc(p_filename)
+            in_doc = New pdftron.PDF.PDFDoc(SourceFile)
 
-            in_doc3.InitSecurityHandler()
-            page_num3 = in_doc3.GetPageCount()
-            src_page = in_doc3.GetPageIterator()
+            in_doc.InitSecurityHandler()
+            src_page = in_doc.GetPageIterator()
 
             Dim dst_doc As PDFDoc = New PDFDoc
             For i As Integer = 0 To (PageList.Length - 1)
                 ' Pages are copied in PageList order.
-                Dim pg_obj As Page = in_doc3.GetPage(CInt(PageList(i)))
+                Dim pg_obj As Page = in_doc.GetPage(CInt(PageList(i)))
                 dst_doc.PagePushBack(pg_obj)
                 src_page.Next()
             Next
 
             dst_doc.Save(DestFilename, CType(0, SDFDoc.SaveOptions))
-            in_doc3.Close()
+            in_doc.Close()
 
             dst_doc.Close()
 
@@ -139,7 +133,7 @@ Module ModuleSplitter
     Public Sub Main_Split(ByVal sSourceFile As String, ByVal sDestFile() As String, ByVal iSplitAfter As Integer, ByVal s80G() As String, ByVal EmpCount As Double, ByVal sEmployeeNumber() As String, ByVal isF16_SalAnnx As Boolean, ByVal isNSDLMergeAllowed As Boolean, ByVal NSDLFILEpath As String, ByVal sPAN() As String)
         Dim counter As Integer = 0
         Dim totalcount As Double = EmpCount * iSplitAfter
-        Dim OGSplitAfter As Integer = iSplitAfter
+        Dim BaseSplitAfter As Integer = iSplitAfter
         Dim SkippedPages As Integer = 0
         Dim i As Integer = 0
 
@@ -148,9 +142,9 @@ Module ModuleSplitter
             If sDestFile.Length <= counter Then
                 Exit While
             End If
-            iSplitAfter = OGSplitAfter
+            iSplitAfter = BaseSplitAfter
             ' Val turns blank or non-numeric text into 0, so only a positive amount adds a page.
-            If Val(s80G(counter).ToString) > 0 Then
+            If Val(s80G(counter)) > 0 Then
                 iSplitAfter += 1
                 totalcount += 1
             End If
@@ -160,17 +154,17 @@ Module ModuleSplitter
                 ReDim Pages(iSplitAfter - 2)
             End If
             SkippedPages = 0
-            For index2 As Integer = 0 To (iSplitAfter - 1)
+            For iPage As Integer = 0 To (iSplitAfter - 1)
                 If isF16_SalAnnx = True Then
                     ' The fourth page of each block is left out, e.g. i=0 with 5 pages gives
                     ' 1,2,3,5.
-                    If index2 <> 3 Then
+                    If iPage <> 3 Then
                         ' Entries are 1-based page numbers in the source file.
-                        Pages(SkippedPages) = (i + index2 + 1)
+                        Pages(SkippedPages) = (i + iPage + 1)
                         SkippedPages += 1
                     End If
                 Else
-                    Pages(index2) = (i + index2 + 1)
+                    Pages(iPage) = (i + iPage + 1)
                 End If
             Next
             If isNSDLMergeAllowed = True Then
@@ -194,7 +188,7 @@ Module ModuleSplitter
         Dim counter As Integer = 0
         ' Each employee's block is 5 pages with the annexure, else 4, as the loop below steps.
         Dim totalcount As Double = EmpCount * IIf(isF16_SalAnnx, 5, 4)
-        Dim OGSplitAfter As Integer = iSplitAfter
+        Dim BaseSplitAfter As Integer = iSplitAfter
         Dim SkippedPages As Integer = 0
         Dim i As Integer = 0
         ' This local hides the module field of the same name, so the field is never changed by
@@ -204,48 +198,46 @@ Module ModuleSplitter
             If sDestFile.Length <= counter Then
                 Exit While
             End If
-            iSplitAfter = OGSplitAfter
-            If Val(s80G(counter).ToString) > 0 Then
+            iSplitAfter = BaseSplitAfter
+            If Val(s80G(counter)) > 0 Then
                 iSplitAfter += 1
                 totalcount += 1
             End If
             Dim Pages(iSplitAfter - 3) As String
 
             SkippedPages = 0
-            For index2 As Integer = 0 To (iSplitAfter - 3)
+            For iPage As Integer = 0 To (iSplitAfter - 3)
                 If isF16_SalAnnx = False And gISgenerateForm12BA = False Then
                     SplitAfterEvery = 4
-                    Pages(index2) = (i + index2 + 1)
+                    Pages(iPage) = (i + iPage + 1)
                 ElseIf isF16_SalAnnx = False And gISgenerateForm12BA = True Then
                     SplitAfterEvery = 4
-                    Pages(index2) = (i + index2 + 1)
+                    Pages(iPage) = (i + iPage + 1)
                 ElseIf isF16_SalAnnx = True And gISgenerateForm12BA = False Then
                     SplitAfterEvery = 5
-                    If index2 >= 3 Then
+                    If iPage >= 3 Then
                         ' Skips the fourth page of the block, e.g. i=0 gives pages 1,2,3,5 (and 6
                         ' for an extra 80G page) once index 3 is reached.
-                        Pages(index2) = (i + index2 + 2)
+                        Pages(iPage) = (i + iPage + 2)
                     Else
-                        Pages(index2) = (i + index2 + 1)
+                        Pages(iPage) = (i + iPage + 1)
                     End If
                 ElseIf isF16_SalAnnx = True And gISgenerateForm12BA = True Then
                     SplitAfterEvery = 5
-                    Pages(index2) = (i + index2 + 1)
+                    Pages(iPage) = (i + iPage + 1)
                 End If
             Next
             MergeFilesNSDL(Pages, sDestFile(counter), sSourceFile, NSDLFILEpath, sPAN(counter))
-            Dim FileExists As Boolean
             ' MergeFilesNSDL writes nothing when the statement is missing, so the follow-on steps
             ' are skipped.
-            FileExists = My.Computer.FileSystem.FileExists(sDestFile(counter))
-            If FileExists = True Then
+            If My.Computer.FileSystem.FileExists(sDestFile(counter)) Then
                 ChangeToHttps(sDestFile(counter))
                 AttachPDF(sEmployeeNumber(counter), sDestFile(counter))
             End If
 
             counter += 1
             ' The next block starts a fixed 4 or 5 pages on, plus the extra page from s80G.
-            i += SplitAfterEvery + iSplitAfter - OGSplitAfter
+            i += SplitAfterEvery + iSplitAfter - BaseSplitAfter
         End While
     End Sub
 
@@ -327,10 +319,8 @@ Module ModuleSplitter
         ' "<EmpNo>" in the template is replaced and ".pdf" added, e.g. "C:\extra\<EmpNo>" with
         ' "E17" gives "C:\extra\E17.pdf".
         Dim PDFpath As String = Replace(PDFAttach, "<EmpNo>", EmployeeNumber) & ".pdf"
-        Dim FileExists As Boolean
-        FileExists = My.Computer.FileSystem.FileExists(PDFpath)
         ' A missing extra file is skipped silently.
-        If FileExists = False Then Exit Sub
+        If My.Computer.FileSystem.FileExists(PDFpath) = False Then Exit Sub
         MergePDF(PDFpath, WhichPDFtoAttach)
     End Sub
 
@@ -342,8 +332,8 @@ Module ModuleSplitter
             in_doc = New PDFDoc(ThisPDF)
             in_doc.InitSecurityHandler()
 
-            Dim PDFtoAttach As PDFDoc
-            PDFtoAttach = New PDFDoc(IntoThisPDF)
+            Dim dst_doc As PDFDoc
+            dst_doc = New PDFDoc(IntoThisPDF)
 
             Dim pages_to_attach As ArrayList = New ArrayList()
             Dim itr As PageIterator = in_doc.GetPageIterator()
@@ -353,15 +343,15 @@ Module ModuleSplitter
             End While
 
             ' Pages must be imported into the target document before they can be appended to it.
-            Dim r As ArrayList = PDFtoAttach.ImportPages(pages_to_attach)
+            Dim r As ArrayList = dst_doc.ImportPages(pages_to_attach)
             For i As Integer = 0 To (r.Count - 1)
-                PDFtoAttach.PagePushBack(CType(r.Item(i), Page))
+                dst_doc.PagePushBack(CType(r.Item(i), Page))
             Next
 
             ' Overwrites the target with the extra pages added at its end.
-            PDFtoAttach.Save(IntoThisPDF, CType(0, SDFDoc.SaveOptions))
+            dst_doc.Save(IntoThisPDF, CType(0, SDFDoc.SaveOptions))
             in_doc.Close()
-            PDFtoAttach.Close()
+            dst_doc.Close()
         Catch ex As Exception
             MsgBox("error while organising. Description: " & ex.ToString)
         End Try

@@ -21,7 +21,7 @@ Public Class Form16Tests
         Dim w As CytaTra.Dallalin_Form16 = f.wizard
         RemoveHandler w.BackgroundWorker1.RunWorkerCompleted, CType([Delegate].CreateDelegate(GetType(ComponentModel.RunWorkerCompletedEventHandler), w, "BackgroundWorker1_RunWorkerCompleted"), ComponentModel.RunWorkerCompletedEventHandler)
         If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
-        w.CheckNSDLFOrm16.Checked = False
+        w.CheckNSDLForm16.Checked = False
         w.tbSourceFolder.Text = folder & "/Unsigned"
         w.tbDestFolder.Text = folder & "/Signed"
         setup(w)
@@ -144,7 +144,7 @@ Public Class Form16Tests
                                                                    w.Check12BA.Checked = False
                                                                    w.CheckS10.Checked = True
                                                                    w.chk80Cert.Checked = True
-                                                                   w.CheckNSDLFOrm16.Checked = True
+                                                                   w.CheckNSDLForm16.Checked = True
                                                                    w.tbNSDLFolder.Text = statements
                                                                End Sub, True, Sub() ModuleMain.ExecuteSQL("Update F16 Set section80G_GrossAmount=5000 Where Employee_Serial_Number In ('X1', 'X2')"))
         Dim files() As String = IO.Directory.GetFiles(folder & "/Unsigned").OrderBy(Function(p) p).ToArray()

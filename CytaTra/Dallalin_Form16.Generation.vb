@@ -19,12 +19,10 @@ Partial Public Class Dallalin_Form16
     Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
 
         Dim rpt As ReportDocument
-        Dim z As Double
+        Dim dTimeTaken As Double
         Dim exp As Exception
-        Dim sT As Date
-        Dim sFetchCount As Integer = 0
+        Dim dStartTime As Date
 
-        Dim runFlag As Boolean = True
         Dim counter As Integer
 
         Dim Form16StartTime As Date
@@ -38,13 +36,13 @@ Partial Public Class Dallalin_Form16
 
         Dim DisplayStr As String
 
-        Dim sHTMLFormRep As String
+        Dim sTempReport As String
 
         Dim dInterval As Double
 
         Try
             ' Temp path that receives the decrypted report template. It is deleted after the run.
-            sHTMLFormRep = Path.GetTempPath & "TempeForm16.rpt"
+            sTempReport = Path.GetTempPath & "TempeForm16.rpt"
 
         Catch ex As Exception
             MsgBox("Unable to create temp file crystal report. Error: " & ex.Message)
@@ -62,7 +60,7 @@ Partial Public Class Dallalin_Form16
 
         DisplayStr = "Dallalin Digital Form16 Generator"
         DisplayStr += vbCrLf & "*****************************"
-        DisplayStr += vbCrLf & "Emp Serial No" & Chr(9) & "Pan" & Chr(9) & "Name" & Chr(9) & "Date & Time"
+        DisplayStr += vbCrLf & "Emp Serial No" & vbTab & "Pan" & vbTab & "Name" & vbTab & "Date & Time"
         DisplayStr += vbCrLf & "------------------------------------------------------------------------"
 
         ModuleMain.gIsShareData = CheckBoxSharedata.Checked
@@ -110,7 +108,7 @@ Partial Public Class Dallalin_Form16
         ProgressBar1.Minimum = 0
         sRptCount = 0
 
-        sT = Now
+        dStartTime = Now
 
 
         lblStatus.Text = "Applying settings ..."
@@ -161,10 +159,10 @@ Partial Public Class Dallalin_Form16
 
             ' The template is stored encrypted and is decrypted to the temp path before Load. Any
             ' failure here cancels the run.
-            Dallalin_Class_EncryptDecrypt.Decrypt(gSEFFile, sHTMLFormRep, gDallalinProductID, False)
+            Dallalin_Class_EncryptDecrypt.Decrypt(gSEFFile, sTempReport, gDallalinProductID, False)
 
             Application.DoEvents()
-            report.Load(sHTMLFormRep)
+            report.Load(sTempReport)
             Application.DoEvents()
 
         Catch exp
@@ -231,14 +229,12 @@ Partial Public Class Dallalin_Form16
 
             For counter = 0 To gSelectedRecs.Rows.Count - 1
 
-                sFetchCount += 1
-
                 Form16StartTime = Now
 
                 If BackgroundWorker1.CancellationPending Then
                     report.Close()
                     report.Dispose()
-                    If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
+                    If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -318,7 +314,7 @@ Partial Public Class Dallalin_Form16
                 If BackgroundWorker1.CancellationPending Then
                     report.Close()
                     report.Dispose()
-                    If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
+                    If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -374,7 +370,7 @@ Partial Public Class Dallalin_Form16
                         If Not SignPDF(sUnsignedFile, sSignedFile, sPdfPassword) Then
                             report.Close()
                             report.Dispose()
-                            If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
+                            If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
                             Exit Sub
                         End If
 
@@ -443,7 +439,7 @@ Partial Public Class Dallalin_Form16
                     dgvProcess.Rows(4).Cells(1).Value = Format(DateTime.Now.AddSeconds((gSelectedRecs.Rows.Count - 1 - sRptCount) * dInterval), "hh:mm:ss tt")
                 End If
 
-                dgvProcess.Rows(5).Cells(1).Value = SecondsToText(DateDiff(DateInterval.Second, sT, Now))
+                dgvProcess.Rows(5).Cells(1).Value = SecondsToText(DateDiff(DateInterval.Second, dStartTime, Now))
 
                 lblStatus.Text = "Form16 Created"
                 Application.DoEvents()
@@ -453,22 +449,19 @@ Partial Public Class Dallalin_Form16
             report.Close()
             report.Dispose()
 
-            If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
+            If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
 
-            Dim sTempDate As Date = Now
-
-            Dim iLongTime As Long = DateAndTime.DateDiff(DateInterval.Second, sT, sTempDate)
-            z = Val(iLongTime.ToString)
+            dTimeTaken = DateAndTime.DateDiff(DateInterval.Second, dStartTime, Now)
 
             ' Skipped rows also make these counts differ.
             If sRptCount <> gSelectedRecs.Rows.Count Then
-                If (MsgBox("Finished generating forms. Time taken " & SecondsToText(z) & ". Seems to be some form16s not created, Click 'Yes' to see the Error log.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
+                If (MsgBox("Finished generating forms. Time taken " & SecondsToText(dTimeTaken) & ". Seems to be some form16s not created, Click 'Yes' to see the Error log.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
                     If My.Computer.FileSystem.FileExists(Path.GetTempPath() & "\Form16Error.log") Then
                         Process.Start(Path.GetTempPath() & "\Form16Error.log")
                     End If
                 End If
             Else
-                If (MsgBox("Finished generating forms. Time taken " & SecondsToText(z) & ". Click 'Yes' to open the Form16 folder.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
+                If (MsgBox("Finished generating forms. Time taken " & SecondsToText(dTimeTaken) & ". Click 'Yes' to open the Form16 folder.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
                     If ModuleMain.gSign = True Then
                         Process.Start(gSignedPath)
                     Else
@@ -770,7 +763,7 @@ Partial Public Class Dallalin_Form16
                     dgvProcess.Rows(4).Cells(1).Value = Format(DateTime.Now.AddSeconds(((ModuleMain.gDS_Data.Tables("F16").Rows.Count / progress - sRptCount / progress) * dInterval)), "hh:mm:ss tt")
                 End If
 
-                dgvProcess.Rows(5).Cells(1).Value = SecondsToText(DateDiff(DateInterval.Second, sT, Now))
+                dgvProcess.Rows(5).Cells(1).Value = SecondsToText(DateDiff(DateInterval.Second, dStartTime, Now))
 
                 lblStatus.Text = "Form16 Created"
                 Application.DoEvents()
@@ -791,15 +784,12 @@ Partial Public Class Dallalin_Form16
         report.Close()
         report.Dispose()
 
-        If IO.File.Exists(sHTMLFormRep) Then IO.File.Delete(sHTMLFormRep)
+        If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
 
-        Dim sEndDate As Date = Now
-
-        Dim iTotalTime As Long = DateAndTime.DateDiff(DateInterval.Second, sT, sEndDate)
-        z = Val(iTotalTime.ToString)
+        dTimeTaken = DateAndTime.DateDiff(DateInterval.Second, dStartTime, Now)
 
 
-        If (MsgBox("Finished generating forms. Time taken " & SecondsToText(z) & ". Click 'Yes' to open the Form16 folder.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
+        If (MsgBox("Finished generating forms. Time taken " & SecondsToText(dTimeTaken) & ". Click 'Yes' to open the Form16 folder.", MsgBoxStyle.Information + MsgBoxStyle.YesNo) = MsgBoxResult.Yes) Then
             If ModuleMain.gSign = True Then
                 Process.Start(gSignedPath)
             Else

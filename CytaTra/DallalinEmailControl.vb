@@ -22,8 +22,8 @@ Public Class DallalinEmailControl
         Try
             ' The default file escapes the angle brackets as &lt; and &gt;, so the <Employee Name>
             ' placeholder survives XML parsing.
-            If IO.File.Exists(gOptionsFilePath) = False Then
-                IO.File.WriteAllText(gOptionsFilePath, ("<?xml version=""1.0"" encoding=""UTF-8""?><EmailOptions><EmailFrom>test@sender.example</EmailFrom><EmailFromName>Tester</EmailFromName><Subject>Form16 " & gAYFY & "</Subject><Body>Dear &lt;Employee Name&gt;," & vbCrLf & "Please find attached herewith this form 16 has been signed and certified using a Digital Signature Certificate" _
+            If IO.File.Exists(gEmailOptionsFilePath) = False Then
+                IO.File.WriteAllText(gEmailOptionsFilePath, ("<?xml version=""1.0"" encoding=""UTF-8""?><EmailOptions><EmailFrom>test@sender.example</EmailFrom><EmailFromName>Tester</EmailFromName><Subject>Form16 " & gAYFY & "</Subject><Body>Dear &lt;Employee Name&gt;," & vbCrLf & "Please find attached herewith this form 16 has been signed and certified using a Digital Signature Certificate" _
                                                    & " as specified under section 119 of the Income-tax Act, 1961" _
                                                    & ".(Please refer Circular No.2/2007,dated 21-5-2007)." & vbCrLf & "Regards," & vbCrLf & "Payroll Team.</Body>" _
                                                  & "<IsBodyHml>0</IsBodyHml>" _
@@ -36,8 +36,8 @@ Public Class DallalinEmailControl
                                                & "<IsSMTPCredentials>0</IsSMTPCredentials>" _
                                             & "</EmailOptions>"))
             End If
-            If ReadXMLToDT(gOptionsFilePath).Tables.Count > 0 Then
-                gdtEmail = ReadXMLToDT(gOptionsFilePath).Tables("EmailOptions")
+            If ReadXMLToDT(gEmailOptionsFilePath).Tables.Count > 0 Then
+                gdtEmail = ReadXMLToDT(gEmailOptionsFilePath).Tables("EmailOptions")
                 If gdtEmail.Rows.Count > 0 Then
                     TxtEmailAddress.Text = gdtEmail.Rows(0)("EmailFrom").ToString()
                     TxtEmailName.Text = gdtEmail.Rows(0)("EmailFromName").ToString()
@@ -266,7 +266,7 @@ Public Class DallalinEmailControl
     End Sub
 
     Private Sub btnTestSendMail_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTestSendMail.Click
-        Dim gIsMailsent As Boolean
+        Dim bMailSent As Boolean
         ' The attachment globals are refreshed first so Get_Dynamic_Files sees the values now on
         ' screen.
         SaveAttachmentOptions()
@@ -274,10 +274,8 @@ Public Class DallalinEmailControl
             MsgBox("Service not available for you. Contact 1800-555-0100 to enable this option.", MsgBoxStyle.Information)
             Exit Sub
         End If
-        Dim DtSelectedRecs As New DataTable
-        Dim AttachFile As String = ""
-        Dim gSignedPdfPath As String = gSignedPath
-        Dim ds As New DataSet
+        Dim DtSelectedRecs As DataTable
+        Dim sAttachments As String = gSignedPath
         ' An empty table passes this check and the loop runs zero times, so no mail and no message
         ' result.
         If gSelectedRecs Is Nothing Then
@@ -290,22 +288,22 @@ Public Class DallalinEmailControl
             ' Because of the Exit For at the end of the body, only the first selected record is
             ' used for the test.
             For i As Integer = 0 To DtSelectedRecs.Rows.Count - 1
-                gSignedPdfPath = DtSelectedRecs.Rows(i)("PDF_Filepath").ToString()
-                If Not My.Computer.FileSystem.FileExists(gSignedPdfPath) Then
-                    MsgBox("Unable to attach file.'" & gSignedPdfPath & "'" & vbCrLf & " may be deleted/open." & vbCrLf & _
+                sAttachments = DtSelectedRecs.Rows(i)("PDF_Filepath").ToString()
+                If Not My.Computer.FileSystem.FileExists(sAttachments) Then
+                    MsgBox("Unable to attach file.'" & sAttachments & "'" & vbCrLf & " may be deleted/open." & vbCrLf & _
                            "System exiting sending test mail.", MsgBoxStyle.Critical)
                     Exit Sub
                 End If
                 ' Extra files follow the certificate in one comma-separated string, e.g.
                 ' "C:\a.pdf,C:\b.doc".
                 For Each file As String In ListBoxFileNames.Items
-                    gSignedPdfPath = gSignedPdfPath & "," & file
+                    sAttachments = sAttachments & "," & file
                 Next
                 ' The dynamic list already starts with a comma, so it is appended directly without
                 ' an extra separator.
                 Dim DynamicFilePath As String = Get_Dynamic_Files(DtSelectedRecs.Rows(i)("EmpCode").ToString(), DtSelectedRecs.Rows(i)("PAN").ToString())
                 If Not (DynamicFilePath = "") Then
-                    gSignedPdfPath = gSignedPdfPath + DynamicFilePath
+                    sAttachments = sAttachments + DynamicFilePath
                 End If
                 If Not TextFileHTML.Text = "" Then
                     gBody = My.Computer.FileSystem.ReadAllText(TextFileHTML.Text)
@@ -325,22 +323,22 @@ Public Class DallalinEmailControl
                 If rbMSOutlook.Checked = True And rbSMTP.Checked = False Then
                     ' Test mails go to the sender's own address, with "Test Mail" as the recipient
                     ' name.
-                    gIsMailsent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
+                    bMailSent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                TxtEmailAddress.Text, "Test Mail", _
-                                               TxtEmailSubject.Text, gBody, gSignedPdfPath, txtCCAddress.Text)
+                                               TxtEmailSubject.Text, gBody, sAttachments, txtCCAddress.Text)
                 ElseIf rbSMTP.Checked = True Then
                     If CheckBoxSMTPServerCredentials.Checked = False Then
-                        gIsMailsent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
-                                                   gSignedPdfPath, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
+                        bMailSent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
+                                                   sAttachments, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
 
                     Else
-                        gIsMailsent = SendMailOneAttachment(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
-                                                            gSignedPdfPath, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
+                        bMailSent = SendMailOneAttachment(TxtEmailAddress.Text, TxtEmailName.Text, TxtEmailAddress.Text, "Test Mail", TxtEmailSubject.Text, gBody, _
+                                                            sAttachments, Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
 
                     End If
                 End If
 
-                ' In separate-mail mode gIsMailsent is overwritten, so the result reported below
+                ' In separate-mail mode bMailSent is overwritten, so the result reported below
                 ' is that of the password mail.
                 If rbSendInSeparateMail.Checked And ChkSendPassword.Checked Then
                     gBody = Replace( _
@@ -349,15 +347,15 @@ Public Class DallalinEmailControl
                               , "<Password>", DtSelectedRecs.Rows(i)("PAN").ToString())
                     ' The password mail goes with its own subject and without the protected files.
                     If rbMSOutlook.Checked Then
-                        gIsMailsent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
+                        bMailSent = sendMAPImail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
                                                    txtPwdSubject.Text, gBody, "", txtCCAddress.Text)
                     ElseIf CheckBoxSMTPServerCredentials.Checked = False Then
-                        gIsMailsent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, _
+                        bMailSent = sendSMTPMail(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                    TxtEmailAddress.Text, "Test Password Mail", _
                                                    txtPwdSubject.Text, gBody, "", Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
                     Else
-                        gIsMailsent = SendMailOneAttachment(TxtEmailAddress.Text, TxtEmailName.Text, _
+                        bMailSent = SendMailOneAttachment(TxtEmailAddress.Text, TxtEmailName.Text, _
                                                             TxtEmailAddress.Text, "Test Password Mail", _
                                                             txtPwdSubject.Text, gBody, _
                                                             "", Trim(TxtIP.Text), Trim(TxtPort.Text), txtCCAddress.Text)
@@ -365,7 +363,7 @@ Public Class DallalinEmailControl
                     End If
                 End If
 
-                If gIsMailsent = True Then
+                If bMailSent = True Then
                     MsgBox("Test mail(s) was sent to " & Trim(TxtEmailAddress.Text) & " on " & Date.Now, MsgBoxStyle.Information)
 
                 Else
@@ -536,7 +534,7 @@ Public Class DallalinEmailControl
     ''' </summary>
     Public Sub SaveEmailOptions()
         ' Reloaded when empty so the table has its columns before the new row is built.
-        If gdtEmail.Rows.Count = 0 Then gdtEmail = ReadXMLToDT(gOptionsFilePath).Tables("EmailOptions")
+        If gdtEmail.Rows.Count = 0 Then gdtEmail = ReadXMLToDT(gEmailOptionsFilePath).Tables("EmailOptions")
         gdtEmail.Rows.Clear()
 
         Dim R As DataRow = gdtEmail.NewRow
@@ -557,11 +555,11 @@ Public Class DallalinEmailControl
         gdtEmail.AcceptChanges()
         ' Deleted first so the file holds only the new content; without a schema, later reads see
         ' every column as text.
-        If IO.File.Exists(gOptionsFilePath) Then
-            IO.File.Delete(gOptionsFilePath)
+        If IO.File.Exists(gEmailOptionsFilePath) Then
+            IO.File.Delete(gEmailOptionsFilePath)
         End If
-        gdtEmail.WriteXml(gOptionsFilePath, XmlWriteMode.IgnoreSchema)
-        gOptionsDt = ReadXMLToDT(gOptionsFilePath).Tables(0)
+        gdtEmail.WriteXml(gEmailOptionsFilePath, XmlWriteMode.IgnoreSchema)
+        gOptionsDt = ReadXMLToDT(gEmailOptionsFilePath).Tables(0)
     End Sub
 
     ''' <summary>

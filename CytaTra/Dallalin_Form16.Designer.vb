@@ -122,7 +122,7 @@ Partial Class Dallalin_Form16
         Me.ButtonBack = New System.Windows.Forms.Button
         Me.btnCancel = New System.Windows.Forms.Button
         Me.FolderBrowserDialog = New System.Windows.Forms.FolderBrowserDialog
-        Me.BackgroundWorker1 = New System.ComponentModel.BackgroundWorker
+        Me.BackgroundWorkerForm16 = New System.ComponentModel.BackgroundWorker
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.openDialogCert = New System.Windows.Forms.OpenFileDialog
         Me.lblVersion = New System.Windows.Forms.Label
@@ -1344,9 +1344,9 @@ Partial Class Dallalin_Form16
         Me.btnCancel.Text = "Cancel"
         Me.btnCancel.UseVisualStyleBackColor = True
         '
-        'BackgroundWorker1
+        'BackgroundWorkerForm16
         '
-        Me.BackgroundWorker1.WorkerSupportsCancellation = True
+        Me.BackgroundWorkerForm16.WorkerSupportsCancellation = True
         '
         'OpenFileDialog1
         '

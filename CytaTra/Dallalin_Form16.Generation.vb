@@ -16,7 +16,7 @@ Partial Public Class Dallalin_Form16
     ''' selected record on its own. Turbo mode renders batches of F16 rows into one combined PDF and
     ''' then splits it. Both finish paths and every early stop set e.Cancel to True.
     ''' </summary>
-    Private Sub BackgroundWorker1_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker1.DoWork
+    Private Sub BackgroundWorkerForm16_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorkerForm16.DoWork
 
         Dim rpt As ReportDocument
         Dim dTimeTaken As Double
@@ -231,7 +231,7 @@ Partial Public Class Dallalin_Form16
 
                 Form16StartTime = Now
 
-                If BackgroundWorker1.CancellationPending Then
+                If BackgroundWorkerForm16.CancellationPending Then
                     report.Close()
                     report.Dispose()
                     If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
@@ -311,7 +311,7 @@ Partial Public Class Dallalin_Form16
                     gPreEmplrTDS = gSelectedRecs.Rows(counter)("PreEmplrTDS").ToString
                 End If
 
-                If BackgroundWorker1.CancellationPending Then
+                If BackgroundWorkerForm16.CancellationPending Then
                     report.Close()
                     report.Dispose()
                     If IO.File.Exists(sTempReport) Then IO.File.Delete(sTempReport)
@@ -528,7 +528,7 @@ Partial Public Class Dallalin_Form16
 
                 Form16StartTime = Now
 
-                If BackgroundWorker1.CancellationPending Then
+                If BackgroundWorkerForm16.CancellationPending Then
                     e.Cancel = True
                     Exit Sub
                 End If
@@ -771,7 +771,7 @@ Partial Public Class Dallalin_Form16
                 lblStatus.Text = "Updating Records ..."
                 Application.DoEvents()
 
-                If BackgroundWorker1.CancellationPending Then
+                If BackgroundWorkerForm16.CancellationPending Then
                     e.Cancel = True
                     Exit Sub
                 End If

@@ -50,8 +50,7 @@ Partial Public Class Dallalin_Form16
             Signature.Reason = cbReason.Text
             Signature.Invisible = False
             Signature.WidgetProps.Print = True
-            Dim b As Boolean = chkShowSignOnAllPages.Checked
-            If b Then
+            If chkShowSignOnAllPages.Checked Then
                 Signature.WidgetProps.ShowOnAllPages = True
             Else
                 Signature.WidgetProps.ShowOnAllPages = False
@@ -97,11 +96,8 @@ Partial Public Class Dallalin_Form16
         Try
 
             'create the new encryption handler
-            Dim h As TElPDFSecurityHandler
-            h = New TElPDFSecurityHandler
             Dim pwhandler As New TElPDFPasswordSecurityHandler
-
-            h = pwhandler
+            Dim h As TElPDFSecurityHandler = pwhandler
             ' The handler is attached before it is configured, so the settings below must be made
             ' on this same object.
             Document1.EncryptionHandler = h
@@ -114,7 +110,7 @@ Partial Public Class Dallalin_Form16
 
             'algorithms for the stream and string encryption
             h.StreamEncryptionAlgorithm = alg
-            ' Streams and strings use the same algorithm, and 129 gives them the same key size.
+            ' Streams and strings use the same algorithm, and 128 gives them the same key size.
             h.StringEncryptionAlgorithm = alg
             'Key sizes
             h.StreamEncryptionKeyBits = KeySize

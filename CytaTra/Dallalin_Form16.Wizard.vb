@@ -81,7 +81,7 @@ Partial Public Class Dallalin_Form16
         End Try
     End Sub
 
-    Private Sub BackgroundWorker1_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorker1.RunWorkerCompleted
+    Private Sub BackgroundWorkerForm16_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackgroundWorkerForm16.RunWorkerCompleted
         Try
             ' The whole application restarts once the worker finishes.
             System.Windows.Forms.Application.Restart()
@@ -251,10 +251,10 @@ Partial Public Class Dallalin_Form16
         End If
         ' The loop runs from 1, so i - 1 gives the zero-based index.
         For i As Integer = 1 To fileList.Count
-            ComboBoxForm16SEF.Items.Add(System.IO.Path.GetFileNameWithoutExtension(fileList(i - 1).ToString))
+            ComboBoxForm16SEF.Items.Add(System.IO.Path.GetFileNameWithoutExtension(fileList(i - 1)))
         Next
         ' The first file found is preselected.
-        If fileList.Count > 0 Then ComboBoxForm16SEF.Text = System.IO.Path.GetFileNameWithoutExtension(fileList(0).ToString)
+        If fileList.Count > 0 Then ComboBoxForm16SEF.Text = System.IO.Path.GetFileNameWithoutExtension(fileList(0))
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
@@ -347,8 +347,8 @@ Partial Public Class Dallalin_Form16
 
     ' Stops a run, else closes the screen that hosts the wizard.
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
-        If BackgroundWorker1.IsBusy Then
-            BackgroundWorker1.CancelAsync()
+        If BackgroundWorkerForm16.IsBusy Then
+            BackgroundWorkerForm16.CancelAsync()
         ElseIf ParentForm IsNot Nothing Then
             ParentForm.Close()
         End If
@@ -404,7 +404,7 @@ Partial Public Class Dallalin_Form16
         Next
         ShowStage(Stages().Length)
         ProgressBar1.Visible = True
-        BackgroundWorker1.RunWorkerAsync()
+        BackgroundWorkerForm16.RunWorkerAsync()
     End Sub
 #End Region
 End Class

@@ -107,7 +107,7 @@ Partial Public Class Dallalin_Form16
     Friend WithEvents ButtonBack As System.Windows.Forms.Button
     Friend WithEvents btnCancel As System.Windows.Forms.Button
     Friend WithEvents FolderBrowserDialog As System.Windows.Forms.FolderBrowserDialog
-    Friend WithEvents BackgroundWorker1 As System.ComponentModel.BackgroundWorker
+    Friend WithEvents BackgroundWorkerForm16 As System.ComponentModel.BackgroundWorker
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents openDialogCert As System.Windows.Forms.OpenFileDialog
     Friend WithEvents lblVersion As System.Windows.Forms.Label
@@ -156,7 +156,7 @@ Partial Public Class Dallalin_Form16
     Dim sTotalReqSpace As String
     ''' <summary>
     ''' Fields of this class are shared by every method of the instance, including code that runs on
-    ''' thrBackground, thrCreateForm16 or BackgroundWorker1. Whatever one thread writes here, the
+    ''' thrBackground, thrCreateForm16 or BackgroundWorkerForm16. Whatever one thread writes here, the
     ''' others will see.
     ''' </summary>
     Dim thrBackground As Threading.Thread

@@ -51,7 +51,7 @@ Public Module ModuleMain
 
     ' The mailing control's settings (DallalinEmailControl, FormProcess).
     Public gOptionsPath As String = sTemplatePath & "Options.xml"
-    Public gOptionsFilePath As String = sTemplatePath & "EmailOptions.xml"
+    Public gEmailOptionsFilePath As String = sTemplatePath & "EmailOptions.xml"
     Public gdtEmail As New DataTable
     Public gAllowMailing As Boolean = False
     Public gDallalinRegistrationForm As Form

@@ -19,7 +19,7 @@ Public Class Form16Tests
         If turbo Then f.btnSelectAll.PerformClick()
         f.btnCreateForm16.PerformClick()
         Dim w As CytaTra.Dallalin_Form16 = f.wizard
-        RemoveHandler w.BackgroundWorker1.RunWorkerCompleted, CType([Delegate].CreateDelegate(GetType(ComponentModel.RunWorkerCompletedEventHandler), w, "BackgroundWorker1_RunWorkerCompleted"), ComponentModel.RunWorkerCompletedEventHandler)
+        RemoveHandler w.BackgroundWorkerForm16.RunWorkerCompleted, CType([Delegate].CreateDelegate(GetType(ComponentModel.RunWorkerCompletedEventHandler), w, "BackgroundWorkerForm16_RunWorkerCompleted"), ComponentModel.RunWorkerCompletedEventHandler)
         If IO.Directory.Exists(folder) Then IO.Directory.Delete(folder, True)
         w.CheckNSDLForm16.Checked = False
         w.tbSourceFolder.Text = folder & "/Unsigned"
@@ -29,7 +29,7 @@ Public Class Form16Tests
         Do While w.ButtonNext.Enabled
             w.ButtonNext.PerformClick()
         Loop
-        Program.WaitFor(Function() Not w.BackgroundWorker1.IsBusy, 60)
+        Program.WaitFor(Function() Not w.BackgroundWorkerForm16.IsBusy, 60)
         Program.Pump()
         Return f
     End Function

@@ -9,7 +9,7 @@ Imports System.Deployment.Application
 
 Partial Public Class Dallalin_Form16
 
-#Region "Background Worker1_Dowork"
+#Region "BackgroundWorkerForm16 DoWork"
 
     ''' <summary>
     ''' Builds the certificates on the worker thread in one of two modes. Normal mode renders each
